@@ -1,0 +1,337 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class F_AnnuityOrdinaryDue
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(F_AnnuityOrdinaryDue))
+        Me.lblCalculating = New System.Windows.Forms.Label()
+        Me.pnlPeriods = New System.Windows.Forms.Panel()
+        Me.rdoYears = New System.Windows.Forms.RadioButton()
+        Me.rdoMonths = New System.Windows.Forms.RadioButton()
+        Me.txtCalculatedValue = New System.Windows.Forms.TextBox()
+        Me.txtPeriods = New System.Windows.Forms.TextBox()
+        Me.txtRate = New System.Windows.Forms.TextBox()
+        Me.txtPayment = New System.Windows.Forms.TextBox()
+        Me.lblCalculatedValue = New System.Windows.Forms.Label()
+        Me.lblPeriods = New System.Windows.Forms.Label()
+        Me.lblRate = New System.Windows.Forms.Label()
+        Me.lblPayment = New System.Windows.Forms.Label()
+        Me.pnlValue = New System.Windows.Forms.Panel()
+        Me.rdoFutureValue = New System.Windows.Forms.RadioButton()
+        Me.rdoPresentValue = New System.Windows.Forms.RadioButton()
+        Me.lblPaymentDueAt = New System.Windows.Forms.Label()
+        Me.cmbDueAt = New System.Windows.Forms.ComboBox()
+        Me.lblPerMonth = New System.Windows.Forms.Label()
+        Me.lblPerYear = New System.Windows.Forms.Label()
+        Me.picCopy = New System.Windows.Forms.PictureBox()
+        Me.picCalculate = New System.Windows.Forms.PictureBox()
+        Me.tlpTooltip = New System.Windows.Forms.ToolTip(Me.components)
+        Me.picHelp = New System.Windows.Forms.PictureBox()
+        Me.pnlPeriods.SuspendLayout()
+        Me.pnlValue.SuspendLayout()
+        CType(Me.picCopy, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.picCalculate, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.picHelp, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'lblCalculating
+        '
+        Me.lblCalculating.AutoSize = True
+        Me.lblCalculating.Location = New System.Drawing.Point(12, 45)
+        Me.lblCalculating.Name = "lblCalculating"
+        Me.lblCalculating.Size = New System.Drawing.Size(59, 13)
+        Me.lblCalculating.TabIndex = 100
+        Me.lblCalculating.Text = "Calculating"
+        '
+        'pnlPeriods
+        '
+        Me.pnlPeriods.Controls.Add(Me.rdoYears)
+        Me.pnlPeriods.Controls.Add(Me.rdoMonths)
+        Me.pnlPeriods.Location = New System.Drawing.Point(214, 145)
+        Me.pnlPeriods.Name = "pnlPeriods"
+        Me.pnlPeriods.Size = New System.Drawing.Size(130, 24)
+        Me.pnlPeriods.TabIndex = 4
+        '
+        'rdoYears
+        '
+        Me.rdoYears.AutoSize = True
+        Me.rdoYears.Checked = True
+        Me.rdoYears.Location = New System.Drawing.Point(69, 3)
+        Me.rdoYears.Name = "rdoYears"
+        Me.rdoYears.Size = New System.Drawing.Size(52, 17)
+        Me.rdoYears.TabIndex = 1
+        Me.rdoYears.TabStop = True
+        Me.rdoYears.Text = "Years"
+        Me.rdoYears.UseVisualStyleBackColor = True
+        '
+        'rdoMonths
+        '
+        Me.rdoMonths.AutoSize = True
+        Me.rdoMonths.Location = New System.Drawing.Point(3, 3)
+        Me.rdoMonths.Name = "rdoMonths"
+        Me.rdoMonths.Size = New System.Drawing.Size(60, 17)
+        Me.rdoMonths.TabIndex = 0
+        Me.rdoMonths.Text = "Months"
+        Me.rdoMonths.UseVisualStyleBackColor = True
+        '
+        'txtCalculatedValue
+        '
+        Me.txtCalculatedValue.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.txtCalculatedValue.Location = New System.Drawing.Point(112, 203)
+        Me.txtCalculatedValue.Name = "txtCalculatedValue"
+        Me.txtCalculatedValue.ReadOnly = True
+        Me.txtCalculatedValue.RightToLeft = System.Windows.Forms.RightToLeft.Yes
+        Me.txtCalculatedValue.Size = New System.Drawing.Size(100, 13)
+        Me.txtCalculatedValue.TabIndex = 5
+        Me.txtCalculatedValue.TabStop = False
+        '
+        'txtPeriods
+        '
+        Me.txtPeriods.Location = New System.Drawing.Point(112, 147)
+        Me.txtPeriods.Name = "txtPeriods"
+        Me.txtPeriods.RightToLeft = System.Windows.Forms.RightToLeft.Yes
+        Me.txtPeriods.Size = New System.Drawing.Size(100, 20)
+        Me.txtPeriods.TabIndex = 3
+        '
+        'txtRate
+        '
+        Me.txtRate.Location = New System.Drawing.Point(112, 121)
+        Me.txtRate.Name = "txtRate"
+        Me.txtRate.RightToLeft = System.Windows.Forms.RightToLeft.Yes
+        Me.txtRate.Size = New System.Drawing.Size(100, 20)
+        Me.txtRate.TabIndex = 2
+        '
+        'txtPayment
+        '
+        Me.txtPayment.Location = New System.Drawing.Point(112, 95)
+        Me.txtPayment.Name = "txtPayment"
+        Me.txtPayment.RightToLeft = System.Windows.Forms.RightToLeft.Yes
+        Me.txtPayment.Size = New System.Drawing.Size(100, 20)
+        Me.txtPayment.TabIndex = 1
+        '
+        'lblCalculatedValue
+        '
+        Me.lblCalculatedValue.AutoSize = True
+        Me.lblCalculatedValue.Location = New System.Drawing.Point(12, 203)
+        Me.lblCalculatedValue.Name = "lblCalculatedValue"
+        Me.lblCalculatedValue.Size = New System.Drawing.Size(86, 13)
+        Me.lblCalculatedValue.TabIndex = 22
+        Me.lblCalculatedValue.Text = "Calculated value"
+        '
+        'lblPeriods
+        '
+        Me.lblPeriods.AutoSize = True
+        Me.lblPeriods.Location = New System.Drawing.Point(12, 150)
+        Me.lblPeriods.Name = "lblPeriods"
+        Me.lblPeriods.Size = New System.Drawing.Size(42, 13)
+        Me.lblPeriods.TabIndex = 19
+        Me.lblPeriods.Text = "Periods"
+        '
+        'lblRate
+        '
+        Me.lblRate.AutoSize = True
+        Me.lblRate.Location = New System.Drawing.Point(12, 124)
+        Me.lblRate.Name = "lblRate"
+        Me.lblRate.Size = New System.Drawing.Size(30, 13)
+        Me.lblRate.TabIndex = 17
+        Me.lblRate.Text = "Rate"
+        '
+        'lblPayment
+        '
+        Me.lblPayment.AutoSize = True
+        Me.lblPayment.Location = New System.Drawing.Point(12, 98)
+        Me.lblPayment.Name = "lblPayment"
+        Me.lblPayment.Size = New System.Drawing.Size(48, 13)
+        Me.lblPayment.TabIndex = 15
+        Me.lblPayment.Text = "Payment"
+        '
+        'pnlValue
+        '
+        Me.pnlValue.Controls.Add(Me.rdoFutureValue)
+        Me.pnlValue.Controls.Add(Me.rdoPresentValue)
+        Me.pnlValue.Location = New System.Drawing.Point(112, 40)
+        Me.pnlValue.Name = "pnlValue"
+        Me.pnlValue.Size = New System.Drawing.Size(232, 49)
+        Me.pnlValue.TabIndex = 0
+        '
+        'rdoFutureValue
+        '
+        Me.rdoFutureValue.AutoSize = True
+        Me.rdoFutureValue.Checked = True
+        Me.rdoFutureValue.Location = New System.Drawing.Point(3, 26)
+        Me.rdoFutureValue.Name = "rdoFutureValue"
+        Me.rdoFutureValue.Size = New System.Drawing.Size(84, 17)
+        Me.rdoFutureValue.TabIndex = 1
+        Me.rdoFutureValue.TabStop = True
+        Me.rdoFutureValue.Text = "Future value"
+        Me.rdoFutureValue.UseVisualStyleBackColor = True
+        '
+        'rdoPresentValue
+        '
+        Me.rdoPresentValue.AutoSize = True
+        Me.rdoPresentValue.Location = New System.Drawing.Point(3, 3)
+        Me.rdoPresentValue.Name = "rdoPresentValue"
+        Me.rdoPresentValue.Size = New System.Drawing.Size(90, 17)
+        Me.rdoPresentValue.TabIndex = 0
+        Me.rdoPresentValue.Text = "Present value"
+        Me.rdoPresentValue.UseVisualStyleBackColor = True
+        '
+        'lblPaymentDueAt
+        '
+        Me.lblPaymentDueAt.AutoSize = True
+        Me.lblPaymentDueAt.Location = New System.Drawing.Point(12, 177)
+        Me.lblPaymentDueAt.Name = "lblPaymentDueAt"
+        Me.lblPaymentDueAt.Size = New System.Drawing.Size(81, 13)
+        Me.lblPaymentDueAt.TabIndex = 30
+        Me.lblPaymentDueAt.Text = "Payment due at"
+        '
+        'cmbDueAt
+        '
+        Me.cmbDueAt.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbDueAt.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmbDueAt.FormattingEnabled = True
+        Me.cmbDueAt.Location = New System.Drawing.Point(112, 173)
+        Me.cmbDueAt.Name = "cmbDueAt"
+        Me.cmbDueAt.Size = New System.Drawing.Size(100, 21)
+        Me.cmbDueAt.TabIndex = 5
+        '
+        'lblPerMonth
+        '
+        Me.lblPerMonth.AutoSize = True
+        Me.lblPerMonth.Location = New System.Drawing.Point(214, 98)
+        Me.lblPerMonth.Name = "lblPerMonth"
+        Me.lblPerMonth.Size = New System.Drawing.Size(54, 13)
+        Me.lblPerMonth.TabIndex = 31
+        Me.lblPerMonth.Text = "per month"
+        '
+        'lblPerYear
+        '
+        Me.lblPerYear.AutoSize = True
+        Me.lblPerYear.Location = New System.Drawing.Point(214, 124)
+        Me.lblPerYear.Name = "lblPerYear"
+        Me.lblPerYear.Size = New System.Drawing.Size(56, 13)
+        Me.lblPerYear.TabIndex = 32
+        Me.lblPerYear.Text = "% per year"
+        '
+        'picCopy
+        '
+        Me.picCopy.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.picCopy.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.picCopy.Image = CType(resources.GetObject("picCopy.Image"), System.Drawing.Image)
+        Me.picCopy.Location = New System.Drawing.Point(318, 242)
+        Me.picCopy.Name = "picCopy"
+        Me.picCopy.Size = New System.Drawing.Size(16, 16)
+        Me.picCopy.TabIndex = 121
+        Me.picCopy.TabStop = False
+        Me.tlpTooltip.SetToolTip(Me.picCopy, "Copy")
+        '
+        'picCalculate
+        '
+        Me.picCalculate.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.picCalculate.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.picCalculate.Image = CType(resources.GetObject("picCalculate.Image"), System.Drawing.Image)
+        Me.picCalculate.Location = New System.Drawing.Point(296, 242)
+        Me.picCalculate.Name = "picCalculate"
+        Me.picCalculate.Size = New System.Drawing.Size(16, 16)
+        Me.picCalculate.TabIndex = 120
+        Me.picCalculate.TabStop = False
+        Me.tlpTooltip.SetToolTip(Me.picCalculate, "Calculate")
+        '
+        'picHelp
+        '
+        Me.picHelp.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.picHelp.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.picHelp.Image = CType(resources.GetObject("picHelp.Image"), System.Drawing.Image)
+        Me.picHelp.Location = New System.Drawing.Point(12, 12)
+        Me.picHelp.Name = "picHelp"
+        Me.picHelp.Size = New System.Drawing.Size(16, 16)
+        Me.picHelp.TabIndex = 122
+        Me.picHelp.TabStop = False
+        '
+        'F_AnnuityOrdinaryDue
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.White
+        Me.ClientSize = New System.Drawing.Size(346, 270)
+        Me.Controls.Add(Me.picHelp)
+        Me.Controls.Add(Me.picCopy)
+        Me.Controls.Add(Me.picCalculate)
+        Me.Controls.Add(Me.lblPerYear)
+        Me.Controls.Add(Me.lblPerMonth)
+        Me.Controls.Add(Me.cmbDueAt)
+        Me.Controls.Add(Me.lblPaymentDueAt)
+        Me.Controls.Add(Me.lblCalculating)
+        Me.Controls.Add(Me.pnlPeriods)
+        Me.Controls.Add(Me.txtCalculatedValue)
+        Me.Controls.Add(Me.txtPeriods)
+        Me.Controls.Add(Me.txtRate)
+        Me.Controls.Add(Me.txtPayment)
+        Me.Controls.Add(Me.lblCalculatedValue)
+        Me.Controls.Add(Me.lblPeriods)
+        Me.Controls.Add(Me.lblRate)
+        Me.Controls.Add(Me.lblPayment)
+        Me.Controls.Add(Me.pnlValue)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.KeyPreview = True
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "F_AnnuityOrdinaryDue"
+        Me.ShowIcon = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Annuity - Ordinary/Due"
+        Me.pnlPeriods.ResumeLayout(False)
+        Me.pnlPeriods.PerformLayout()
+        Me.pnlValue.ResumeLayout(False)
+        Me.pnlValue.PerformLayout()
+        CType(Me.picCopy, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.picCalculate, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.picHelp, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents lblCalculating As System.Windows.Forms.Label
+    Friend WithEvents pnlPeriods As System.Windows.Forms.Panel
+    Friend WithEvents rdoYears As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoMonths As System.Windows.Forms.RadioButton
+    Friend WithEvents txtCalculatedValue As System.Windows.Forms.TextBox
+    Friend WithEvents txtPeriods As System.Windows.Forms.TextBox
+    Friend WithEvents txtRate As System.Windows.Forms.TextBox
+    Friend WithEvents txtPayment As System.Windows.Forms.TextBox
+    Friend WithEvents lblCalculatedValue As System.Windows.Forms.Label
+    Friend WithEvents lblPeriods As System.Windows.Forms.Label
+    Friend WithEvents lblRate As System.Windows.Forms.Label
+    Friend WithEvents lblPayment As System.Windows.Forms.Label
+    Friend WithEvents pnlValue As System.Windows.Forms.Panel
+    Friend WithEvents rdoFutureValue As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoPresentValue As System.Windows.Forms.RadioButton
+    Friend WithEvents lblPaymentDueAt As System.Windows.Forms.Label
+    Friend WithEvents cmbDueAt As System.Windows.Forms.ComboBox
+    Friend WithEvents lblPerMonth As System.Windows.Forms.Label
+    Friend WithEvents lblPerYear As System.Windows.Forms.Label
+    Friend WithEvents picCopy As System.Windows.Forms.PictureBox
+    Friend WithEvents picCalculate As System.Windows.Forms.PictureBox
+    Friend WithEvents tlpTooltip As System.Windows.Forms.ToolTip
+    Friend WithEvents picHelp As System.Windows.Forms.PictureBox
+End Class

@@ -1,0 +1,51 @@
+Partial Class F_MDIMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cmnuLA_SF_Edit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmnuLA_SF_Sep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmnuLA_Savings_Edit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmnuLA_Savings_Sep2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmnuLAGrp_CreditCards_CreditCardPayments As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnDTI_Print As System.Windows.Forms.Button
+    Friend WithEvents picEditCategory As System.Windows.Forms.PictureBox
+    Friend WithEvents chdrLedgerBal As System.Windows.Forms.ColumnHeader
+    Friend WithEvents chdrCreditCards_Bal As System.Windows.Forms.ColumnHeader
+    Friend WithEvents chdrSF_Bal As System.Windows.Forms.ColumnHeader
+    Friend WithEvents chdrSaving_Bal As System.Windows.Forms.ColumnHeader
+    Friend WithEvents btnContacts As System.Windows.Forms.Button
+    Friend WithEvents btnCalculators As System.Windows.Forms.Button
+    Friend WithEvents btnCalendar As System.Windows.Forms.Button
+    Friend WithEvents pnlSupport As System.Windows.Forms.Panel
+    Friend WithEvents btnSupport_OnlineHelp As System.Windows.Forms.Button
+    Friend WithEvents lblSupport_Title As System.Windows.Forms.Label
+    Friend WithEvents btnSupport_TechSupport As System.Windows.Forms.Button
+    Friend WithEvents btnSupport_Tutorials As System.Windows.Forms.Button
+    Friend WithEvents btnSupport As System.Windows.Forms.Button
+    Friend WithEvents lblSupport_BackToBudget As System.Windows.Forms.Label
+    Friend WithEvents picSupport_RightArrow As System.Windows.Forms.PictureBox
+    Friend WithEvents btnCalculators_Saving As System.Windows.Forms.Button
+    Friend WithEvents btnCalculators_Income As System.Windows.Forms.Button
+    Friend WithEvents btnCalculators_Links As System.Windows.Forms.Button
+    Friend WithEvents btnCalculators_Debt As System.Windows.Forms.Button
+    Friend WithEvents grpCalculators_Saving As System.Windows.Forms.GroupBox
+    Friend WithEvents grpCalculators_Income As System.Windows.Forms.GroupBox
+    Friend WithEvents btnCalculators_NetHourlyRate As System.Windows.Forms.Button
+    Friend WithEvents grpCalculators_Debt As System.Windows.Forms.GroupBox
+    Friend WithEvents lblCalculators_CreditCards As System.Windows.Forms.Label
+    Friend WithEvents lblCalculators_PayoffPlans As System.Windows.Forms.Label
+    Friend WithEvents lblCalculators_Loans As System.Windows.Forms.Label
+    Friend WithEvents btnCalculators_DebtSnowball As System.Windows.Forms.Button
+    Friend WithEvents btnCalculators_OneDebt As System.Windows.Forms.Button
+    Friend WithEvents btnCalculators_RemainingBalance As System.Windows.Forms.Button
+    Friend WithEvents btnCalculators_NumberOfPayments As System.Windows.Forms.Button
+    Friend WithEvents btnCalculators_LoanInterestRate As System.Windows.Forms.Button
+    Friend WithEvents btnCalculators_BalloonLoanPayment As System.Windows.Forms.Button
+    Friend WithEvents btnCalculators_LoanPayment As System.Windows.Forms.Button
+    Friend WithEvents btnCalculators_AmortizeLoan As System.Windows.Forms.Button
+    Friend WithEvents btnCalculators_DoublingTime As System.Windows.Forms.Button
+    Friend WithEvents btnCalculators_SimpleInterest As System.Windows.Forms.Button
+    Friend WithEvents btnCalculators_CompoundInterest As System.Windows.Forms.Button
+    Friend WithEvents btnCalculators_SolveForN As System.Windows.Forms.Button
+    Friend WithEvents btnCalculators_PaymentAnnuity As System.Windows.Forms.Button
+End Class

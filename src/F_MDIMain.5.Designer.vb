@@ -1,0 +1,53 @@
+Partial Class F_MDIMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnuProjection_Spreadsheet_Subtotal_Saving As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuProjection_Spreadsheet_Expand As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuProjection_Spreadsheet_Expand_All As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuProjection_Spreadsheet_Expand_Sep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuProjection_Spreadsheet_Expand_Income As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuProjection_Spreadsheet_Expand_Bills As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuProjection_Spreadsheet_Expand_CreditCards As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuProjection_Spreadsheet_Expand_SpecialFocus As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuProjection_Spreadsheet_Expand_Saving As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuProjection_Spreadsheet_ShowRowTotals As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuProjection_Spreadsheet_Sep2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuProjection_Spreadsheet_Print As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuProjection_Spreadsheet_Export As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pnlIncome As System.Windows.Forms.Panel
+    Friend WithEvents lblIncome_Title As System.Windows.Forms.Label
+    Friend WithEvents pnlBills As System.Windows.Forms.Panel
+    Friend WithEvents lblBills_Title As System.Windows.Forms.Label
+    Friend WithEvents pnlSinkingFund As System.Windows.Forms.Panel
+    Friend WithEvents lblSpecialFocus_Title As System.Windows.Forms.Label
+    Friend WithEvents pnlSaving As System.Windows.Forms.Panel
+    Friend WithEvents lblSaving_Title As System.Windows.Forms.Label
+    Friend WithEvents pnlCalculators As System.Windows.Forms.Panel
+    Friend WithEvents lblCalculators_Title As System.Windows.Forms.Label
+    Friend WithEvents picCalculators_RightArrow As System.Windows.Forms.PictureBox
+    Friend WithEvents pnlContacts As System.Windows.Forms.Panel
+    Friend WithEvents lblContacts_Title As System.Windows.Forms.Label
+    Friend WithEvents picContacts_RightArrow As System.Windows.Forms.PictureBox
+    Friend WithEvents lblHubAccount_SpendingMoney As System.Windows.Forms.Label
+    Friend WithEvents btnBills_Add As System.Windows.Forms.Button
+    Friend WithEvents btnSF_Add As System.Windows.Forms.Button
+    Friend WithEvents btnSavings_Add As System.Windows.Forms.Button
+    Friend WithEvents btnContacts_Edit As System.Windows.Forms.Button
+    Friend WithEvents btnContacts_Import As System.Windows.Forms.Button
+    Friend WithEvents lvwContacts_Contacts As A_Real_Budget.C_FlashFreeListview
+    Friend WithEvents chdrContacts As System.Windows.Forms.ColumnHeader
+    Friend WithEvents chdrContacts_Fav As System.Windows.Forms.ColumnHeader
+    Friend WithEvents lblContacts_CreditCards As System.Windows.Forms.Label
+    Friend WithEvents lblContacts_BillInfo As System.Windows.Forms.Label
+    Friend WithEvents lvwContacts_Bills As A_Real_Budget.C_FlashFreeListview
+    Friend WithEvents chdrContacts_BillName As System.Windows.Forms.ColumnHeader
+    Friend WithEvents chdrContacts_BillIncluded As System.Windows.Forms.ColumnHeader
+    Friend WithEvents chdrContacts_BillType As System.Windows.Forms.ColumnHeader
+    Friend WithEvents cmnuLA_Income As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents cmnuLA_Income_Sep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmnuLA_Income_FutureAmountChanges As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmnuLA_Income_WeeklyScheduleChanges As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmnuLA_Income_Sep2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmnuLA_Income_EnterADeposit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmnuLA_Bills As System.Windows.Forms.ContextMenuStrip
+End Class

@@ -1,0 +1,53 @@
+Partial Class F_MDIMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cmnuLA_CCs_ListStmtDates As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmnuLA_CCs_BillsPaid As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmnuLA_CCs_Sep2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmnuLA_SF As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents cmnuLA_SF_SetAsideHistory As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmnuLA_Savings_SetAsideHistory As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lvwBalSht_History As A_Real_Budget.C_FlashFreeListview
+    Friend WithEvents chdrHistory_Date As System.Windows.Forms.ColumnHeader
+    Friend WithEvents chdrHistory_Assests As System.Windows.Forms.ColumnHeader
+    Friend WithEvents lblBalSht_History As System.Windows.Forms.Label
+    Friend WithEvents chdrLiabilities As System.Windows.Forms.ColumnHeader
+    Friend WithEvents chdrHistory_NetWorth As System.Windows.Forms.ColumnHeader
+    Friend WithEvents chdrHistory_Hidden As System.Windows.Forms.ColumnHeader
+    Friend WithEvents btnBalSht_ChartNetWorth As System.Windows.Forms.Button
+    Friend WithEvents pnlDTIRatio As System.Windows.Forms.Panel
+    Friend WithEvents btnDTI_AddIncome As System.Windows.Forms.Button
+    Friend WithEvents lblDTI_Value As System.Windows.Forms.Label
+    Friend WithEvents btnDTI_AddBill As System.Windows.Forms.Button
+    Friend WithEvents lblDTI_DebtToIncomeRatio As System.Windows.Forms.Label
+    Friend WithEvents lvwDTI_GrossMonthlyIncome As A_Real_Budget.C_FlashFreeListview
+    Friend WithEvents ColumnHeader23 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader24 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents lblDTI_GrossMonthlyIncome As System.Windows.Forms.Label
+    Friend WithEvents lblDTI_MonthlyBils As System.Windows.Forms.Label
+    Friend WithEvents lblDTI_Title As System.Windows.Forms.Label
+    Friend WithEvents picDTI_RightArrow As System.Windows.Forms.PictureBox
+    Friend WithEvents lvwDTI_MonthlyBills As A_Real_Budget.C_FlashFreeListview
+    Friend WithEvents ColumnHeader18 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader19 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents cmnuDTIRatio As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents cmnuDTIRatio_Edit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmnuDTIRatio_Delete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblContacts_ListContacts As System.Windows.Forms.Label
+    Friend WithEvents cmbContacts_Contacts As System.Windows.Forms.ComboBox
+    Friend WithEvents lblContacts_ListCCInfo As System.Windows.Forms.Label
+    Friend WithEvents cmbContacts_CCInfo As System.Windows.Forms.ComboBox
+    Friend WithEvents lblContacts_ListBillInfo As System.Windows.Forms.Label
+    Friend WithEvents cmbContacts_BillInfo As System.Windows.Forms.ComboBox
+    Friend WithEvents lvwContacts_CreditCards_New As A_Real_Budget.C_FlashFreeListview
+    Friend WithEvents chdrContacts_CreditCardName As System.Windows.Forms.ColumnHeader
+    Friend WithEvents chdrContacts_CreditCardIncluded As System.Windows.Forms.ColumnHeader
+    Friend WithEvents btnHubAccount_MapTransactionFile As System.Windows.Forms.Button
+    Friend WithEvents cmnuLAGrp_CreditCards_Sep1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents cmnuLAGrp_CreditCards_Subtotal As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmnuLAGrp_SF As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents cmnuLAGrp_SF_Subtotal As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmnuLAGrp_Bills As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents cmnuLAGrp_Bills_Subtotal As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmnuLAGrp_Savings As System.Windows.Forms.ContextMenuStrip
+End Class

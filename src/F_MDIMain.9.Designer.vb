@@ -1,0 +1,51 @@
+Partial Class F_MDIMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lvwCreditCards_Cards As System.Windows.Forms.ListView
+    Friend WithEvents chdrCreditCards_Name As System.Windows.Forms.ColumnHeader
+    Friend WithEvents chdrCreditCards_Active As System.Windows.Forms.ColumnHeader
+    Friend WithEvents picCreditCards_Cancel As System.Windows.Forms.PictureBox
+    Friend WithEvents chdrCreditCards_Map As System.Windows.Forms.ColumnHeader
+    Friend WithEvents grpSinkingFunds_Included As System.Windows.Forms.GroupBox
+    Friend WithEvents lvwSF_Items As System.Windows.Forms.ListView
+    Friend WithEvents chdrSF_Name As System.Windows.Forms.ColumnHeader
+    Friend WithEvents chdrSF_Included As System.Windows.Forms.ColumnHeader
+    Friend WithEvents lblSinkingFunds_Toggle As System.Windows.Forms.Label
+    Friend WithEvents picSinkingFunds_Cancel As System.Windows.Forms.PictureBox
+    Friend WithEvents grpSavings_Included As System.Windows.Forms.GroupBox
+    Friend WithEvents lvwSavings_Savings As System.Windows.Forms.ListView
+    Friend WithEvents chdrSaving As System.Windows.Forms.ColumnHeader
+    Friend WithEvents chdrSaving_Included As System.Windows.Forms.ColumnHeader
+    Friend WithEvents lblSavings_Toggle As System.Windows.Forms.Label
+    Friend WithEvents picSavings_Cancel As System.Windows.Forms.PictureBox
+    Friend WithEvents txtAllowance_Included As System.Windows.Forms.TextBox
+    Friend WithEvents lblAllowance_Included As System.Windows.Forms.Label
+    Friend WithEvents txtAllowance_SetAsideOn As System.Windows.Forms.TextBox
+    Friend WithEvents txtAllowance_WeeksBetweenGets As System.Windows.Forms.TextBox
+    Friend WithEvents txtAllowance_GetWeekday As System.Windows.Forms.TextBox
+    Friend WithEvents lblAllowance_SetAsideOn As System.Windows.Forms.Label
+    Friend WithEvents lblAllowance_WeeksBetween As System.Windows.Forms.Label
+    Friend WithEvents lblAllowance_GetWeekday As System.Windows.Forms.Label
+    Friend WithEvents lblAllowance_Setup As System.Windows.Forms.Label
+    Friend WithEvents lblAllowance_Bal As System.Windows.Forms.Label
+    Friend WithEvents lblAllowance_Balance As System.Windows.Forms.Label
+    Friend WithEvents cmnuLA_CCs_LinkToSaving As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmnuLA_CCs_Edit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmnuLA_CCs_Reconcile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmnuLA_CCs_Amortize As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmnuLA_CCs_Sep3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents picCheckingAccount_Cancel As System.Windows.Forms.PictureBox
+    Friend WithEvents btnHubAccount_OtherDeposit As System.Windows.Forms.Button
+    Friend WithEvents btnAllowance_Edit As System.Windows.Forms.Button
+    Friend WithEvents btnAllowance_Get As System.Windows.Forms.Button
+    Friend WithEvents lblMenuBar_BuyActivationCode As System.Windows.Forms.Label
+    Friend WithEvents lblMenuBar_EnterActivationCode As System.Windows.Forms.Label
+    Friend WithEvents lblMenuBar_CheckForUpdate As System.Windows.Forms.Label
+    Friend WithEvents lnkCreditCards_Payments As System.Windows.Forms.LinkLabel
+    Friend WithEvents cmnuLA_CCs_Edit_Activity As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmnuLA_CCs_Edit_CreditCard As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuProjection_BudgetSpace_Backup As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuProjection_BudgetSpace_Restore As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuProjection_BudgetSpace_Sep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmnuLA_Allowance_Preview As System.Windows.Forms.ToolStripMenuItem
+End Class
