@@ -80,8 +80,8 @@ Public Class C_Apply_Income_Adjustments
                      ' date.
                      liIndexOfDate = loTempProjectionIncomes.IndexOfDate(loProjectedIncCalDates(liSub))
                      Select Case Income.TypeOfIncome
-                        Case M_Enums.IncomeType.Fixed
-                           ' Fixed pay takes the change amount directly. Changes are applied in
+                        Case M_Enums.IncomeType.Paycheck
+                           ' A paycheck takes the change amount directly. Changes are applied in
                            ' list order, so a later change overwrites an earlier one on shared
                            ' dates.
                            Me.moProjectionIncomes.Item(liProjectionIncomeKey).ReceiptAmount = loAmountChange.Amount

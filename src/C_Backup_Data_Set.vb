@@ -67,7 +67,7 @@ Public Class C_Backup_Data_Set
             ' i.e. Don't zip temporary Desktop.ini files created by Windows 
             If ((File.GetAttributes(fileToCompress.FullName) And FileAttributes.Hidden) <> FileAttributes.Hidden) Then
                 ' Create the compressed file. 
-                zippedFileName = fileToCompress.FullName.Substring(fileToCompress.FullName.LastIndexOf("\") + 1)
+                zippedFileName = fileToCompress.Name
                 ' The output name is the file name plus ".gz", e.g. IncComp_bills.xml becomes
                 ' IncComp_bills.xml.gz. File.Create overwrites an existing copy.
                 Using compressedFileStream As FileStream = File.Create(mtBackupFolder & "\" & _

@@ -35,6 +35,30 @@ Public Class C_ConvertListviewToListbox
         End Get
     End Property
 
+    ''' <summary>
+    ''' The names the callers use for Listbox.
+    ''' </summary>
+    Default Public ReadOnly Property Item(ByVal SkipHeaders As Boolean) As ListBox
+        Get
+            Return Listbox(SkipHeaders)
+        End Get
+    End Property
+    Public Function Convert(ByVal SkipHeaders As Boolean) As ListBox
+        Return Listbox(SkipHeaders)
+    End Function
+    Public Function GetListBox(ByVal SkipHeaders As Boolean) As ListBox
+        Return Listbox(SkipHeaders)
+    End Function
+    Public Function GetPages(ByVal SkipHeaders As Boolean) As ListBox
+        Return Listbox(SkipHeaders)
+    End Function
+    Public Function LoadBox(ByVal SkipHeaders As Boolean) As ListBox
+        Return Listbox(SkipHeaders)
+    End Function
+    Public Function Value(ByVal SkipHeaders As Boolean) As ListBox
+        Return Listbox(SkipHeaders)
+    End Function
+
 #Region "Convert Listview"
     Private Sub ConvertListview(ByVal SkipHeaders As Boolean)
 

@@ -94,7 +94,7 @@ Public Class C_Date
                         AddDays(-1)
                         ' loop will check this date to see if it should be a workdar or not
                     Case Else
-                        Continue While
+                        Exit While
                 End Select
 
                 ' loop will check this date to see if it should be a workdar or not

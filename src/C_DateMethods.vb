@@ -156,6 +156,45 @@ Public Class C_DateMethods
     End Property
 
     '------------------------------------------------------------------------------
+    ' The names the callers use for ConvertToSortDate (yyyyMMdd sort date)
+    '------------------------------------------------------------------------------
+    Public ReadOnly Property Item(ByVal InDate As Date) As String
+        Get
+            Return ConvertToSortDate(InDate)
+        End Get
+    End Property
+    Public Function ConvertDate(ByVal InDate As Date) As String
+        Return ConvertToSortDate(InDate)
+    End Function
+    Public Function DateFromDate(ByVal InDate As Date) As String
+        Return ConvertToSortDate(InDate)
+    End Function
+    Public Function DateString(ByVal InDate As Date) As String
+        Return ConvertToSortDate(InDate)
+    End Function
+    Public Function DateVal(ByVal InDate As Date) As String
+        Return ConvertToSortDate(InDate)
+    End Function
+    Public Function GetLocalSortDateString(ByVal InDate As Date) As String
+        Return ConvertToSortDate(InDate)
+    End Function
+    Public Function Sort(ByVal InDate As Date) As String
+        Return ConvertToSortDate(InDate)
+    End Function
+    Public Function SortDate(ByVal InDate As Date) As String
+        Return ConvertToSortDate(InDate)
+    End Function
+
+    '------------------------------------------------------------------------------
+    ' Method:  MonthYear (Public Function)
+    '
+    ' Results:      Returns month and year as C_Date.MonthYear gives them (m/yyyy)
+    '------------------------------------------------------------------------------
+    Public Function MonthYear(ByVal InDate As Date) As String
+        Return (New C_Date(InDate)).MonthYear
+    End Function
+
+    '------------------------------------------------------------------------------
     ' Method:  DatesAreEqual (Public Function)
     '
     ' Arguments:    DateOne -   First date for comparison

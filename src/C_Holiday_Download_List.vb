@@ -12,6 +12,8 @@ Public Class C_Holiday_Download_List
     Net.ServicePointManager.SecurityProtocol = Net.SecurityProtocolType.Tls12
 
     Dim sHoliday_file_list_url As String = "https://www.vendor.example/holiday_files/Holiday_file_list.txt"
+    ' The ARB_HOLIDAY_FILES_URL setting (the folder address, ending in "/") replaces the default server.
+    If Environment.GetEnvironmentVariable("ARB_HOLIDAY_FILES_URL") IsNot Nothing Then sHoliday_file_list_url = Environment.GetEnvironmentVariable("ARB_HOLIDAY_FILES_URL") & "Holiday_file_list.txt"
     Dim objStreamReader As IO.StreamReader
     Dim objWebResponse As WebResponse
 

@@ -130,7 +130,7 @@ Public Class C_Savings
 
     End Sub
 
-    Public ReadOnly Property AnySavingsTiedToIncome(ByVal IncomeKey As String) As Boolean
+    Default Public ReadOnly Property AnySavingsTiedToIncome(ByVal IncomeKey As String) As Boolean
         Get
 
             AnySavingsTiedToIncome = False

@@ -249,7 +249,7 @@ Public Class F_Chart_Income_vs
         Dim Index As Integer
         ' Indexes 0, UBound - 1 and UBound are skipped; with UBound 13 this adds dates 1 to 11.
         For Index = 1 To Dates.UBound - 2
-            Common.AddStringToArray(xValues, Dates(Index).ToShortDateString)
+            Common.AddStringToArray(xValues, Dates.Item(Index).ToShortDateString)
         Next
     End Sub
 

@@ -857,7 +857,7 @@ Public Class F_Credit_Card_Activity
         lo_Card = TheCreditCard()
 
         With lo_Card
-            ListActivity(.Statement(StatementKey))
+            ListActivity(.StatementActivity(StatementKey))
         End With
 
     End Sub

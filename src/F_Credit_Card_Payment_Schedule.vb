@@ -253,7 +253,7 @@ Public Class F_Credit_Card_Payment_Schedule
             Dim lcStmt As C_Credit_Cards_Statement = lcItem.LastStatement
             maPaymentDueDate.BaseDate = lcStmt.PaymentDueDate
             '   Get payments made since the latest statement
-            Dim lcPaymentsMade As C_Unscheduled_Payments = lcItem.PaymentsMade(lcStmt.ClosingDate)
+            Dim lcPaymentsMade As Decimal = lcItem.PaymentsMade(lcStmt.ClosingDate)
         Else
             '   No token statement; compute the due date
             Dim lnPaymentDueDay As Integer = lcItem.PaymentDueDay

@@ -222,10 +222,9 @@ Public Class F_DebtPayoffPlan
         ' Loop through months
         For liIndex = 1 To liMonths
             Try
-                ' IPmt returns a negative figure for a positive balance, hence the minus. It gives
-                ' the interest for period liIndex of a level-payment loan of the full starting
-                ' balance over liMonths periods, not interest on the running ldBeginBalance.
-                ldInterestPayment = -Financial.IPmt(ldRate / lsngRate, liIndex, liMonths, ldBalance, 0, liDueDate)
+                ' The month's interest on the running balance, so it also holds when the payment
+                ' is not the level payment for liMonths.
+                ldInterestPayment = ldBeginBalance * Convert.ToDouble(ldRate) / lsngRate
             Catch excep As Exception
                 'Interest calculation failed with given values
                 DisplayError("Interest calculation failed with given values", "Error", False)

@@ -444,8 +444,7 @@ Public Class F_DebtSnowball
                 CalculateNumberOfPayments(NextCard.Balance, NextCardAmount, NextCard.InterestRate, liNbrPayments, lcRemaining)
 
                 ' Check for minor difference that can be added to the final payment
-                If lcRemaining < 0D Then
-                    liNbrPayments -= 1
+                If lcRemaining <= 0D Then
                     lcCurAmount += lcRemaining
                     lcRemaining = 0D
                 Else
@@ -583,10 +582,9 @@ Public Class F_DebtSnowball
             CalculateNumberOfPayments(lcCalcBalance, NextCardAmount, NextCard.InterestRate, liNbrPayments, lcRemaining)
 
             ' Check for minor difference that can be added to the final payment
-            If lcRemaining < 0D Then
+            If lcRemaining <= 0D Then
                 ' This is the same final-payment rule as for the first debt, applied to the
                 ' balance left after the minimum and mop-up payments above.
-                liNbrPayments -= 1
                 lcCurAmount += lcRemaining
                 lcRemaining = 0D
             Else

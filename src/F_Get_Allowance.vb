@@ -299,7 +299,7 @@ Public Class F_Get_Allowance
         ' The destination ledger is found by the key stored in the row's Tag.
         iToIndex = moLedgers.IndexOf(CStr(lviTo.Tag))
         oTo = moLedgers.Item(iToIndex)
-        Dim ProfileName As String = (New C_Ledger_Parent_Name(lviTo, oTo.ParentKey)).Name(oTo.TypeOfLedger)
+        Dim ProfileName As String = (New C_Ledger_Parent_Name(lviTo, oTo.ParentKey)).Title(oTo.TypeOfLedger)
         Dim oLT As New C_Ledgers_Transaction
         oLT.Amount = M_Common.DecimalFromText(lviTo.SubItems(1).Text)
         oLT.Description = "Move from " & M_Common.gtSpendingMoneyName
@@ -357,7 +357,7 @@ Public Class F_Get_Allowance
         ' balance, not the value passed in through Balance.
         moLedgers = New C_Ledgers(M_Common.gtApp_Ledgers_Path)
         moSpendingMoneyLedgerIndex = moLedgers.IndexOfParent(M_Common.strSPENDING_MONEY_KEY)
-        moSpendingMoneyLedger = moLedgers.ItemByParentKey(CStr(moSpendingMoneyLedgerIndex))
+        moSpendingMoneyLedger = moLedgers.Item(moSpendingMoneyLedgerIndex)
 
         ' This compares the whole total, including ledger moves, against the ledger balance.
         ' Failing here leaves every file untouched.

@@ -53,7 +53,7 @@ Public Class F_List
                     'Do not show current.
                     If tDataSet.Key <> GlobalINIValues.CurrentDataSetKey Then
                         If System.IO.Directory.Exists(tDataSet.Path) Then
-                            If System.IO.File.Exists(tPath.BuildOnePath("IncComp_holidays.xml", tDataSet.Path)) Then
+                            If System.IO.File.Exists(tPath.BuildOnePath(If(meImportType = ImportType.OutgoCategories, "IncComp_outgo_categories.xml", If(meImportType = ImportType.Contacts, "IncComp_contacts.xml", "IncComp_holidays.xml")), tDataSet.Path)) Then
                                 MyListviewItem = New ListViewItem
                                 With MyListviewItem
                                     .SubItems(0).Text = tDataSet.Name

@@ -615,7 +615,7 @@ Partial Public Class F_MDIMain
 
   End Sub
 
-  Private Sub lvwCalculators_Links_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+  Private Sub lvwCalculators_Links_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lvwCalculators_Links.MouseDown
     If e.Button = MouseButtons.Right Then
       If lvwCalculators_Links.SelectedItems.Count > 0 Then
         Dim tKey As String = lvwCalculators_Links.SelectedItems(0).Tag.ToString
@@ -630,7 +630,7 @@ Partial Public Class F_MDIMain
 
   End Sub
 
-  Private Sub lvwCalculators_Links_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub lvwCalculators_Links_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lvwCalculators_Links.MouseEnter
     lvwCalculators_Links.Focus()
 
   End Sub

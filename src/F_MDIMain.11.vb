@@ -390,7 +390,7 @@ Private Sub ManagedNetIncomeVs(ByVal ChartType As IncomeChart)
 					End If
                     lvwi.SubItems(lSumSubItem).Text = MoneyFormat(lRowTotal, False, 2, False)
                     lvwi.SubItems(lPercentSubItem).Text = PercentValue(lRowTotal, lAvailableTotal, 1)
-				Case M_Enums.ProjectionGroup.TotalOutgo
+				Case M_Enums.ProjectionGroup.Outgo
 					Select Case lvwi.SubItems(0).Text
 						Case strOUTGO
 							For lCount = 1 To lColNumber

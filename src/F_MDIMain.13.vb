@@ -163,7 +163,7 @@ Partial Public Class F_MDIMain
         If ls.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim bu As New C_BuildPaths
             ' The selected row's Tag names the other budget space whose contacts file is read.
-            Dim path As String = bu.BuildOnePath("CaltaTro_contacts.xml", CStr(ls.lvwList.SelectedItems(0).Tag))
+            Dim path As String = bu.BuildOnePath("IncComp_contacts.xml", CStr(ls.lvwList.SelectedItems(0).Tag))
             If IO.File.Exists(path) Then
                 Dim m As String = "The contacts file in this budget space will be replaced" & ControlChars.NewLine
                 m &= "with the contacts file in the " & ls.lvwList.SelectedItems(0).SubItems(0).Text & " budget space"
@@ -387,7 +387,7 @@ Partial Public Class F_MDIMain
     End Sub
 
     Private Sub ListAllCreditCards(Optional ByVal Key As String = "")
-        Dim lv As New F_Credit_Card_List_All
+        Dim lv As New F_Credit_Card_Payments
         lv.BillStartDate = moProjectionDates.PaymentsStartDate.BaseDate
         lv.CallingForm = Me
         Dim oGrey As New C_GreyOutForm(Me)

@@ -127,9 +127,8 @@ Partial Public Class F_MDIMain
 
             If RepopulateProjection Then
                 Me.lvwProjection_Projection.BeginUpdate()
-                ' Repopulating always lands on the Allowance panel, whichever panel was
-                ' showing. BeginUpdate/EndUpdate hold back list view redraws while the
-                ' projection is rebuilt.
+                ' Repopulating shows the panel that was showing. BeginUpdate/EndUpdate hold
+                ' back list view redraws while the projection is rebuilt.
                 ShowCurrentPanel(M_Enums.ShownMainPanel.Allowance)
                 Me.lvwProjection_Projection.EndUpdate()
             End If
@@ -180,9 +179,9 @@ Partial Public Class F_MDIMain
         lForm.ListIndex = Me.cmbContacts_Contacts.SelectedIndex
         ' The main form is greyed out only while the modal dialog is open. ShowDialog blocks,
         ' so the clear runs after the dialog closes.
-        Call New C_GreyOutForm(Me)
+        Dim loGreyOutForm As New C_GreyOutForm(Me)
         lForm.ShowDialog(Me)
-        Call New C_ClearForm(Me)
+        Dim loClearForm As New C_ClearForm(Me)
     End Sub
 #End Region
 
@@ -196,9 +195,9 @@ Partial Public Class F_MDIMain
         Dim lForm As F_Bill_Info
         lForm = New F_Bill_Info
         lForm.BillKey = BillKey
-        Call New C_GreyOutForm(Me)
+        Dim loGreyOutForm As New C_GreyOutForm(Me)
         lForm.ShowDialog(Me)
-        Call New C_ClearForm(Me)
+        Dim loClearForm As New C_ClearForm(Me)
     End Sub
 #End Region
 
@@ -212,9 +211,9 @@ Partial Public Class F_MDIMain
         Dim lForm As F_Credit_Card_Company_Info
         lForm = New F_Credit_Card_Company_Info
         lForm.CreditCardKey = CreditCardKey
-        Call New C_GreyOutForm(Me)
+        Dim loGreyOutForm As New C_GreyOutForm(Me)
         lForm.ShowDialog(Me)
-        Call New C_ClearForm(Me)
+        Dim loClearForm As New C_ClearForm(Me)
     End Sub
 
 #End Region
@@ -245,10 +244,9 @@ Partial Public Class F_MDIMain
         ' effect except for Tools, which focuses the calculator links list.
         Dim lThisContol As New Control
         Dim lThisPanel As M_Enums.ShownMainPanel
-        ' None means stay on the remembered panel. This method reads moCurrentPanel but never
-        ' sets it. A call with no arguments does not take this branch, since the default
-        ' override is Allowance.
-        If OverridePanel = M_Enums.ShownMainPanel.None Then
+        ' Allowance, the default, means show the remembered panel. This method reads
+        ' moCurrentPanel but never sets it.
+        If OverridePanel = M_Enums.ShownMainPanel.Allowance Then
             lThisPanel = Me.moCurrentPanel
         Else
             lThisPanel = OverridePanel
@@ -360,9 +358,9 @@ Partial Public Class F_MDIMain
         Dim lForm As F_Ledgers
         lForm = New F_Ledgers
         lForm.RowKey = RowKey
-        Call New C_GreyOutForm(Me)
+        Dim loGreyOutForm As New C_GreyOutForm(Me)
         lForm.ShowDialog(Me)
-        Call New C_ClearForm(Me)
+        Dim loClearForm As New C_ClearForm(Me)
     End Sub
 
 #End Region
@@ -394,13 +392,11 @@ Partial Public Class F_MDIMain
     Private Sub ShowOptions()
         Dim lForm As F_Options
         lForm = New F_Options
-        Call New C_GreyOutForm(Me)
+        Dim loGreyOutForm As New C_GreyOutForm(Me)
         If lForm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-            ' With no arguments this shows the Allowance panel, not the panel that was showing
-            ' before the dialog.
             ShowCurrentPanel()
         End If
-        Call New C_ClearForm(Me)
+        Dim loClearForm As New C_ClearForm(Me)
     End Sub
 #End Region
 
@@ -414,9 +410,9 @@ Partial Public Class F_MDIMain
         Dim lForm As F_Credit_Card_Statements
         lForm = New F_Credit_Card_Statements
         lForm.CreditCardKey = CreditCardKey
-        Call New C_GreyOutForm(Me)
+        Dim loGreyOutForm As New C_GreyOutForm(Me)
         lForm.ShowDialog(Me)
-        Call New C_ClearForm(Me)
+        Dim loClearForm As New C_ClearForm(Me)
     End Sub
 
 #End Region
@@ -657,9 +653,9 @@ Partial Public Class F_MDIMain
     Private Sub WriteACheck()
         Dim lForm As F_Write_A_Check
         lForm = New F_Write_A_Check
-        Call New C_GreyOutForm(Me)
+        Dim loGreyOutForm As New C_GreyOutForm(Me)
         lForm.ShowDialog(Me)
-        Call New C_ClearForm(Me)
+        Dim loClearForm As New C_ClearForm(Me)
     End Sub
 #End Region
 

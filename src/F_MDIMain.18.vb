@@ -364,7 +364,7 @@ Partial Public Class F_MDIMain
                         lo_Bill.TypeOfPattern = M_Enums.PatternType.Monthly
                         lo_Monthly_Pattern = New C_Build_Monthly_Pattern(loSpecial_Focus.FundedOn)
                         lo_Bill.MonthlyPattern = lo_Monthly_Pattern.MonthlyPattern
-                        lo_Bill.LifeSpan = New C_Lifespan(M_Enums.LifespanEnding.ByDate, loSpecial_Focus.StartDate, Nothing, loSpecial_Focus.ReachByDate.AddDays(1))
+                        lo_Bill.LifeSpan = New C_Lifespan(M_Enums.LifespanEnding.StopDate, loSpecial_Focus.StartDate, Nothing, loSpecial_Focus.ReachByDate.AddDays(1))
                         ' ThatDay keeps set-asides on their calendar date even on weekends.
                         lo_Bill.OnWeekend = M_Enums.OnWeekendAction.ThatDay
                         lo_Bill.Active = True

@@ -60,7 +60,7 @@ Partial Public Class F_MDIMain
 
                         For Each lvwItem As ListViewItem In moTempListview.Items
                             ' Group names are the numeric value of the ProjectionGroup as text.
-                            If Convert.ToInt32(lvwItem.Group.Name) = ProjectionGroup.IncomeLines Then
+                            If Convert.ToInt32(lvwItem.Group.Name) = ProjectionGroup.ExpectedIncome Then
                                 If lvwItem.Tag.ToString = oSavingInList.IncomeKey Then
                                     Dim sEachBillDate As String = String.Empty
                                     Dim sSaveDate As String = oSavingInList.LifeSpan.StartDateSortString
@@ -536,7 +536,7 @@ Partial Public Class F_MDIMain
                 mtEntries(liColumn) = mtZeroValue
             End If
         Next liColumn
-        AddProjectionItem(strCUSHION, ProjectionGroup.OnHand,
+        AddProjectionItem(strCUSHION, ProjectionGroup.MoneyOnHand,
                           mtEntries, , strCUSHION_KEY, True, , True)
 
     End Sub
@@ -552,7 +552,7 @@ Partial Public Class F_MDIMain
                 mtEntries(liColumn) = mtZeroValue
             End If
         Next liColumn
-        AddProjectionItem(strLEDGERS, ProjectionGroup.OnHand, mtEntries, , strLEDGERS, , , True)
+        AddProjectionItem(strLEDGERS, ProjectionGroup.MoneyOnHand, mtEntries, , strLEDGERS, , , True)
     End Sub
 
     Private Sub AddPaymentCategory(ByVal CatDesc As String, Optional ByVal ProjGroup As ProjectionGroup = ProjectionGroup.BillPayments, Optional ByVal RowTag As String = "")

@@ -674,7 +674,7 @@ Partial Public Class F_MDIMain
 
 #End Region
 
-    Private Sub lvwFavContacts_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lvwFavContacts_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvwFavContacts.Resize
       Dim loListview As New C_Listview
       loListview.ResizeColumn(lvwFavContacts, 0)
     End Sub
@@ -834,7 +834,7 @@ Partial Public Class F_MDIMain
             ' open space with no holiday file.
             File.Delete(gtApp_Holiday_Events_Path)
             My.Computer.Network.DownloadFile( _
-                "https://www.budgetvendor.example/holiday_files/" & _
+                If(Environment.GetEnvironmentVariable("ARB_HOLIDAY_FILES_URL"), "https://www.budgetvendor.example/holiday_files/") & _
                   lsNationality, _
                   gtApp_Holiday_Events_Path)
             lbHolidaysImported = True

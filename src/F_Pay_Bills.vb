@@ -1060,9 +1060,9 @@ TheEnd:
             If lcBalance - lcCardAmount > 0 Then
                 lcBalance = lcCardAmount
             End If
-            ' The card ledger is found with IndexOf on the card key, while the fund ledger is
-            ' found with IndexOfParent on the payment key.
-            Dim liCardLedgerIndex As Integer = Me.moLedgers.IndexOf(Me.moPayment.CreditCardUsedForPayment)
+            ' The card ledger is found by the card key as its parent, as the fund ledger is by the
+            ' payment key.
+            Dim liCardLedgerIndex As Integer = Me.moLedgers.IndexOfParent(Me.moPayment.CreditCardUsedForPayment)
             Dim loCardLedger As C_Ledger = Me.moLedgers.Item(liCardLedgerIndex)
             Dim loFund As C_Ledgers_Transaction
             lsMemo = "To " & Me.moCreditCard.CardName

@@ -121,11 +121,10 @@ Public Class F_SimpleInterest
         liResult = 0
         Try
             If rdoPresentValue.Checked = True Then
-                ' Present value discounts with compounding, (1 + monthly rate) ^ months. Future
-                ' value adds simple interest. Example: 1000 at 12 over 2 years gives 0.01 per
+                ' Both ways use simple interest. Example: 1000 at 12 over 2 years gives 0.01 per
                 ' month for 24 months, so the future value is 1000 + 1000 * 0.01 * 24 = 1240 and
-                ' the present value is 1000 / 1.01^24, about 787.57.
-                liResult = liValue / ((1 + liRate) ^ liPeriods)
+                ' the present value of 1240 is 1240 / 1.24 = 1000.
+                liResult = liValue / (1 + liRate * liPeriods)
             Else
                 liResult = liValue + (liValue * liRate * liPeriods)
             End If

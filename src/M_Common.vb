@@ -186,7 +186,7 @@ Public Module M_Common
             ' becomes 2 and 2.5 also becomes 2.
             Case Is < 0
                 ' subtrack the delay (workdays of course)
-                PayPeriodEndDate.AddWorkdays(Convert.ToInt32(PaycheckDelay) * -1, HolidaySortDates)
+                PayPeriodEndDate.AddWorkdays(Convert.ToInt32(PaycheckDelay), HolidaySortDates)
             Case Is = 0
                 ' do not adjust
             Case Else

@@ -1,0 +1,259 @@
+Imports System.Drawing.Printing
+Imports System.Reflection
+Imports A_Real_Budget.M_Enums
+
+''' <summary>
+''' Net worth, debt-to-income, charts and the print window: one test a job through the program's
+''' forms, then the figures (net worth totals, the debt-to-income ratio, the chart series) and the
+''' paging of printouts. Each test works in a fresh temp budget space.
+''' </summary>
+Public Class ReportsTests
+    Implements IDisposable
+
+    Private ReadOnly mtRoot As String = Path.Combine(Path.GetTempPath(), "arb_reports_" & Guid.NewGuid.ToString("N"))
+
+    Public Sub New()
+        Directory.CreateDirectory(mtRoot)
+        gtApp_Common_Path = mtRoot & "\"
+        Call New C_BuildPaths().BuildPrimaryPaths()
+        GlobalINIValues.ReadDSKey()
+        Call New C_BuildPaths().BuildDataPaths()
+        LocalINIValues.ReadINI()
+        goCurrentDate = New C_Date(New Date(2027, 1, 1))
+        gtSpendingMoneyName = "Spending money"
+        gtGroupSeparator = Globalization.NumberFormatInfo.CurrentInfo.NumberGroupSeparator
+        gbUpdatedBalanceSheet = False
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
+            f.Dispose()
+        Next
+        Try
+            Directory.Delete(mtRoot, True)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+#Region "Helpers"
+    Private Shared Function Ctl(Of T As Control)(ByVal TheForm As Control, ByVal Name As String) As T
+        Return DirectCast(TheForm.Controls.Find(Name, True)(0), T)
+    End Function
+
+    Private Shared Function CallPrivate(ByVal Target As Object, ByVal Name As String, ParamArray Args() As Object) As Object
+        Return Target.GetType.GetMethod(Name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, Args)
+    End Function
+
+    ''' <summary>Adds a net worth row through F_Balance_Sheet_Row as a user does.</summary>
+    Private Sub EnterRow(ByVal Liability As Boolean, ByVal GroupIndex As Integer, ByVal Description As String, ByVal Amount As String, Optional ByVal Key As String = "")
+        Dim oForm As New F_Balance_Sheet_Row With {.Mode = If(Key = "", EventMode.NewEvent, EventMode.EditEvent), .Key = Key}
+        oForm.Show()
+        If Liability Then Ctl(Of RadioButton)(oForm, "rdoLiabilities").Checked = True
+        Ctl(Of ComboBox)(oForm, "cmbGroup").SelectedIndex = GroupIndex
+        Ctl(Of TextBox)(oForm, "txtDescription").Text = Description
+        Ctl(Of TextBox)(oForm, "txtAmount").Text = Amount
+        Ctl(Of Button)(oForm, "btnOK").PerformClick()
+    End Sub
+
+    Private Sub EnterDTI(ByVal Side As DTISide, ByVal Description As String, ByVal Amount As String)
+        Dim oForm As New F_DTI_Row With {.Side = Side}
+        oForm.Show()
+        Ctl(Of TextBox)(oForm, "txtDescription").Text = Description
+        Ctl(Of TextBox)(oForm, "txtAmount").Text = Amount
+        Ctl(Of Button)(oForm, "btnOK").PerformClick()
+    End Sub
+
+    ''' <summary>The points of a chart form's first series as (label, value, point label).</summary>
+    Private Shared Function Points(ByVal TheForm As Form, ByVal ChartName As String) As List(Of String)
+        Dim oChart As Object = TheForm.Controls.Find(ChartName, True)(0)
+        Dim oList As New List(Of String)
+        For Each oPoint As Object In oChart.Series(0).Points
+            oList.Add(oPoint.AxisLabel & "=" & oPoint.YValues(0).ToString & "/" & oPoint.Label)
+        Next
+        Return oList
+    End Function
+    ''' <summary>
+    ''' Answers the modal dialogs a step opens, in order: each answer waits for a visible modal form
+    ''' it matches and acts on it.
+    ''' </summary>
+    Private Class Answers
+        Private ReadOnly moSteps As New Queue(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
+        Private WithEvents moTimer As New Timer With {.Interval = 50}
+
+        Public Sub Form(Of T As Form)(ByVal Act As Action(Of T))
+            moSteps.Enqueue(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(Function(f) TypeOf f Is T, Sub(f) Act(DirectCast(f, T))))
+            moTimer.Start()
+        End Sub
+
+        Public Sub Other(ByVal Act As Action(Of Form))
+            moSteps.Enqueue(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(Function(f) Not f.GetType.Assembly Is GetType(F_MDIMain).Assembly, Act))
+            moTimer.Start()
+        End Sub
+
+        Private Sub moTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles moTimer.Tick
+            If moSteps.Count = 0 Then moTimer.Stop() : Exit Sub
+            Dim oStep = moSteps.Peek
+            For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
+                If f.Visible AndAlso f.Modal AndAlso oStep.Key(f) Then
+                    moSteps.Dequeue()
+                    oStep.Value(f)
+                    Exit For
+                End If
+            Next
+        End Sub
+
+        Public ReadOnly Property Left() As Integer
+            Get
+                Return moSteps.Count
+            End Get
+        End Property
+    End Class
+#End Region
+
+#Region "Jobs"
+    <Fact>
+    Public Sub AddAndEditNetWorthRows_SavesThemAndMarksTheSheetChanged()
+        EnterRow(False, 0, "Savings account", "2,500")
+        EnterRow(True, 1, "Car loan", "9000")
+        Dim oRows As New C_BalanceSheetRows(gtApp_Balance_Sheet_Path)
+        Dim tLoanKey As String = oRows.ItemsBySide(BalanceSheetSide.Liabilities).Single.Key
+
+        EnterRow(True, 1, "Car loan", "8500", tLoanKey)
+
+        oRows = New C_BalanceSheetRows(gtApp_Balance_Sheet_Path)
+        Assert.Equal(2500D, oRows.ItemsBySide(BalanceSheetSide.Assets).Single.Amount)
+        Dim oLoan As C_BalanceSheetRow = oRows.ItemsBySide(BalanceSheetSide.Liabilities).Single
+        Assert.Equal(8500D, oLoan.Amount)
+        Assert.Equal(1, CInt(oLoan.LiabilitiesGroup))
+        Assert.True(gbUpdatedBalanceSheet)
+    End Sub
+
+    <Fact>
+    Public Sub AddDebtToIncomeRows_ListsThemBySide()
+        EnterDTI(DTISide.Bill, "Mortgage", "1200")
+        EnterDTI(DTISide.Income, "Salary", "5000")
+
+        Dim oRows As New C_DTIRatios(gtApp_DTIRatio_Path)
+        Assert.Equal({"Mortgage"}, oRows.BillItems.Select(Function(x) x.Description).ToArray)
+        Assert.Equal({5000D}, oRows.IncomeItems.Select(Function(x) x.Amount).ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub PrintSource_PagesTheLinesUnderHeaderAndFooter()
+        Dim oList As New ListBox
+        For i As Integer = 1 To 150
+            oList.Items.Add("line " & i.ToString)
+        Next
+        Dim oSource As New C_Print_Source(oList) With {.HeaderText = "Home" & vbCrLf & "Net Worth", .FooterText = "Prepared with A Real Budget"}
+        Dim iPages As Integer = 0
+        Using oPage As New Bitmap(850, 1100), g As Graphics = Graphics.FromImage(oPage)
+            Dim e As PrintPageEventArgs
+            Do
+                e = New PrintPageEventArgs(g, New Rectangle(100, 100, 650, 900), New Rectangle(0, 0, 850, 1100), Nothing)
+                oSource.PrintPage(Me, e)
+                iPages += 1
+            Loop While e.HasMorePages AndAlso iPages < 10
+        End Using
+
+        Assert.InRange(iPages, 2, 3)
+        Assert.Equal(150, oSource.Lines.Count)
+    End Sub
+
+    <Fact>
+    Public Sub NetWorthSheet_TotalsEachSideAndAddsAHistoryEntry()
+        EnterRow(False, 0, "Savings account", "2500")
+        EnterRow(False, 1, "House", "200000")
+        EnterRow(True, 1, "Mortgage", "150000")
+        Dim oMain As New F_MDIMain
+        moF_MDIMain = oMain
+
+        CallPrivate(oMain, "PopulatePage_BalanceSheet")
+
+        Assert.Equal("202,500", Ctl(Of Label)(oMain, "lblBalSht_TotalAssets").Text)
+        Assert.Equal("150,000", Ctl(Of Label)(oMain, "lblBalSht_TotalLiabilities").Text)
+        Assert.Equal("52,500", Ctl(Of Label)(oMain, "lblBalSht_NetWorth").Text)
+        Dim oHistory As C_BalanceSheetUpdate = New C_BalanceSheetUpdates(gtApp_NetWorth_History_Path).Items.Single
+        Assert.Equal(52500D, oHistory.NetWorth)
+        Assert.False(gbUpdatedBalanceSheet)
+    End Sub
+
+    <Fact>
+    Public Sub PrintDebtToIncome_ShowsTheRatioAndPrintsOnThePrinter()
+        EnterDTI(DTISide.Bill, "Mortgage", "1500")
+        EnterDTI(DTISide.Income, "Salary", "5000")
+        Dim oMain As New F_MDIMain
+        moF_MDIMain = oMain
+        CallPrivate(oMain, "PopulatePage_DTIRatio")
+        Assert.Equal("30.0%", Ctl(Of Label)(oMain, "lblDTI_Value").Text)
+
+        Dim tPdfs As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim iBefore As Integer = If(Directory.Exists(tPdfs), Directory.GetFiles(tPdfs).Length, 0)
+        Dim oLines As List(Of String) = Nothing
+        Dim oAnswers As New Answers
+        oAnswers.Form(Of F_PrintSaveDialog)(Sub(f) Ctl(Of Button)(f, "btnOK").PerformClick())
+        oAnswers.Form(Of F_Print_Window)(Sub(f)
+                                             oLines = DirectCast(f.GetType.GetField("moSource", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), C_Print_Source).Lines.ToList
+                                             f.BeginInvoke(New MethodInvoker(Sub() Ctl(Of Button)(f, "btnPrint").PerformClick()))
+                                         End Sub)
+        oAnswers.Other(Sub(f) f.AcceptButton.PerformClick())
+        oAnswers.Form(Of F_Print_Window)(Sub(f) f.Close())
+        CallPrivate(oMain, "btnDTI_Print_Click", oMain, EventArgs.Empty)
+
+        Assert.Equal(0, oAnswers.Left)
+        Assert.Contains(oLines, Function(x) x.Contains("Mortgage") AndAlso x.Contains("1,500.00"))
+        Assert.Contains(oLines, Function(x) x.StartsWith(">>>") AndAlso x.Contains("30.0%"))
+        Dim dUntil As Date = Now.AddSeconds(10)
+        Do While (Not Directory.Exists(tPdfs) OrElse Directory.GetFiles(tPdfs).Length = iBefore) AndAlso Now < dUntil
+            Threading.Thread.Sleep(200)
+        Loop
+        Assert.Equal(iBefore + 1, Directory.GetFiles(tPdfs).Length)
+    End Sub
+#End Region
+
+#Region "Figures"
+    <Fact>
+    Public Sub OutgoChart_SlicesAboveZeroLabelledByAmountOrPercentOfAvailable()
+        Dim oAmounts As New F_Chart_Outgo With {.ChartType = ChartValues.Numbers}
+        oAmounts.SetSubtotals(4000D, 400D, 1000D, 0D, 200D, 400D, 0D)
+        Dim oPercents As New F_Chart_Outgo With {.ChartType = ChartValues.Percent}
+        oPercents.SetSubtotals(4000D, 400D, 1000D, 0D, 200D, 400D, 2000D)
+
+        Assert.Equal({"Spending money=400/400", "Bills=1000/1,000", "Sinking funds=200/200", "Savings=400/400"}, Points(oAmounts, "chtOutgo").ToArray)
+        Assert.Equal({"Spending money=400/10.0%", "Bills=1000/25.0%", "Sinking funds=200/5.0%", "Savings=400/10.0%", "Net cash flow=2000/50.0%"}, Points(oPercents, "chtOutgo").ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub NetWorthChart_HistoryWithoutZerosThenNow()
+        Dim oHistory As New C_BalanceSheetUpdates(gtApp_NetWorth_History_Path)
+        For Each oEntry In {New With {.Day = "20260701", .Worth = 1000D}, New With {.Day = "20260101", .Worth = 0D}, New With {.Day = "20261001", .Worth = -500D}}
+            oHistory.Add(New C_BalanceSheetUpdate With {.UpdateDateSortDate = oEntry.Day, .NetWorth = oEntry.Worth})
+        Next
+        oHistory.Save()
+
+        Dim oForm As New F_Chart_Net_Worth With {.NowValue = 1500D}
+        oForm.SetSubtotals()
+
+        Assert.Equal({New Date(2026, 7, 1).ToShortDateString & "=1000/1,000", New Date(2026, 10, 1).ToShortDateString & "=-500/-500", "Now=1500/1,500"}, Points(oForm, "chtNetWorth").ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub RowCharts_OneBarPerDateColumnWithoutTheRowTotals()
+        Dim oDates As New C_Projection_Dates(2, New Date(2027, 1, 1))
+        Dim oRow As New ListViewItem("Net cash flow")
+        For i As Integer = 1 To oDates.UBound - 2
+            oRow.SubItems.Add((i * 100).ToString)
+        Next
+        oRow.SubItems.Add("999,999")
+        oRow.SubItems.Add("50.0")
+
+        Dim oForm As New F_Chart_Bottom_Line
+        oForm.SetSubtotals(oRow, oDates)
+
+        Dim oBars As List(Of String) = Points(oForm, "chtBottomLine")
+        Assert.Equal(oDates.UBound - 2, oBars.Count)
+        Assert.Equal(oDates.Item(1).ToShortDateString & "=100/100", oBars(0))
+        Assert.DoesNotContain(oBars, Function(x) x.Contains("999"))
+    End Sub
+#End Region
+
+End Class

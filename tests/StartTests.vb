@@ -1,0 +1,121 @@
+Imports System.Reflection
+
+''' <summary>
+''' Finds controls by name and clicks them as a user would, and answers the modal dialogs the code
+''' opens (message boxes, the activation code box) while it waits in them.
+''' </summary>
+Friend Class StartUi
+    Implements IDisposable
+
+    Private WithEvents moTimer As New Windows.Forms.Timer With {.Interval = 100}
+    Public ReadOnly Messages As New List(Of String)
+    Public Answer As DialogResult = DialogResult.OK
+    Public InputText As String = String.Empty
+
+    Public Sub New()
+        moTimer.Start()
+    End Sub
+
+    Public Shared Function Ctl(ByVal Parent As Control, ByVal Name As String) As Control
+        Return Parent.Controls.Find(Name, True)(0)
+    End Function
+
+    Public Shared Sub Click(ByVal Target As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, New Object() {EventArgs.Empty})
+    End Sub
+
+    Private Sub moTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles moTimer.Tick
+        For Each loForm As Form In Application.OpenForms.Cast(Of Form).ToList
+            If loForm.GetType.Name = "MessageBoxForm" Then
+                Messages.Add(CStr(loForm.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(loForm)))
+                loForm.DialogResult = Answer
+            ElseIf TypeOf loForm Is F_TextInputBox AndAlso loForm.Visible Then
+                loForm.Controls.OfType(Of TextBox).First(Function(t) Not t.ReadOnly).Text = InputText
+                CType(loForm.AcceptButton, Button).PerformClick()
+            ElseIf TypeOf loForm Is F_SplashScreen Then
+                loForm.Close()
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        moTimer.Dispose()
+    End Sub
+End Class
+
+Public Class StartTests
+    Implements IDisposable
+
+    Private ReadOnly mtTemp As String = Path.Combine(Path.GetTempPath(), "arb_start_" & Guid.NewGuid.ToString("N"))
+
+    Public Sub New()
+        Directory.CreateDirectory(mtTemp)
+        ' The licence stand-in keeps this run's evaluation record here, not in the user's own.
+        Environment.SetEnvironmentVariable("AREALBUDGET_LICENCE_DATA", Path.Combine(mtTemp, "licence.txt"))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Environment.SetEnvironmentVariable("AREALBUDGET_LICENCE_DATA", Nothing)
+        Directory.Delete(mtTemp, True)
+    End Sub
+
+    <Fact>
+    Public Sub FirstStartReachesTheMainWindowWithItsProjection()
+        ' The program keeps its budget spaces in the machine's common application data folder.
+        ' One that is there already is moved aside for the test and put back after it.
+        Dim ltCommon As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "welsaTia")
+        Dim ltKept As String = ltCommon & ".kept_" & Guid.NewGuid.ToString("N")
+        If Directory.Exists(ltCommon) Then Directory.Move(ltCommon, ltKept)
+        Try
+            Using loUi As New StartUi
+                Dim loMain As New F_MDIMain
+                loMain.Show()
+                Application.DoEvents()
+
+                Assert.Same(loMain, M_Common.moF_MDIMain)
+                Assert.Equal(M_Enums.AppMode.Evaluation, M_Common.geAppMode)
+                Assert.True(File.Exists(M_Common.gtApp_Data_Set_Path))
+                Dim loProjection As ListView = CType(StartUi.Ctl(loMain, "lvwProjection_Projection"), ListView)
+                Assert.True(loProjection.Visible)
+                Assert.NotEmpty(loProjection.Items)
+                loMain.Close()
+            End Using
+        Finally
+            If Directory.Exists(ltKept) Then
+                If Directory.Exists(ltCommon) Then Directory.Delete(ltCommon, True)
+                Directory.Move(ltKept, ltCommon)
+            ElseIf Directory.Exists(ltCommon) Then
+                Directory.Delete(ltCommon, True)
+            End If
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AnActivationCodeIsRefusedAndTheEvaluationGoesOn()
+        M_Common.geAppMode = M_Enums.AppMode.Evaluation
+        Using loUi As New StartUi With {.InputText = "ARB-1234-5678-9012"}
+            Dim loActivation As New C_DNA_Initialization(True)
+
+            Assert.True(loActivation.AppCancelled)
+            Assert.Equal(M_Enums.AppMode.Evaluation, M_Common.geAppMode)
+            Dim ltExpires As String = Date.Today.AddDays(30).ToShortDateString
+            Assert.Equal({"The activation code was not accepted." & vbCrLf & vbCrLf &
+                          "The program stays in evaluation until " & ltExpires & "."}, loUi.Messages)
+            Assert.Equal(ltExpires, New C_DNA_Codes().ExpirationDate)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AStartAfterTheEvaluationEndsIsCancelled()
+        ' This machine's evaluation began 31 days ago, one day past its 30.
+        File.WriteAllText(Path.Combine(mtTemp, "licence.txt"),
+                          "A Real Budget|" & Environment.MachineName & "=" & Date.Today.AddDays(-31).ToString("yyyy-MM-dd") & vbLf)
+        Using loUi As New StartUi With {.Answer = DialogResult.No}
+            Dim loStart As New C_DNA_Initialization(False)
+
+            Assert.True(loStart.AppCancelled)
+            Assert.Single(loUi.Messages)
+            Assert.StartsWith("The evaluation period ended on " & Date.Today.AddDays(-1).ToShortDateString, loUi.Messages(0))
+        End Using
+    End Sub
+End Class
