@@ -23,6 +23,7 @@ Public Class C_BuildPaths
         MySB.AppendString("IncComp")
         MySB.AppendString("\")
         M_Common.gtApp_Common_Path = MySB.FullText
+        Directory.CreateDirectory(M_Common.gtApp_Common_Path)
     End Sub
 
     ''' <summary>

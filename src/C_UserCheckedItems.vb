@@ -56,11 +56,6 @@ Public Class C_UserCheckedItems
 
     End Sub
 
-    Public ReadOnly Property IndexOf(ByVal ObjectKey As String) As Integer
-        Get
-            Return moItems.FindIndex(Function(x) x.ObjectKey = ObjectKey)
-        End Get
-    End Property
     Public ReadOnly Property ItemByObjectKey(ByVal ObjectKey As String) As C_UserCheckedItem
         Get
             Return moItems.Find(Function(x) x.ObjectKey = ObjectKey)

@@ -813,13 +813,13 @@ TheEnd:
                 Case False
                     ' Rows remembered from a previous cancelled session get back their check
                     ' number, memo and card, and are checked again. mbLoadingForm is still True,
-                    ' so no dialogs open.
+                    ' so no dialogs open. loPayment is the payments list's own entry, so the
+                    ' restored values stay in the list.
                     If loUserCheckedItems.Exists(loPayment.ProjGroup, loPayment.ObjectKey) Then
                         loUserCheckedItem = loUserCheckedItems.ItemByObjectKey(loPayment.ObjectKey)
                         loPayment.CheckNumber = loUserCheckedItem.CheckNumber
                         loPayment.CheckMemo = loUserCheckedItem.CheckMemo
                         loPayment.CreditCardUsedForPayment = loUserCheckedItem.CreditCardKey
-                        Me.moPayments.Item(loUserCheckedItems.IndexOf(loPayment.ObjectKey)) = loPayment
                         loListViewItem.Checked = True
                     End If
             End Select

@@ -25,13 +25,19 @@ Public Class F_Print_Window
         moSource.PrintPage(sender, e)
     End Sub
 
+    ''' <summary>
+    ''' Prints through a document of its own: the preview leaves its document set to draw previews.
+    ''' </summary>
     Private Sub btnPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPrint.Click
+        Dim oDocument As New PrintDocument
+        oDocument.DocumentName = mtDocumentName
+        AddHandler oDocument.PrintPage, AddressOf moSource.PrintPage
         Dim oDialog As New PrintDialog
-        oDialog.Document = moDocument
+        oDialog.Document = oDocument
         oDialog.UseEXDialog = True
         If oDialog.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             moSource.ResetPages()
-            moDocument.Print()
+            oDocument.Print()
         End If
     End Sub
 

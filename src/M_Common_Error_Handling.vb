@@ -18,6 +18,8 @@ Public Class C_GreyOutForm
     End If
 
     Dim rect As Rectangle = TheForm.RectangleToScreen(TheForm.ClientRectangle)
+    ' Only the part on the screen can be copied from it.
+    rect.Intersect(Screen.FromControl(TheForm).Bounds)
     'Create new bitmap that contains screenshot
     Dim bitmap As Bitmap = New Bitmap(rect.Width, rect.Height)
 

@@ -128,7 +128,7 @@ Public Class CardsTests
             For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
                 If f.Visible AndAlso f.Modal AndAlso oStep.Key(f) Then
                     moSteps.Dequeue()
-                    oStep.Value(f)
+                    oStep.Value.Invoke(f)
                     Exit For
                 End If
             Next
@@ -305,7 +305,7 @@ Public Class CardsTests
         Dim oRefund As New C_Download_CC_Transaction(oList.Items(1), 0, 1, 2, -1, MapAmountCol.DebitAndCredit)
         Assert.Equal("Shop", oCharge.Description)
         Assert.Equal(LedgerTransType.Charge, oCharge.TranType)
-        Assert.Equal(12.5D, DecimalFromText(oCharge.Amount))
+        Assert.Equal(12.5D, Decimal.Parse(oCharge.Amount))
         Assert.Equal(LedgerTransType.Refund, oRefund.TranType)
     End Sub
 
@@ -391,7 +391,7 @@ Public Class CardsTests
         oForm.BillStartDate = Today
         oForm.CallingForm = MainWindow()
         oForm.Show()
-        Assert.Equal(1000D, DecimalFromText(Ctl(Of TextBox)(oForm, "txtUncovered").Text))
+        Assert.Equal(1000D, Decimal.Parse(Ctl(Of TextBox)(oForm, "txtUncovered").Text))
         CallPrivate(oForm, "F_Credit_Card_Amortize_Shown", oForm, EventArgs.Empty)
         Ctl(Of RadioButton)(oForm, "rdoNumberOfPayments").Checked = True
         Ctl(Of TextBox)(oForm, "txtRate").Text = "12"
@@ -572,7 +572,7 @@ Public Class CardsTests
         Ctl(Of Button)(oForm, "btnMoveMoney").PerformClick()
 
         Assert.Equal(DialogResult.OK, oForm.DialogResult)
-        Assert.Equal(-15D, DecimalFromText(Ctl(Of TextBox)(oForm, "txtAmount").Text))
+        Assert.Equal(-15D, Decimal.Parse(Ctl(Of TextBox)(oForm, "txtAmount").Text))
     End Sub
 
     <Fact>

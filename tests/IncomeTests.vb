@@ -23,6 +23,8 @@ Public Class IncomeTests
         M_Common.gtApp_Bills_Path = Path.Combine(mtFolder, "bills.xml")
         M_Common.gtApp_Ledgers_Path = Path.Combine(mtFolder, "ledgers.xml")
         M_Common.gtApp_INI_Path = Path.Combine(mtFolder, "local.ini")
+        M_Common.gtGroupSeparator = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberGroupSeparator
+        M_Common.gtDecimalPoint = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
         M_Common.LocalINIValues = New S_Local_INI
         M_Common.LocalINIValues.ColumnAdjustment = 0
     End Sub
@@ -273,6 +275,34 @@ Public Class IncomeTests
             Assert.Equal("Pay", Ctl(Of Label)(oForm, "lblName").Text)
             Assert.Equal(1000D.ToString("N2"), Ctl(Of ListView)(oForm, "lvwPreview").Items(0).SubItems(3).Text)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub AutoDepositOffersTheReceiptsDueSinceTheSpaceWasLastOpened()
+        Dim oMain As New F_MDIMain
+        M_Common.moF_MDIMain = oMain
+        M_Common.goCurrentDate = New C_Date
+        File.WriteAllText(Path.Combine(mtFolder, "IncComp_payments_" & New C_Date(Date.Today.AddDays(-1)).SortDateString & ".xml"), "")
+        M_Common.LocalINIValues.ShowAutoDeposit = True
+        M_Common.LocalINIValues.LastDateDataSetOpened = New C_Date(Date.Today.AddDays(-1)).SortDateString
+
+        ' A daily income: the projection moves the receipts up to today into the past-due list.
+        Dim oIncome As C_Income = NewIncome(New C_DailyPattern, M_Enums.PatternType.Daily, New C_Date(Date.Today.AddDays(-10)).SortDateString)
+        Dim oDates As New C_Projection_Dates(12)
+        Dim oReceipts As C_Projection_Incomes = New C_Get_Projection_Incomes(oIncome, oDates).ProjectionIncomes
+        Dim oRemove As New C_Remove_Old_Receipts(oIncome, oDates, oReceipts)
+        CallPrivate(oMain, "AutoDeposit")
+
+        Dim oOffered As List(Of Form) = Application.OpenForms.OfType(Of F_Deposit).Cast(Of Form).ToList
+        Try
+            Assert.Equal(1, oOffered.Count)
+            Assert.Equal(Date.Today, Ctl(Of DateTimePicker)(oOffered(0), "dtpEntryDate").Value.Date)
+            Assert.Equal(1000D, Decimal.Parse(Ctl(Of TextBox)(oOffered(0), "txtAmount").Text))
+            Assert.Equal(New C_Date().SortDateString, M_Common.LocalINIValues.LastDateDataSetOpened)
+        Finally
+            oOffered.ForEach(Sub(x) x.Close())
+            oMain.Dispose()
+        End Try
     End Sub
 
 #End Region

@@ -27,8 +27,8 @@ Public Class LedgersTests
         gtGroupSeparator = Globalization.NumberFormatInfo.CurrentInfo.NumberGroupSeparator
         ' The ledgers every budget space starts with.
         Dim oLedgers As New C_Ledgers(gtApp_Ledgers_Path)
-        oLedgers.Add(NewLedger(LedgerType.Cushion, strCUSHION_KEY))
-        oLedgers.Add(NewLedger(LedgerType.SpendingMoney, strSPENDING_MONEY_KEY))
+        oLedgers.Add(New C_Ledger With {.TypeOfLedger = LedgerType.Cushion, .ParentKey = strCUSHION_KEY})
+        oLedgers.Add(New C_Ledger With {.TypeOfLedger = LedgerType.SpendingMoney, .ParentKey = strSPENDING_MONEY_KEY})
         oLedgers.Save()
     End Sub
 
@@ -91,7 +91,7 @@ Public Class LedgersTests
     ''' <summary>The main window, not shown, with its ledger summary filled.</summary>
     Private Shared Function MainWindow() As F_MDIMain
         moF_MDIMain = New F_MDIMain
-        moF_MDIMain.UpdateLedgerSummary()
+        CallPrivate(moF_MDIMain, "UpdateLedgerSummary")
         Return moF_MDIMain
     End Function
 
@@ -151,7 +151,7 @@ Public Class LedgersTests
             For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
                 If f.Visible AndAlso f.Modal AndAlso oStep.Key(f) Then
                     moSteps.Dequeue()
-                    oStep.Value(f)
+                    oStep.Value.Invoke(f)
                     Exit For
                 End If
             Next
@@ -181,9 +181,9 @@ Public Class LedgersTests
         oAnswers.Form(Of F_Transaction_Edit)(Sub(f)
                                                  f.Description = "Green grocer"
                                                  f.Memo = "Fruit"
-                                                 f.btnOK.PerformClick()
+                                                 Ctl(Of Button)(f, "btnOK").PerformClick()
                                              End Sub)
-        oForm.cmnuRegister_Edit.PerformClick()
+        CallPrivate(oForm, "cmnuRegister_Edit_Click", Nothing, EventArgs.Empty)
 
         Dim oEntry As C_Transaction_Register_Entry = Register.Items.Single(Function(x) x.CheckNumber = "101")
         Assert.Equal({"Green grocer", "Fruit"}, {oEntry.Description, oEntry.Memo})
@@ -248,10 +248,10 @@ Public Class LedgersTests
         Post(strCUSHION_KEY, 300D)
         Dim oForm As New F_Write_A_Check
         oForm.Show()
-        oForm.txtCheckNumber.Text = "104"
-        oForm.txtPayTo.Text = "Landlord"
-        oForm.txtAmount.Text = "250.00"
-        oForm.btnOK.PerformClick()
+        Ctl(Of TextBox)(oForm, "txtCheckNumber").Text = "104"
+        Ctl(Of TextBox)(oForm, "txtPayTo").Text = "Landlord"
+        Ctl(Of TextBox)(oForm, "txtAmount").Text = "250.00"
+        Ctl(Of Button)(oForm, "btnOK").PerformClick()
 
         Assert.Equal(50D, Ledger(strCUSHION_KEY).CurrentBalance)
         Dim oCheck As C_Transaction_Register_Entry = Register.UnclearedItems.Single
@@ -265,11 +265,11 @@ Public Class LedgersTests
         Dim oForm As New F_Map_Transaction_File
         oForm.MapType = MapType.CheckingAccount
         oForm.Show()
-        oForm.nudFirstRowOfData.Value = 2
-        oForm.nudDateColumn.Value = 1
-        oForm.nudDescriptionColumn.Value = 3
-        oForm.nudDebitColumn.Value = 4
-        oForm.btnOK.PerformClick()
+        Ctl(Of NumericUpDown)(oForm, "nudFirstRowOfData").Value = 2
+        Ctl(Of NumericUpDown)(oForm, "nudDateColumn").Value = 1
+        Ctl(Of NumericUpDown)(oForm, "nudDescriptionColumn").Value = 3
+        Ctl(Of NumericUpDown)(oForm, "nudDebitColumn").Value = 4
+        Ctl(Of Button)(oForm, "btnOK").PerformClick()
 
         Dim oDataSet As C_DataSet = New C_DataSets(gtApp_Data_Set_Path).ItemByKey(GlobalINIValues.CurrentDataSetKey)
         Assert.True(oDataSet.HasMap)
@@ -303,8 +303,8 @@ Public Class LedgersTests
         Ctl(Of TextBox)(oForm, "txtAmount").Text = "60.00"
         Dim oAnswers As New Answers
         oAnswers.Form(Of F_Move_Money_Msg)(Sub(f)
-                                               Assert.Equal({strCUSHION, "Car"}, {f.txtFrom.Text, f.txtTo.Text})
-                                               f.btnOK.PerformClick()
+                                               Assert.Equal({strCUSHION, "Car"}, {Ctl(Of TextBox)(f, "txtFrom").Text, Ctl(Of TextBox)(f, "txtTo").Text})
+                                               Ctl(Of Button)(f, "btnOK").PerformClick()
                                            End Sub)
         Ctl(Of Button)(oForm, "btnOK").PerformClick()
 
@@ -424,7 +424,7 @@ Public Class LedgersTests
         Ctl(Of CheckBox)(oForm, "chkToATM").Checked = True
         Ctl(Of TextBox)(oForm, "txtAmount").Text = "50.00"
         Dim oAnswers As New Answers
-        oAnswers.Form(Of F_Move_Money_Msg)(Sub(f) f.btnOK.PerformClick())
+        oAnswers.Form(Of F_Move_Money_Msg)(Sub(f) Ctl(Of Button)(f, "btnOK").PerformClick())
         Ctl(Of Button)(oForm, "btnOK").PerformClick()
 
         Assert.Equal(50D, Ledger(strCUSHION_KEY).CurrentBalance)

@@ -24,8 +24,8 @@ Public Class PayBillsTests
         gtDecimalPoint = Globalization.NumberFormatInfo.CurrentInfo.NumberDecimalSeparator
         gtGroupSeparator = Globalization.NumberFormatInfo.CurrentInfo.NumberGroupSeparator
         Dim oLedgers As New C_Ledgers(gtApp_Ledgers_Path)
-        oLedgers.Add(NewLedger(LedgerType.Cushion, strCUSHION_KEY))
-        oLedgers.Add(NewLedger(LedgerType.SpendingMoney, strSPENDING_MONEY_KEY))
+        oLedgers.Add(New C_Ledger With {.TypeOfLedger = LedgerType.Cushion, .ParentKey = strCUSHION_KEY})
+        oLedgers.Add(New C_Ledger With {.TypeOfLedger = LedgerType.SpendingMoney, .ParentKey = strSPENDING_MONEY_KEY})
         oLedgers.Save()
         Post(strCUSHION_KEY, 1000D)
     End Sub
@@ -67,9 +67,13 @@ Public Class PayBillsTests
         Return oBill
     End Function
 
+    Private Shared Function PaymentsFilePath() As String
+        Return gtApp_Data_Folder & "IncComp_payments_20270301.xml"
+    End Function
+
     ''' <summary>The payments file for the pay date, written as the main window writes it.</summary>
     Private Shared Function PaymentsFile(ByVal ParamArray Payments() As C_Payment) As String
-        Dim tPath As String = PaymentsPath(maPayDate.ToShortDateString)
+        Dim tPath As String = PaymentsFilePath()
         Dim oPayments As New C_Payments(tPath)
         For Each oPayment As C_Payment In Payments
             oPayments.Add(oPayment)
@@ -80,6 +84,7 @@ Public Class PayBillsTests
 
     Private Shared Function Payment(ByVal Group As ProjectionGroup, ByVal Name As String, ByVal ObjectKey As String, ByVal HowIsPaid As HowPaid, ByVal Amount As Decimal) As C_Payment
         Dim oPayment As New C_Payment
+        Dim oDateMethods As New C_DateMethods
         With oPayment
             .ProjGroup = Group
             .Name = Name
@@ -87,8 +92,8 @@ Public Class PayBillsTests
             .HowIsPaid = HowIsPaid
             .ProjectedAmount = Amount
             .TypeOfPattern = PatternType.Monthly
-            .DueDateSortDate = New C_DateMethods()(maPayDate)
-            .ProjectionDateSortDate = New C_DateMethods()(maPayDate)
+            .DueDateSortDate = oDateMethods(maPayDate)
+            .ProjectionDateSortDate = oDateMethods(maPayDate)
         End With
         Return oPayment
     End Function
@@ -97,7 +102,7 @@ Public Class PayBillsTests
     Private Shared Function PayBills(ByVal FilePath As String) As F_Pay_Bills
         Dim oForm As New F_Pay_Bills
         oForm.PaymentsFilePath = FilePath
-        oForm.txtBillPayingDate.Text = maPayDate.ToShortDateString
+        Ctl(Of TextBox)(oForm, "txtBillPayingDate").Text = maPayDate.ToShortDateString
         oForm.Available = 1000D
         oForm.Outgo = 0D
         oForm.Show()
@@ -106,15 +111,15 @@ Public Class PayBillsTests
     End Function
 
     Private Shared Function Row(ByVal TheForm As F_Pay_Bills, ByVal Name As String) As ListViewItem
-        Return TheForm.lvwPayments.Items.Cast(Of ListViewItem).Single(Function(x) x.SubItems(1).Text = Name)
+        Return Ctl(Of ListView)(TheForm, "lvwPayments").Items.Cast(Of ListViewItem).Single(Function(x) x.SubItems(1).Text = Name)
     End Function
 
     ''' <summary>Checks a check row, giving its number.</summary>
     Private Shared Sub PayByCheck(ByVal TheForm As F_Pay_Bills, ByVal Name As String, ByVal CheckNumber As String)
         Dim oAnswers As New Answers
         oAnswers.Form(Of F_Enter_Check_Number)(Sub(f)
-                                                   f.txtCheckNumber.Text = CheckNumber
-                                                   f.btnOK.PerformClick()
+                                                   Ctl(Of TextBox)(f, "txtCheckNumber").Text = CheckNumber
+                                                   Ctl(Of Button)(f, "btnOK").PerformClick()
                                                End Sub)
         Row(TheForm, Name).Checked = True
     End Sub
@@ -123,7 +128,7 @@ Public Class PayBillsTests
     Private Shared Sub Done(ByVal TheForm As F_Pay_Bills)
         Dim oAnswers As New Answers
         oAnswers.Box("Yes")
-        TheForm.btnOK.PerformClick()
+        Ctl(Of Button)(TheForm, "btnOK").PerformClick()
     End Sub
 
     Private Shared Function Register() As C_Transaction_Register_Entries
@@ -171,7 +176,7 @@ Public Class PayBillsTests
             For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
                 If f.Visible AndAlso f.Modal AndAlso oStep.Key(f) Then
                     moSteps.Dequeue()
-                    oStep.Value(f)
+                    oStep.Value.Invoke(f)
                     Exit For
                 End If
             Next
@@ -192,7 +197,7 @@ Public Class PayBillsTests
         Dim oCheck As C_Transaction_Register_Entry = Register.UnclearedItems.Single
         Assert.Equal({"105", "Rent"}, {oCheck.CheckNumber, oCheck.Description})
         Assert.Equal(500D, oCheck.Amount)
-        Assert.Equal("105", New C_Payments(PaymentsPath(maPayDate.ToShortDateString)).Items.Single.CheckNumber)
+        Assert.Equal("105", New C_Payments(PaymentsFilePath()).Items.Single.CheckNumber)
     End Sub
 
     <Fact>
@@ -202,7 +207,7 @@ Public Class PayBillsTests
         Dim oForm As New F_History_Pay_Bills
         oForm.Show()
 
-        Dim oRow As ListViewItem = oForm.lvwHistory.Items.Cast(Of ListViewItem).Single(Function(x) x.Text.EndsWith("Rent"))
+        Dim oRow As ListViewItem = Ctl(Of ListView)(oForm, "lvwHistory").Items.Cast(Of ListViewItem).Single(Function(x) x.Text.EndsWith("Rent"))
         Assert.Equal("500.00", oRow.SubItems(1).Text)
     End Sub
 
@@ -214,7 +219,7 @@ Public Class PayBillsTests
         oForm.BillKey = oRent.Key
         oForm.Show()
 
-        Dim oRow As ListViewItem = oForm.lvwPayments.Items.Cast(Of ListViewItem).Single
+        Dim oRow As ListViewItem = Ctl(Of ListView)(oForm, "lvwPayments").Items.Cast(Of ListViewItem).Single
         Assert.Equal({"Rent", "500.00"}, {oRow.SubItems(1).Text, oRow.SubItems(4).Text})
     End Sub
 
@@ -231,7 +236,7 @@ Public Class PayBillsTests
         Dim oForm As New F_History_Outgo_Categories
         oForm.Show()
 
-        Dim oRow As ListViewItem = oForm.lvwHistory.Items.Cast(Of ListViewItem).First(Function(x) x.Text = "Housing")
+        Dim oRow As ListViewItem = Ctl(Of ListView)(oForm, "lvwHistory").Items.Cast(Of ListViewItem).First(Function(x) x.Text = "Housing")
         Assert.Equal("500.00", oRow.SubItems(1).Text)
     End Sub
 #End Region
@@ -251,10 +256,10 @@ Public Class PayBillsTests
         Assert.True(Row(oForm, "Car").Checked AndAlso Row(oForm, "Phone").Checked)
         Row(oForm, "Phone").Checked = False
         Assert.True(Row(oForm, "Phone").Checked)
-        Assert.False(oForm.btnOK.Enabled)
+        Assert.False(Ctl(Of Button)(oForm, "btnOK").Enabled)
 
         PayByCheck(oForm, "Rent", "106")
-        Assert.True(oForm.btnOK.Enabled)
+        Assert.True(Ctl(Of Button)(oForm, "btnOK").Enabled)
         Done(oForm)
         ' The set-aside moves into the saving's ledger and stays there.
         Assert.Equal(50D, Balance(oCar.Key))
@@ -302,7 +307,7 @@ Public Class PayBillsTests
         Post(oGym.Key, 30D)
         Dim oForm As F_Pay_Bills = PayBills(PaymentsFile(Payment(ProjectionGroup.BillPayments, "Gym", oGym.Key, HowPaid.CreditCard, 45D)))
         Dim oAnswers As New Answers
-        oAnswers.Form(Of F_Select_Credit_Card)(Sub(f) f.btnOK.PerformClick())
+        oAnswers.Form(Of F_Select_Credit_Card)(Sub(f) Ctl(Of Button)(f, "btnOK").PerformClick())
         Row(oForm, "Gym").Checked = True
         Done(oForm)
 
@@ -323,7 +328,7 @@ Public Class PayBillsTests
         PayByCheck(oForm, "Rent", "107")
         Dim oAnswers As New Answers
         oAnswers.Box("Yes")
-        oForm.btnClose.PerformClick()
+        Ctl(Of Button)(oForm, "btnClose").PerformClick()
 
         PaymentsFile(Payment(ProjectionGroup.BillPayments, "Rent", oRent.Key, HowPaid.Check, 500D))
         oForm = PayBills(tPath)

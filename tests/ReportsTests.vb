@@ -1,3 +1,4 @@
+Imports System.Drawing
 Imports System.Drawing.Printing
 Imports System.Reflection
 Imports A_Real_Budget.M_Enums
@@ -94,9 +95,9 @@ Public Class ReportsTests
             If moSteps.Count = 0 Then moTimer.Stop() : Exit Sub
             Dim oStep = moSteps.Peek
             For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
-                If f.Visible AndAlso f.Modal AndAlso oStep.Key(f) Then
+                If f.Visible AndAlso f.Modal AndAlso oStep.Key.Invoke(f) Then
                     moSteps.Dequeue()
-                    oStep.Value(f)
+                    oStep.Value.Invoke(f)
                     Exit For
                 End If
             Next

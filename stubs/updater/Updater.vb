@@ -14,7 +14,9 @@ Module M_Updater
 
     Function Main(ByVal Args() As String) As Integer
         Dim lbSilent As Boolean = Array.Exists(Args, Function(a As String) a.ToLower = "/silent")
-        Dim ltExe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ARealBudget.exe")
+        ' The program may start the updater by a path with "\" in it, which is no separator on Linux.
+        Dim ltDir As String = Path.GetDirectoryName(Assembly.GetExecutingAssembly().Location.Replace("\"c, Path.DirectorySeparatorChar))
+        Dim ltExe As String = Path.Combine(ltDir, "ARealBudget.exe")
         Dim ltSource As String = Environment.GetEnvironmentVariable("AREALBUDGET_UPDATE_SOURCE")
         Dim lbNewer As Boolean = False
         Dim ltMsg As String
