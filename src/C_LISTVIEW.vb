@@ -300,7 +300,7 @@ Public Class C_Listview
     Next
   End Sub
 
-  Public Sub SetBackcolor(ByRef LVItem As ListViewItem, ByVal BackColor As Color)
+  Public Sub SetBackcolor(ByVal LVItem As ListViewItem, ByVal BackColor As Color)
     ' WITHOUT THIS, THE ITEM'S OWN STYLE OVERRIDES THE SUBITEM COLOURS AND THE LOOP BELOW HAS NO
     ' VISIBLE EFFECT.
     LVItem.UseItemStyleForSubItems = False
@@ -309,7 +309,7 @@ Public Class C_Listview
     Next
   End Sub
 
-  Public Sub SetForecolor(ByRef LVItem As ListViewItem, ByVal ForeColor As Color)
+  Public Sub SetForecolor(ByVal LVItem As ListViewItem, ByVal ForeColor As Color)
     LVItem.UseItemStyleForSubItems = False
     For x As Integer = 0 To LVItem.SubItems.Count - 1
       LVItem.SubItems(x).ForeColor = ForeColor

@@ -7,6 +7,7 @@ Public Class C_PopulateIntervalsCombobox
 
     Public Sub New(ByRef CBox As ComboBox, ByVal IncludeContinuous As Boolean)
         CBox.BeginUpdate()
+        CBox.DisplayMember = "DisplayText"
         CBox.Items.Clear()
         AddComboboxItem(CBox, "Annually", "1")
         AddComboboxItem(CBox, "Semiannually", "2")

@@ -40,21 +40,32 @@ Public Class C_Print_Source
     Public Sub PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)
 
         Dim oGraphics As Graphics = e.Graphics
-        Dim oBounds As Rectangle = e.MarginBounds
-        Dim oFont As Font = moLines.Font
-        Dim sLineHeight As Single = oFont.GetHeight(oGraphics)
+        Dim oBounds As RectangleF = e.MarginBounds
+        Dim sFontScale As Single = 1.0!
+        Dim oDocument As PrintDocument = TryCast(sender, PrintDocument)
+        If oDocument Is Nothing OrElse Not oDocument.PrintController.IsPreview Then
+            ' On paper the page is drawn in points, the margins converted from hundredths of an
+            ' inch: Mono places printed text in points whatever the page unit, and prints its
+            ' letters 100/72 as large, so they are asked for that much smaller.
+            oGraphics.PageUnit = GraphicsUnit.Point
+            oBounds = New RectangleF(oBounds.X * 0.72!, oBounds.Y * 0.72!, oBounds.Width * 0.72!, oBounds.Height * 0.72!)
+            sFontScale = 0.72!
+        End If
+        Dim oFont As Font = New Font(moLines.Font.FontFamily, moLines.Font.Size * sFontScale, moLines.Font.Style)
+        Dim sLineHeight As Single = moLines.Font.GetHeight(oGraphics)
         Dim sY As Single = oBounds.Top
         Dim oCenter As New StringFormat With {.Alignment = StringAlignment.Center}
         Dim oRight As New StringFormat With {.Alignment = StringAlignment.Far}
 
         miPageNumber += 1
 
-        Using oHeaderFont As New Font(oFont.FontFamily, oFont.Size + 2, FontStyle.Bold)
+        Using oHeaderFont As New Font(moLines.Font.FontFamily, moLines.Font.Size + 2, FontStyle.Bold),
+              oDrawHeaderFont As New Font(moLines.Font.FontFamily, (moLines.Font.Size + 2) * sFontScale, FontStyle.Bold)
             For Each tHeaderLine As String In mtHeaderText.Replace(vbCrLf, vbLf).Split(CChar(vbLf))
                 If mbCenterHeaderText Then
-                    oGraphics.DrawString(tHeaderLine, oHeaderFont, Brushes.Black, New RectangleF(oBounds.Left, sY, oBounds.Width, sLineHeight * 2), oCenter)
+                    oGraphics.DrawString(tHeaderLine, oDrawHeaderFont, Brushes.Black, New RectangleF(oBounds.Left, sY, oBounds.Width, sLineHeight * 2), oCenter)
                 Else
-                    oGraphics.DrawString(tHeaderLine, oHeaderFont, Brushes.Black, oBounds.Left, sY)
+                    oGraphics.DrawString(tHeaderLine, oDrawHeaderFont, Brushes.Black, oBounds.Left, sY)
                 End If
                 sY += oHeaderFont.GetHeight(oGraphics)
             Next

@@ -142,7 +142,7 @@ Partial Class F_AnnualPercentYield
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.ShowInTaskbar = False
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Name = "F_AnnualPercentYield"
         Me.Text = "Annual Percentage Yield"
         Me.ResumeLayout(False)

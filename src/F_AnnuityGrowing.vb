@@ -75,7 +75,7 @@ Public Class F_AnnuityGrowing
     ''' into its box as "0", and an empty payment then fails the more-than-zero check.
     ''' </summary>
     Private Sub CalculateIt()
-        Dim lnPayment, lnRate, lnGrowthRate, lnPeriods, lnCalculatedValue As Single
+        Dim lnPayment, lnRate, lnGrowthRate, lnPeriods, lnCalculatedValue As Double
         Dim loCleanNumericString As New C_CleanNumericString
 
         If txtFirstPayment.TextLength <= 0 Then

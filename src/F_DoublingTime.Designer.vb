@@ -142,7 +142,7 @@ Partial Class F_DoublingTime
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.ShowInTaskbar = False
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Name = "F_DoublingTime"
         Me.Text = "Doubling Time"
         Me.ResumeLayout(False)

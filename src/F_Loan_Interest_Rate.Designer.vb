@@ -205,7 +205,7 @@ Partial Class F_Loan_Interest_Rate
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.ShowInTaskbar = False
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Name = "F_Loan_Interest_Rate"
         Me.Text = "Loan Interest Rate"
         Me.ResumeLayout(False)

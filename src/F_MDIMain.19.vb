@@ -663,8 +663,10 @@ Partial Public Class F_MDIMain
                 lvwProjection_Projection.Items.Add(lvwItem)
                 If AddToTempListview Then
                     ' A ListViewItem can belong to only one ListView, so the temporary list gets a
-                    ' clone.
-                    moTempListview.Items.Add(lvwItem.Clone)
+                    ' clone, given the row's group (Mono's Clone leaves it out).
+                    Dim lvwClone As ListViewItem = CType(lvwItem.Clone, ListViewItem)
+                    lvwClone.Group = lvwItem.Group
+                    moTempListview.Items.Add(lvwClone)
                 End If
         End Select
 

@@ -158,7 +158,7 @@ Partial Class F_Snowball_Debt
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.ShowInTaskbar = False
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Name = "F_Snowball_Debt"
         Me.Text = "Debt"
         Me.ResumeLayout(False)

@@ -130,7 +130,7 @@ Partial Class F_Snowball_Schedule
         Me.KeyPreview = True
         Me.MinimizeBox = False
         Me.ShowInTaskbar = False
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Name = "F_Snowball_Schedule"
         Me.Text = "Debt Snowball Schedule"
         Me.ResumeLayout(False)

@@ -39,9 +39,12 @@ Public Class CalculatorTests
             ElseIf TypeOf loCtl Is RadioButton Then
                 CType(loCtl, RadioButton).Checked = True
             Else
+                loCtl.Focus()
                 loCtl.Text = Values(i + 1)
             End If
         Next
+        ' Leaving the last field, as a user does on the way to Calculate.
+        StartUi.Ctl(Calculator, Result).Focus()
         If CalculateButton.Length > 0 Then StartUi.Click(StartUi.Ctl(Calculator, CalculateButton))
         Return StartUi.Ctl(Calculator, Result).Text
     End Function
@@ -70,7 +73,7 @@ Public Class CalculatorTests
         ' 1000 at 6% compounded monthly for 2 years: 1000 * 1.005^24 = 1127.16
         Dim loForm As New F_CompoundInterest
         loForm.Show()
-        Assert.Equal("1127.16", Calculate(loForm, "picCalculate", "txtCalculatedValue",
+        Assert.Equal("1,127.16", Calculate(loForm, "picCalculate", "txtCalculatedValue",
             "txtValue", "1000", "txtRate", "6", "txtPeriods", "2", "cmbIntervals", IntervalIndex(loForm, 12)))
     End Sub
 
@@ -78,9 +81,9 @@ Public Class CalculatorTests
     Public Sub SimpleInterestBothWays()
         ' 1000 at 12% for 2 years: 1000 + 1000 * 0.01 * 24 = 1240.00, and 1240 now is 1000 then
         Dim loForm As New F_SimpleInterest
-        Assert.Equal("1240.00", Calculate(loForm, "picCalculate", "txtCalculatedValue",
+        Assert.Equal("1,240.00", Calculate(loForm, "picCalculate", "txtCalculatedValue",
             "rdoFutureValue", "", "txtValue", "1000", "txtRate", "12", "txtPeriods", "2", "rdoYears", ""))
-        Assert.Equal("1000.00", Calculate(loForm, "picCalculate", "txtCalculatedValue",
+        Assert.Equal("1,000.00", Calculate(loForm, "picCalculate", "txtCalculatedValue",
             "rdoPresentValue", "", "txtValue", "1240", "txtRate", "12", "txtPeriods", "2", "rdoYears", ""))
     End Sub
 
@@ -116,9 +119,9 @@ Public Class CalculatorTests
     Public Sub OrdinaryAndDueAnnuity()
         ' 100 a month at 6% for 12 months: 100 * (1.005^12 - 1) / 0.005 = 1233.56; due: * 1.005 = 1239.72
         Dim loForm As New F_AnnuityOrdinaryDue
-        Assert.Equal("1233.56", Calculate(loForm, "picCalculate", "txtCalculatedValue",
+        Assert.Equal("1,233.56", Calculate(loForm, "picCalculate", "txtCalculatedValue",
             "rdoFutureValue", "", "txtPayment", "100", "txtRate", "6", "txtPeriods", "12", "rdoMonths", "", "cmbDueAt", "1"))
-        Assert.Equal("1239.72", Calculate(loForm, "picCalculate", "txtCalculatedValue", "cmbDueAt", "0"))
+        Assert.Equal("1,239.72", Calculate(loForm, "picCalculate", "txtCalculatedValue", "cmbDueAt", "0"))
     End Sub
 
     <Fact>
@@ -167,8 +170,8 @@ Public Class CalculatorTests
 
     <Fact>
     Public Sub LoanInterestRate()
-        ' 12000 repaid by 12 monthly payments of 1032.80 (the 6% payment above): 6.000% a year
-        Assert.Equal("6.000", Calculate(New F_Loan_Interest_Rate, "btnCalculate", "txtCalculatedValue",
+        ' 12000 repaid by 12 monthly payments of 1032.80, the 6% payment of 1032.797 rounded up: 6.0005% a year
+        Assert.Equal("6.001", Calculate(New F_Loan_Interest_Rate, "btnCalculate", "txtCalculatedValue",
             "txtLoanAmount", "12000", "txtPayment", "1032.80", "txtNumberOfPayments", "12", "rdoMonths", ""))
     End Sub
 

@@ -15,25 +15,25 @@ Public Class CardsTests
         Directory.CreateDirectory(mtFolder)
         gtApp_Data_Folder = mtFolder
         gtApp_Common_Path = mtFolder
-        gtApp_Credit_Card_Path = mtFolder & "IncComp_credit_cards.xml"
-        gtApp_Ledgers_Path = mtFolder & "IncComp_ledgers.xml"
-        gtApp_Outgo_Categories_Path = mtFolder & "IncComp_outgo_categories.xml"
-        gtApp_Holiday_Events_Path = mtFolder & "IncComp_holidays.xml"
-        gtApp_Pay_Bills_CC_Path = mtFolder & "IncComp_pay_bills_credit_cards.xml"
-        gtApp_Bills_Path = mtFolder & "IncComp_bills.xml"
-        gtApp_Savings_Path = mtFolder & "IncComp_savings.xml"
-        gtApp_Special_Focus_Path = mtFolder & "IncComp_special_focus.xml"
-        gtApp_INI_Path = mtFolder & "IncComp_ini.txt"
+        ' Every file of the budget space goes in the temp folder.
+        For Each oField As FieldInfo In GetType(M_Common).GetFields()
+            If oField.FieldType Is GetType(String) AndAlso oField.Name.StartsWith("gtApp_", StringComparison.OrdinalIgnoreCase) AndAlso oField.Name.EndsWith("_Path") Then
+                oField.SetValue(Nothing, mtFolder & oField.Name & ".xml")
+            End If
+        Next
         goCurrentDate = New C_Date
         gtDecimalPoint = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
         gtGroupSeparator = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberGroupSeparator
         LocalINIValues = New S_Local_INI
+        LocalINIValues.ReadINI()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
             f.Dispose()
         Next
+        If moF_MDIMain IsNot Nothing Then moF_MDIMain.Dispose()
+        moF_MDIMain = Nothing
         Try
             Directory.Delete(mtFolder, True)
         Catch ex As Exception
@@ -113,7 +113,7 @@ Public Class CardsTests
             [Then](Function(f) TypeOf f Is T, Sub(f) Act(DirectCast(f, T)))
         End Sub
 
-        Private Shared Function AllControls(ByVal Parent As Control) As IEnumerable(Of Control)
+        Public Shared Function AllControls(ByVal Parent As Control) As IEnumerable(Of Control)
             Dim oAll As New List(Of Control)
             For Each c As Control In Parent.Controls
                 oAll.Add(c)
@@ -133,12 +133,6 @@ Public Class CardsTests
                 End If
             Next
         End Sub
-
-        Public ReadOnly Property Left() As Integer
-            Get
-                Return moSteps.Count
-            End Get
-        End Property
     End Class
 #End Region
 
@@ -283,30 +277,58 @@ Public Class CardsTests
     End Sub
 
     ''' <summary>
-    ''' The download list holds only the mapped columns; the activity form reads them by the map's
-    ''' order (date, description, debit) and a download row becomes a charge or a refund.
+    ''' A downloaded file is read through the card's column map; a row is matched to activity of the
+    ''' same amount, and an unmatched row is added as a new transaction of its type (a credit is a
+    ''' refund).
     ''' </summary>
     <Fact>
-    Public Sub ImportDownloadedFile_ReadsRowsThroughTheColumnMap()
+    Public Sub ImportDownloadedFile_AddsARowThroughTheColumnMap()
         Dim tCsv As String = mtFolder & "download.csv"
-        File.WriteAllText(tCsv, "Date,Payee,Amount" & vbCrLf & "03/01/2026,Shop,12.50" & vbCrLf & "03/02/2026,Shop refund,-4.00" & vbCrLf)
-        Dim oPopulate As New C_Populate_Transaction_Listview
-        oPopulate.FilePath = tCsv
-        oPopulate.FirstRowOfData = 2
-        oPopulate.DateColumn = 1
-        oPopulate.DescriptionColumn = 2
-        oPopulate.DebitColumn = 3
-        Dim oList As New ListView
-        oPopulate.PopulateListview(oList)
-        Assert.False(oPopulate.AnError, oPopulate.ErrorMsg)
-        Assert.Equal(2, oList.Items.Count)
+        File.WriteAllText(tCsv, "Date,Payee,Debit,Credit" & vbCrLf & "03/01/2026,Shop,12.50," & vbCrLf & "03/02/2026,Cafe refund,,4.00" & vbCrLf)
+        Dim oCards As New C_Credit_Cards(gtApp_Credit_Card_Path)
+        NewCard("Visa")
+        oCards = New C_Credit_Cards(gtApp_Credit_Card_Path)
+        With oCards.Item(0)
+            .HasMap = True
+            .FirstRowOfData = 2
+            .DateColumn = 1
+            .DescriptionColumn = 2
+            .DebitColumn = 3
+            .CreditColumn = 4
+        End With
+        oCards.Save()
+        Dim oCard As C_Credit_Card = oCards.Item(0)
+        oCard.AddTransaction(Tran(LedgerTransType.Charge, 12.5D, New Date(2026, 3, 1), "Shop"))
 
-        Dim oCharge As New C_Download_CC_Transaction(oList.Items(0), 0, 1, 2, -1, MapAmountCol.DebitAndCredit)
-        Dim oRefund As New C_Download_CC_Transaction(oList.Items(1), 0, 1, 2, -1, MapAmountCol.DebitAndCredit)
-        Assert.Equal("Shop", oCharge.Description)
-        Assert.Equal(LedgerTransType.Charge, oCharge.TranType)
-        Assert.Equal(12.5D, Decimal.Parse(oCharge.Amount))
-        Assert.Equal(LedgerTransType.Refund, oRefund.TranType)
+        Dim oForm As New F_Credit_Card_Activity
+        oForm.CreditCardKey = oCard.Key
+        oForm.Show()
+        Dim oAnswers As New Answers
+        oAnswers.Then(Function(f) f.Text.StartsWith("Browse For Transaction File"),
+                      Sub(f)
+                          ' The file dialog's editable "File name" box.
+                          Dim oName As ComboBox = Answers.AllControls(f).OfType(Of ComboBox).First(Function(c) c.GetType Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
+                          oName.Text = tCsv
+                          Answers.AllControls(f).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
+                      End Sub)
+        Ctl(Of Button)(oForm, "btnOpen").PerformClick()
+
+        Dim oDownloads As ListView = Ctl(Of ListView)(oForm, "lvwTransactions")
+        Assert.Equal(2, oDownloads.Items.Count)
+        ' The matched pair is coloured alike; the unmatched row is not.
+        Assert.Equal(Drawing.Color.LightSalmon, oDownloads.Items(0).SubItems(0).BackColor)
+        Assert.Equal(Drawing.Color.LightSalmon, Ctl(Of ListView)(oForm, "lvwActivity").Items(0).SubItems(0).BackColor)
+        Assert.NotEqual(Drawing.Color.LightSalmon, oDownloads.Items(1).SubItems(0).BackColor)
+
+        oDownloads.Items(1).Selected = True
+        oAnswers.Form(Of F_Credit_Card_Transaction)(Sub(f) Ctl(Of Button)(f, "btnMoveMoney").PerformClick())
+        CallPrivate(oForm, "AddDownloadTransaction")
+        Ctl(Of Button)(oForm, "btnOK").PerformClick()
+
+        Dim oCafe As C_Credit_Cards_Transaction = Card(oCard.Key).NewActivity.Single(Function(x) x.Description = "Cafe refund")
+        Assert.Equal(-4D, oCafe.Amount)
+        Assert.Equal(LedgerTransType.Refund, oCafe.TransType)
+        Assert.Equal(New Date(2026, 3, 2), oCafe.TransactionDate)
     End Sub
 
     <Fact>
@@ -476,6 +498,23 @@ Public Class CardsTests
     End Sub
 
     <Fact>
+    Public Sub Ledger_OpensOnTheCardLedger()
+        Dim oCard As C_Credit_Card = NewCard("Visa")
+        Dim oLedgers As New C_Ledgers(gtApp_Ledgers_Path)
+        Dim oLedger As C_Ledger = oLedgers.ItemByParentKey(oCard.Key)
+        oLedger.AddTransaction(New C_Ledgers_Transaction With {.Amount = 40D, .TransType = LedgerTransType.Add, .TransactionDate = Today, .Description = "Set aside"})
+        oLedgers.Save()
+        Assert.Equal(40D, Card(oCard.Key).LedgerBalance)
+
+        Dim oForm As New F_Ledgers
+        oForm.RowKey = oCard.Key
+        oForm.Show()
+        Dim oList As ListView = Ctl(Of ListView)(oForm, "lvwLedgers")
+        Assert.Equal(oLedger.Key, oList.SelectedItems(0).Tag.ToString)
+        Assert.Contains("Visa", oList.SelectedItems(0).Text)
+    End Sub
+
+    <Fact>
     Public Sub LinkToSaving_TakesTheSavingOutOfTheUnlinkedOnes()
         Dim oSavings As New C_Savings(gtApp_Savings_Path)
         Dim oSaving As New C_Saving
@@ -569,10 +608,11 @@ Public Class CardsTests
         oForm.TransactionAmount = "15.00"
         oForm.TransactionDescription = "Return"
         oForm.Show()
+        Dim oAmount As TextBox = Ctl(Of TextBox)(oForm, "txtAmount")
         Ctl(Of Button)(oForm, "btnMoveMoney").PerformClick()
 
         Assert.Equal(DialogResult.OK, oForm.DialogResult)
-        Assert.Equal(-15D, Decimal.Parse(Ctl(Of TextBox)(oForm, "txtAmount").Text))
+        Assert.Equal(-15D, Decimal.Parse(oAmount.Text))
     End Sub
 
     <Fact>

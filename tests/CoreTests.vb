@@ -102,25 +102,18 @@ Public Class CoreTests
         Assert.NotEqual(oDM.MonthYear(New Date(2026, 3, 1)), oDM.MonthYear(New Date(2027, 3, 1)))
     End Sub
 
-    ''' <summary>
-    ''' Calls a Friend method of M_Common.
-    ''' </summary>
-    Private Function CallCommon(ByVal Name As String, ParamArray Args() As Object) As Object
-        Return GetType(M_Common).GetMethod(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, Args)
-    End Function
-
     <Fact>
     Public Sub Enums_TransactionTypesOfferedPerLedger()
         Dim oBox As New ComboBox
-        CallCommon("PopulateTransType", oBox, M_Enums.LedgerType.Cushion, True)
+        PopulateTransType(oBox, M_Enums.LedgerType.Cushion)
         Assert.Equal(New String() {"Add", "Withdraw"}, oBox.Items.Cast(Of C_ComboboxItemWithTag).Select(Function(x) x.DisplayText).ToArray)
-        CallCommon("PopulateTransType", oBox, M_Enums.LedgerType.CreditCard, False)
+        PopulateTransType(oBox, M_Enums.LedgerType.CreditCard, False)
         Dim aTypes = oBox.Items.Cast(Of C_ComboboxItemWithTag).Select(Function(x) CType(CInt(x.ItemTag), M_Enums.LedgerTransType)).ToList
         Assert.Contains(M_Enums.LedgerTransType.Charge, aTypes)
         Assert.Contains(M_Enums.LedgerTransType.Refund, aTypes)
         Assert.DoesNotContain(M_Enums.LedgerTransType.Payment, aTypes)
         Assert.DoesNotContain(M_Enums.LedgerTransType.Add, aTypes)
-        CallCommon("PopulateTransType", oBox, M_Enums.LedgerType.CreditCard, True)
+        PopulateTransType(oBox, M_Enums.LedgerType.CreditCard, True)
         Assert.Contains("Payment", oBox.Items.Cast(Of C_ComboboxItemWithTag).Select(Function(x) x.DisplayText))
     End Sub
 
@@ -128,10 +121,10 @@ Public Class CoreTests
     Public Sub Enums_HowPaidListMatchesTheValues()
         ' The how-paid box, the bill editor and the payment history all read the index as the value.
         Dim oBox As New ComboBox
-        CallCommon("PopulateHowPaid", oBox)
+        PopulateHowPaid(oBox)
         For i As Integer = 0 To oBox.Items.Count - 1
             Dim tName As String = [Enum].GetName(GetType(M_Enums.HowPaid), i)
-            Assert.Equal(CStr(CallCommon("SplitEnumName", tName, False)), CType(oBox.Items(i), C_ComboboxItemWithTag).DisplayText)
+            Assert.Equal(SplitEnumName(tName, False), CType(oBox.Items(i), C_ComboboxItemWithTag).DisplayText)
         Next
         Assert.Equal([Enum].GetValues(GetType(M_Enums.HowPaid)).Length, oBox.Items.Count)
     End Sub

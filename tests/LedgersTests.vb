@@ -123,9 +123,9 @@ Public Class LedgersTests
 
         ''' <summary>Picks a file in the open-file dialog.</summary>
         Public Sub OpenFile(ByVal FilePath As String)
-            [Then](Function(f) f.GetType.Name.Contains("FileDialog"),
+            [Then](Function(f) f.GetType.FullName.Contains("CommonDialog"),
                    Sub(f)
-                       AllControls(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = FilePath
+                       AllControls(f).OfType(Of ComboBox)().First(Function(c) c.GetType Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = FilePath
                        PressButton(f, "Open")
                    End Sub)
         End Sub
@@ -287,7 +287,9 @@ Public Class LedgersTests
 
         Dim lvwLedgers As ListView = Ctl(Of ListView)(oForm, "lvwLedgers")
         Assert.Equal({"Car", "75.00"}, {lvwLedgers.SelectedItems(0).Text, lvwLedgers.SelectedItems(0).SubItems(1).Text})
-        Assert.Equal({strCUSHION, "Spending money", "Car"}, lvwLedgers.Items.Cast(Of ListViewItem).Select(Function(x) x.Text).ToArray)
+        ' The zero balance of the spending money ledger is hidden at first.
+        Assert.Equal({"Car", strCUSHION}, lvwLedgers.Items.Cast(Of ListViewItem).Select(Function(x) x.Text).ToArray)
+        Assert.Equal("Savings", lvwLedgers.SelectedItems(0).Group.Header)
         Dim lvwDetails As ListView = Ctl(Of ListView)(oForm, "lvwLedgerDetails")
         Assert.Equal("75.00", lvwDetails.Items.Cast(Of ListViewItem).Single.SubItems(6).Text)
     End Sub

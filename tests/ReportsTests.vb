@@ -41,6 +41,21 @@ Public Class ReportsTests
         Return DirectCast(TheForm.Controls.Find(Name, True)(0), T)
     End Function
 
+    ''' <summary>
+    ''' The main window as the program makes it, less the start-up that its first window handle
+    ''' runs (licence, splash, budget space folders), which would leave the test's temp folder.
+    ''' </summary>
+    Private Shared Function NewMain() As F_MDIMain
+        Dim oMain As New F_MDIMain
+        moF_MDIMain = oMain
+        Dim oKeyField As FieldInfo = If(GetType(Control).GetField("HandleCreatedEvent", BindingFlags.NonPublic Or BindingFlags.Static),
+                                        GetType(Control).GetField("EventHandleCreated", BindingFlags.NonPublic Or BindingFlags.Static))
+        Dim oEvents As ComponentModel.EventHandlerList = DirectCast(GetType(ComponentModel.Component).GetProperty("Events", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(oMain, Nothing), ComponentModel.EventHandlerList)
+        Dim oKey As Object = oKeyField.GetValue(Nothing)
+        oEvents.RemoveHandler(oKey, oEvents(oKey))
+        Return oMain
+    End Function
+
     Private Shared Function CallPrivate(ByVal Target As Object, ByVal Name As String, ParamArray Args() As Object) As Object
         Return Target.GetType.GetMethod(Name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, Args)
     End Function
@@ -69,7 +84,7 @@ Public Class ReportsTests
         Dim oChart As Object = TheForm.Controls.Find(ChartName, True)(0)
         Dim oList As New List(Of String)
         For Each oPoint As Object In oChart.Series(0).Points
-            oList.Add(oPoint.AxisLabel & "=" & oPoint.YValues(0).ToString & "/" & oPoint.Label)
+            oList.Add(oPoint.AxisLabel & "=" & oPoint.YValues(0).ToString & "|" & oPoint.Label)
         Next
         Return oList
     End Function
@@ -90,6 +105,26 @@ Public Class ReportsTests
             moSteps.Enqueue(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(Function(f) Not f.GetType.Assembly Is GetType(F_MDIMain).Assembly, Act))
             moTimer.Start()
         End Sub
+
+        Public Sub Box(ByVal ButtonText As String)
+            moSteps.Enqueue(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(
+                Function(f) f.GetType.Name.Contains("MessageBox"),
+                Sub(f)
+                    For Each b As Button In AllControls(f).OfType(Of Button)()
+                        If b.Text.Replace("&", "") = ButtonText Then b.PerformClick() : Exit Sub
+                    Next
+                End Sub))
+            moTimer.Start()
+        End Sub
+
+        Private Shared Function AllControls(ByVal Parent As Control) As IEnumerable(Of Control)
+            Dim oAll As New List(Of Control)
+            For Each c As Control In Parent.Controls
+                oAll.Add(c)
+                oAll.AddRange(AllControls(c))
+            Next
+            Return oAll
+        End Function
 
         Private Sub moTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles moTimer.Tick
             If moSteps.Count = 0 Then moTimer.Stop() : Exit Sub
@@ -165,8 +200,7 @@ Public Class ReportsTests
         EnterRow(False, 0, "Savings account", "2500")
         EnterRow(False, 1, "House", "200000")
         EnterRow(True, 1, "Mortgage", "150000")
-        Dim oMain As New F_MDIMain
-        moF_MDIMain = oMain
+        Dim oMain As F_MDIMain = NewMain()
 
         CallPrivate(oMain, "PopulatePage_BalanceSheet")
 
@@ -182,8 +216,7 @@ Public Class ReportsTests
     Public Sub PrintDebtToIncome_ShowsTheRatioAndPrintsOnThePrinter()
         EnterDTI(DTISide.Bill, "Mortgage", "1500")
         EnterDTI(DTISide.Income, "Salary", "5000")
-        Dim oMain As New F_MDIMain
-        moF_MDIMain = oMain
+        Dim oMain As F_MDIMain = NewMain()
         CallPrivate(oMain, "PopulatePage_DTIRatio")
         Assert.Equal("30.0%", Ctl(Of Label)(oMain, "lblDTI_Value").Text)
 
@@ -209,6 +242,51 @@ Public Class ReportsTests
         Loop
         Assert.Equal(iBefore + 1, Directory.GetFiles(tPdfs).Length)
     End Sub
+
+    <Fact>
+    Public Sub ClearNetWorthHistory_AfterConfirming_EmptiesIt()
+        EnterRow(False, 0, "Savings account", "2500")
+        Dim oMain As F_MDIMain = NewMain()
+        CallPrivate(oMain, "PopulatePage_BalanceSheet")
+        Assert.Single(New C_BalanceSheetUpdates(gtApp_NetWorth_History_Path).Items)
+        Dim oAnswers As New Answers
+        oAnswers.Box("OK")
+
+        CallPrivate(oMain, "picBalSht_ClearHistory_Click", oMain, EventArgs.Empty)
+
+        Assert.Equal(0, oAnswers.Left)
+        Assert.Empty(New C_BalanceSheetUpdates(gtApp_NetWorth_History_Path).Items)
+    End Sub
+
+    <Fact>
+    Public Sub NetCashFlowChart_ShowsTheProjectionsNetCashFlowRow()
+        Dim oIncomes As New C_Incomes(gtApp_Incomes_Path)
+        Dim oIncome As New C_Income With {.Name = "Pay", .NormalAmount = 1000D, .TypeOfPattern = PatternType.Monthly}
+        oIncome.Pattern = New C_MonthlyPattern With {.TypeOfPattern = TypeOfMonthlyPattern.NthDay, .NthValue = {1}}
+        oIncome.LifeSpan = New C_Lifespan(LifespanEnding.NoEndDate, New Date(2027, 1, 1))
+        oIncomes.Add(oIncome)
+        oIncomes.Save()
+        Dim oMain As F_MDIMain = NewMain()
+        CallPrivate(oMain, "PopulateProjection")
+        Dim lvw As ListView = Ctl(Of ListView)(oMain, "lvwProjection_Projection")
+        Dim oRow As ListViewItem = lvw.Items(CInt(oMain.GetType.GetField("miBottomLineIndex", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(oMain)))
+        Dim oBars As List(Of String) = Nothing
+        Dim oAnswers As New Answers
+        oAnswers.Form(Of F_Chart_Bottom_Line)(Sub(f)
+                                                  oBars = Points(f, "chtBottomLine")
+                                                  f.Close()
+                                              End Sub)
+
+        CallPrivate(oMain, "NewCushionBalance")
+
+        Assert.Equal(0, oAnswers.Left)
+        Assert.Equal(lvw.Columns.Count - 1, oBars.Count)
+        Assert.Contains(oBars, Function(x) x.Contains("=1000|"))
+        For i As Integer = 0 To oBars.Count - 1
+            Dim tCell As String = oRow.SubItems(i + 1).Text.Trim
+            Assert.Equal(lvw.Columns(i + 1).Text & "=" & CDbl(If(tCell = "", 0D, Decimal.Parse(tCell))).ToString, oBars(i).Split("|"c)(0))
+        Next
+    End Sub
 #End Region
 
 #Region "Figures"
@@ -219,8 +297,8 @@ Public Class ReportsTests
         Dim oPercents As New F_Chart_Outgo With {.ChartType = ChartValues.Percent}
         oPercents.SetSubtotals(4000D, 400D, 1000D, 0D, 200D, 400D, 2000D)
 
-        Assert.Equal({"Spending money=400/400", "Bills=1000/1,000", "Sinking funds=200/200", "Savings=400/400"}, Points(oAmounts, "chtOutgo").ToArray)
-        Assert.Equal({"Spending money=400/10.0%", "Bills=1000/25.0%", "Sinking funds=200/5.0%", "Savings=400/10.0%", "Net cash flow=2000/50.0%"}, Points(oPercents, "chtOutgo").ToArray)
+        Assert.Equal({"Spending money=400|400", "Bills=1000|1,000", "Sinking funds=200|200", "Savings=400|400"}, Points(oAmounts, "chtOutgo").ToArray)
+        Assert.Equal({"Spending money=400|10.0%", "Bills=1000|25.0%", "Sinking funds=200|5.0%", "Savings=400|10.0%", "Net cash flow=2000|50.0%"}, Points(oPercents, "chtOutgo").ToArray)
     End Sub
 
     <Fact>
@@ -234,7 +312,7 @@ Public Class ReportsTests
         Dim oForm As New F_Chart_Net_Worth With {.NowValue = 1500D}
         oForm.SetSubtotals()
 
-        Assert.Equal({New Date(2026, 7, 1).ToShortDateString & "=1000/1,000", New Date(2026, 10, 1).ToShortDateString & "=-500/-500", "Now=1500/1,500"}, Points(oForm, "chtNetWorth").ToArray)
+        Assert.Equal({New Date(2026, 7, 1).ToShortDateString & "=1000|1,000", New Date(2026, 10, 1).ToShortDateString & "=-500|-500", "Now=1500|1,500"}, Points(oForm, "chtNetWorth").ToArray)
     End Sub
 
     <Fact>
@@ -252,8 +330,35 @@ Public Class ReportsTests
 
         Dim oBars As List(Of String) = Points(oForm, "chtBottomLine")
         Assert.Equal(oDates.UBound - 2, oBars.Count)
-        Assert.Equal(oDates.Item(1).ToShortDateString & "=100/100", oBars(0))
+        Assert.Equal(oDates.Item(1).ToShortDateString & "=100|100", oBars(0))
         Assert.DoesNotContain(oBars, Function(x) x.Contains("999"))
+    End Sub
+
+    <Fact>
+    Public Sub EachProjectionChart_OpensOnTheProjectionsFigures()
+        Dim oIncomes As New C_Incomes(gtApp_Incomes_Path)
+        Dim oIncome As New C_Income With {.Name = "Pay", .NormalAmount = 1000D, .TypeOfPattern = PatternType.Monthly}
+        oIncome.Pattern = New C_MonthlyPattern With {.TypeOfPattern = TypeOfMonthlyPattern.NthDay, .NthValue = {1}}
+        oIncome.LifeSpan = New C_Lifespan(LifespanEnding.NoEndDate, New Date(2027, 1, 1))
+        oIncomes.Add(oIncome)
+        oIncomes.Save()
+        Dim oMain As F_MDIMain = NewMain()
+        oMain.InitializeDataSet()
+        CallPrivate(oMain, "PopulateProjection")
+        Dim oOpened As New List(Of String)
+
+        For Each tMenu As String In {"Income", "IncomeVsOutgo", "IncomeVsExpenses", "SpendingMoney", "NetCashFlow", "ChgInUnallBal", "RowTotals_Outgo_Amts", "RowTotals_WithUnallBal_Pcts"}
+            Dim oAnswers As New Answers
+            oAnswers.Form(Of Form)(Sub(f)
+                                       Dim oChart As Object = f.Controls.OfType(Of Control).Single(Function(c) c.Name.StartsWith("cht"))
+                                       oOpened.Add(f.Name & ":" & oChart.Series.Count.ToString)
+                                       f.Close()
+                                   End Sub)
+            CallPrivate(oMain, "mnuProjection_Budget_Charts_" & tMenu & "_Click", oMain, EventArgs.Empty)
+            Assert.Equal(0, oAnswers.Left)
+        Next
+
+        Assert.Equal({"F_Chart_Income:1", "F_Chart_Income_vs:2", "F_Chart_Income_vs:2", "F_Chart_Spending_Money:1", "F_Chart_Bottom_Line:1", "F_Chart_Chg_In_Cushion_Balance:1", "F_Chart_Outgo:1", "F_Chart_Outgo:1"}, oOpened.ToArray)
     End Sub
 #End Region
 

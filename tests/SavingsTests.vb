@@ -43,6 +43,21 @@ Public Class SavingsTests
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(TheControl, {EventArgs.Empty})
     End Sub
 
+    ''' <summary>
+    ''' The main window as the program makes it, less the start-up that its first window handle
+    ''' runs (licence, splash, budget space folders), which would leave the test's temp folder.
+    ''' </summary>
+    Private Shared Function NewMain() As F_MDIMain
+        Dim oMain As New F_MDIMain
+        moF_MDIMain = oMain
+        Dim oKeyField As FieldInfo = If(GetType(Control).GetField("HandleCreatedEvent", BindingFlags.NonPublic Or BindingFlags.Static),
+                                        GetType(Control).GetField("EventHandleCreated", BindingFlags.NonPublic Or BindingFlags.Static))
+        Dim oEvents As ComponentModel.EventHandlerList = DirectCast(GetType(ComponentModel.Component).GetProperty("Events", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(oMain, Nothing), ComponentModel.EventHandlerList)
+        Dim oKey As Object = oKeyField.GetValue(Nothing)
+        oEvents.RemoveHandler(oKey, oEvents(oKey))
+        Return oMain
+    End Function
+
     Private Shared Function CallPrivate(ByVal Target As Object, ByVal Name As String, ParamArray Args() As Object) As Object
         Return Target.GetType.GetMethod(Name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, Args)
     End Function
@@ -62,6 +77,58 @@ Public Class SavingsTests
         Ctl(Of ComboBox)(TheForm, "cmbFundedOn").SelectedIndex = FundedOnIndex
         Ctl(Of Button)(TheForm, "btnOK").PerformClick()
     End Sub
+
+    ''' <summary>
+    ''' Answers the modal dialogs a step opens, in order: each answer waits for a visible modal form
+    ''' it matches (a message box by its button, or a form by type) and acts on it.
+    ''' </summary>
+    Private Class Answers
+        Private ReadOnly moSteps As New Queue(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
+        Private WithEvents moTimer As New Timer With {.Interval = 50}
+
+        Public Sub Form(Of T As Form)(ByVal Act As Action(Of T))
+            moSteps.Enqueue(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(Function(f) TypeOf f Is T, Sub(f) Act(DirectCast(f, T))))
+            moTimer.Start()
+        End Sub
+
+        Public Sub Box(ByVal ButtonText As String)
+            moSteps.Enqueue(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(
+                Function(f) f.GetType.Name.Contains("MessageBox"),
+                Sub(f)
+                    For Each b As Button In AllControls(f).OfType(Of Button)()
+                        If b.Text.Replace("&", "") = ButtonText Then b.PerformClick() : Exit Sub
+                    Next
+                End Sub))
+            moTimer.Start()
+        End Sub
+
+        Private Shared Function AllControls(ByVal Parent As Control) As IEnumerable(Of Control)
+            Dim oAll As New List(Of Control)
+            For Each c As Control In Parent.Controls
+                oAll.Add(c)
+                oAll.AddRange(AllControls(c))
+            Next
+            Return oAll
+        End Function
+
+        Private Sub moTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles moTimer.Tick
+            If moSteps.Count = 0 Then moTimer.Stop() : Exit Sub
+            Dim oStep = moSteps.Peek
+            For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
+                If f.Visible AndAlso f.Modal AndAlso oStep.Key.Invoke(f) Then
+                    moSteps.Dequeue()
+                    oStep.Value.Invoke(f)
+                    Exit For
+                End If
+            Next
+        End Sub
+
+        Public ReadOnly Property Left() As Integer
+            Get
+                Return moSteps.Count
+            End Get
+        End Property
+    End Class
 #End Region
 
 #Region "Jobs"
@@ -174,6 +241,74 @@ Public Class SavingsTests
         Assert.Equal({40D, 60D}, oMoney.AmountChangeItems.Select(Function(x) x.NewAmount).ToArray)
         Assert.Equal(40D, oMoney.CurrentAmount)
     End Sub
+
+    <Fact>
+    Public Sub DeleteSaving_AfterConfirming_RemovesItAndItsLedger()
+        EnterSaving(New F_Savings With {.Mode = EventMode.NewEvent, .PaymentsStartDate = moStart}, "Car", "rdoFixed", "50")
+        Dim tKey As String = Saving("Car").Key
+        Dim oMain As F_MDIMain = NewMain()
+        Dim oAnswers As New Answers
+        oAnswers.Box("OK")
+
+        CallPrivate(oMain, "DeleteSaving", tKey)
+
+        Assert.Equal(0, oAnswers.Left)
+        Assert.Equal(0, New C_Savings(gtApp_Savings_Path).Count)
+        Assert.Null(New C_Ledgers(gtApp_Ledgers_Path).ItemByParentKey(tKey))
+    End Sub
+
+    <Fact>
+    Public Sub ListAllSavings_ShowsEachWithATotalRowAndPrintsThem()
+        EnterSaving(New F_Savings With {.Mode = EventMode.NewEvent, .PaymentsStartDate = moStart}, "Car", "rdoFixed", "50")
+        EnterSaving(New F_Savings With {.Mode = EventMode.NewEvent, .PaymentsStartDate = moStart}, "Trip", "rdoUnscheduled", "")
+        Dim oForm As New F_Savings_List_All
+        oForm.Show()
+        Dim lvw As ListView = Ctl(Of ListView)(oForm, "lvwSavings")
+        Assert.Equal({"Car", "Trip", ""}, lvw.Items.Cast(Of ListViewItem).Select(Function(x) x.SubItems(0).Text.Trim).ToArray)
+        Assert.Equal("Total", lvw.Items(2).SubItems(7).Text)
+
+        Dim oLines As List(Of String) = Nothing
+        Dim oAnswers As New Answers
+        oAnswers.Form(Of F_PrintSaveDialog)(Sub(f) Ctl(Of Button)(f, "btnOK").PerformClick())
+        oAnswers.Form(Of F_Print_Window)(Sub(f)
+                                             oLines = DirectCast(f.GetType.GetField("moSource", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), C_Print_Source).Lines.ToList
+                                             f.Close()
+                                         End Sub)
+        Click(Ctl(Of Control)(oForm, "picPrint"))
+
+        Assert.Equal(0, oAnswers.Left)
+        Assert.Contains(oLines, Function(x) x.StartsWith("Car") AndAlso x.Contains("Fixed"))
+    End Sub
+
+    <Fact>
+    Public Sub SpendingMoney_IncludeOrLeaveOut_TogglesAndSaves()
+        Dim oMain As F_MDIMain = NewMain()
+        oMain.InitializeDataSet()
+
+        CallPrivate(oMain, "SwitchAllowanceIncludeFlag")
+        Assert.False(New C_Spending_Moneys(gtApp_Spending_Money_Path).Item(0).Shown)
+        CallPrivate(oMain, "SwitchAllowanceIncludeFlag")
+        Assert.True(New C_Spending_Moneys(gtApp_Spending_Money_Path).Item(0).Shown)
+    End Sub
+
+    <Fact>
+    Public Sub GetSpendingMoney_TakesTheAmountOutOfItsLedger()
+        Dim oMain As F_MDIMain = NewMain()
+        oMain.InitializeDataSet()
+        Dim oLedgers As New C_Ledgers(gtApp_Ledgers_Path)
+        Dim oLedger As C_Ledger = oLedgers.ItemByParentKey(strSPENDING_MONEY_KEY)
+        oLedger.AddTransaction(New C_Ledgers_Transaction With {.Amount = 100D, .TransType = LedgerTransType.Add, .TransactionDate = New Date(2027, 1, 1), .Description = "Set aside"})
+        oLedgers.Save()
+
+        Dim oForm As New F_Get_Allowance With {.Balance = 100D}
+        oForm.Show()
+        Ctl(Of TextBox)(oForm, "txtATMAmount").Text = "40.00"
+        Ctl(Of TextBox)(oForm, "txtTotal").Text = "40.00"
+        Ctl(Of Button)(oForm, "btnOK").PerformClick()
+
+        Assert.True(oForm.LedgersChanged)
+        Assert.Equal(60D, New C_Ledgers(gtApp_Ledgers_Path).ItemByParentKey(strSPENDING_MONEY_KEY).CurrentBalance)
+    End Sub
 #End Region
 
 #Region "Set-aside rules"
@@ -182,8 +317,7 @@ Public Class SavingsTests
     ''' by the row's name, blank cells as 0.
     ''' </summary>
     Private Function Projection() As Dictionary(Of String, Decimal())
-        Dim oMain As New F_MDIMain
-        moF_MDIMain = oMain
+        Dim oMain As F_MDIMain = NewMain()
         oMain.GetType.GetMethod("PopulateProjection", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(oMain, Nothing)
         Dim lvw As ListView = Ctl(Of ListView)(oMain, "lvwProjection_Projection")
         Dim oRows As New Dictionary(Of String, Decimal())
@@ -246,6 +380,51 @@ Public Class SavingsTests
         oFunds.Save()
 
         Assert.Equal({100D, 0D, 100D, 0D, 100D, 0D}, Projection()("Roof"))
+    End Sub
+
+    <Fact>
+    Public Sub PercentSaving_SetsAsideItsShareOfEachIncomeDeposit()
+        Dim oIncomes As New C_Incomes(gtApp_Incomes_Path)
+        Dim oIncome As New C_Income With {.Name = "Pay", .NormalAmount = 1000D, .TypeOfPattern = PatternType.Monthly}
+        oIncome.Pattern = New C_MonthlyPattern With {.TypeOfPattern = TypeOfMonthlyPattern.NthDay, .NthValue = {1}}
+        oIncome.LifeSpan = New C_Lifespan(LifespanEnding.NoEndDate, New Date(2027, 1, 1))
+        oIncomes.Add(oIncome)
+        oIncomes.Save()
+        AddSaving(New C_Saving With {.Name = "Car", .Amount = 10D, .TypeOfSavings = SavingsType.Percent, .IncomeKey = oIncome.Key})
+
+        Dim oRows As Dictionary(Of String, Decimal()) = Projection()
+
+        Assert.Equal(oRows("Pay").Select(Function(x) x / 10).ToArray, oRows("Car"))
+        Assert.True(oRows("Car").Sum > 0)
+    End Sub
+
+    ''' <summary>
+    ''' The gets of the spending money, set aside on the 1st, fall in the first column of each
+    ''' month; on the 15th in the second (the first column, before any 15th, is dropped).
+    ''' </summary>
+    <Fact>
+    Public Sub SpendingMoney_SetAsideOnTheFirstOrFifteenthOfEachMonth()
+        Dim oMain As F_MDIMain = NewMain()
+        oMain.InitializeDataSet()
+        Dim oTotals As New Dictionary(Of FundedOn, Decimal())
+        For Each eFunded As FundedOn In {FundedOn.Both, FundedOn.First, FundedOn.Fifteenth}
+            Dim oMoneys As New C_Spending_Moneys(gtApp_Spending_Money_Path)
+            oMoneys.Item(0).PayWeekday = DayOfWeek.Friday
+            oMoneys.Item(0).FundedOn = eFunded
+            oMoneys.Item(0).AmountChangeItems(0).NewAmount = 20D
+            oMoneys.Save()
+            oTotals(eFunded) = New C_Get_Projection_Spending_Money(12).ColumnTotals
+        Next
+
+        Dim cBoth As Decimal() = oTotals(FundedOn.Both)
+        Assert.True(cBoth(0) > 0 AndAlso cBoth(1) > 0)
+        For i As Integer = 0 To cBoth.Length - 2 Step 2
+            Assert.Equal(cBoth(i) + cBoth(i + 1), oTotals(FundedOn.First)(i))
+            Assert.Equal(0D, oTotals(FundedOn.First)(i + 1))
+        Next
+        Assert.Equal(0D, oTotals(FundedOn.Fifteenth)(0))
+        Assert.Equal(cBoth(1) + cBoth(2), oTotals(FundedOn.Fifteenth)(1))
+        Assert.Equal(0D, oTotals(FundedOn.Fifteenth)(2))
     End Sub
 #End Region
 

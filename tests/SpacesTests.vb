@@ -296,4 +296,32 @@ Public Class SpacesTests
         Assert.Equal({"Other"}, ListedSpaces(F_List.ImportType.Contacts))
     End Sub
 
+    <Fact>
+    Public Sub DeleteOldInfo_LeavesABalanceForwardInPlaceOfOldEntries()
+        Dim oLedgers As New C_Ledgers(gtApp_Ledgers_Path)
+        oLedgers.Add(NewLedger(M_Enums.LedgerType.Cushion, strCUSHION_KEY))
+        oLedgers.Add(NewLedger(M_Enums.LedgerType.SpendingMoney, strSPENDING_MONEY_KEY))
+        oLedgers.Add(NewLedger(M_Enums.LedgerType.NonCheckRegister, strNON_CHECK_REGISTER_KEY))
+        Dim oCushion As C_Ledger = oLedgers.ItemByParentKey(strCUSHION_KEY)
+        oCushion.AddTransaction(New C_Ledgers_Transaction With {.Description = "Old", .Amount = 100D, .TransactionDate = Date.Today.AddYears(-3), .TransType = M_Enums.LedgerTransType.Add})
+        oCushion.AddTransaction(New C_Ledgers_Transaction With {.Description = "New", .Amount = 50D, .TransactionDate = Date.Today, .TransType = M_Enums.LedgerTransType.Add})
+        oLedgers.Save()
+        ' the starting spending money entry every budget space gets (F_MDIMain.InitializeDataSet)
+        Dim oSpending As New C_Spending_Money
+        oSpending.AddAmountChange(New C_Spending_Moneys_Change With {.Description = "Default Entry", .StartDate = Date.Today, .NewAmount = 0})
+        Dim oSpendings As New C_Spending_Moneys(gtApp_Spending_Money_Path)
+        oSpendings.Add(oSpending)
+        oSpendings.Save()
+
+        Using oForm As New F_Delete_History
+            oForm.ProjectionDates = New C_Projection_Dates(3)
+            oForm.ProjectionMonths = 3
+            oForm.Show()
+            GetType(F_Delete_History).GetMethod("DeleteHistory", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oForm, Nothing)
+        End Using
+
+        Dim tLeft As String() = New C_Ledgers_Transactions(oCushion.TransactionsFilePath).Items.Select(Function(x) x.Description & " " & x.Amount.ToString("0")).OrderBy(Function(x) x).ToArray
+        Assert.Equal({"Balance forward 100", "New 50"}, tLeft)
+    End Sub
+
 End Class

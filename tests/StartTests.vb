@@ -63,7 +63,7 @@ Public Class StartTests
     Public Sub FirstStartReachesTheMainWindowWithItsProjection()
         ' The program keeps its budget spaces in the machine's common application data folder.
         ' One that is there already is moved aside for the test and put back after it.
-        Dim ltCommon As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "welsaTia")
+        Dim ltCommon As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "welsaTia", "IncComp")
         Dim ltKept As String = ltCommon & ".kept_" & Guid.NewGuid.ToString("N")
         If Directory.Exists(ltCommon) Then Directory.Move(ltCommon, ltKept)
         Try
@@ -78,7 +78,17 @@ Public Class StartTests
                 Dim loProjection As ListView = CType(StartUi.Ctl(loMain, "lvwProjection_Projection"), ListView)
                 Assert.True(loProjection.Visible)
                 Assert.NotEmpty(loProjection.Items)
-                loMain.Close()
+
+                ' A panel button brings its panel to the front.
+                Dim loPanel As Control = StartUi.Ctl(loMain, "pnlCalculators")
+                Assert.NotEqual(0, loPanel.Parent.Controls.GetChildIndex(loPanel))
+                StartUi.Click(StartUi.Ctl(loMain, "btnCalculators"))
+                Assert.Equal(0, loPanel.Parent.Controls.GetChildIndex(loPanel))
+                ' A budget button slides out its panel.
+                Assert.Equal(0, StartUi.Ctl(loMain, "pnlIncome").Width)
+                StartUi.Click(StartUi.Ctl(loMain, "btnBudget_Income"))
+                Assert.True(StartUi.Ctl(loMain, "pnlIncome").Width > 0)
+                loMain.Dispose()
             End Using
         Finally
             If Directory.Exists(ltKept) Then

@@ -383,9 +383,17 @@ Namespace System.Windows.Forms.DataVisualization.Charting
 
         Private Sub moDocument_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs) Handles moDocument.PrintPage
             Dim oMargins As Rectangle = e.MarginBounds
+            Dim sFontScale As Single = 1.0!
+            If Not moDocument.PrintController.IsPreview Then
+                ' On paper drawn in points, as Mono places printed text in points whatever the
+                ' page unit, and prints letters 100/72 as large.
+                e.Graphics.PageUnit = GraphicsUnit.Point
+                oMargins = New Rectangle(CInt(oMargins.X * 0.72), CInt(oMargins.Y * 0.72), CInt(oMargins.Width * 0.72), CInt(oMargins.Height * 0.72))
+                sFontScale = 0.72!
+            End If
             Dim dScale As Double = Math.Min(oMargins.Width / Math.Max(1, moChart.Width), oMargins.Height / Math.Max(1, moChart.Height))
             Dim oSize As New Size(CInt(moChart.Width * dScale), CInt(moChart.Height * dScale))
-            moChart.PaintChart(e.Graphics, New Rectangle(oMargins.Location, oSize))
+            moChart.PaintChart(e.Graphics, New Rectangle(oMargins.Location, oSize), sFontScale)
             e.HasMorePages = False
         End Sub
     End Class
@@ -448,7 +456,26 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             Return maSeaGreen(Index Mod maSeaGreen.Length)
         End Function
 
-        Friend Sub PaintChart(ByVal g As Graphics, ByVal Bounds As Rectangle)
+        ''' <summary>
+        ''' Letters are drawn at this share of their size: printing on Mono makes them 100/72 as
+        ''' large.
+        ''' </summary>
+        Private msFontScale As Single = 1.0!
+
+        Private Sub DrawText(ByVal g As Graphics, ByVal Text As String, ByVal TheFont As Font, ByVal TheBrush As Brush, ByVal X As Single, ByVal Y As Single)
+            Using oFont As New Font(TheFont.FontFamily, TheFont.Size * msFontScale, TheFont.Style)
+                g.DrawString(Text, oFont, TheBrush, X, Y)
+            End Using
+        End Sub
+
+        Private Sub DrawText(ByVal g As Graphics, ByVal Text As String, ByVal TheFont As Font, ByVal TheBrush As Brush, ByVal Box As RectangleF, Optional ByVal Format As StringFormat = Nothing)
+            Using oFont As New Font(TheFont.FontFamily, TheFont.Size * msFontScale, TheFont.Style)
+                g.DrawString(Text, oFont, TheBrush, Box, Format)
+            End Using
+        End Sub
+
+        Friend Sub PaintChart(ByVal g As Graphics, ByVal Bounds As Rectangle, Optional ByVal FontScale As Single = 1.0!)
+            msFontScale = FontScale
             If Bounds.Width <= 2 OrElse Bounds.Height <= 2 Then Exit Sub
             g.SmoothingMode = SmoothingMode.AntiAlias
             FillBack(g, Bounds, BackColor, BackSecondaryColor, BackGradientStyle)
@@ -520,7 +547,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             Using oBrush As New SolidBrush(TheTitle.ForeColor), oFormat As New StringFormat
                 oFormat.Alignment = StringAlignment.Center
                 oFormat.LineAlignment = StringAlignment.Far
-                g.DrawString(TheTitle.Text, TheTitle.Font, oBrush, oBox, oFormat)
+                DrawText(g, TheTitle.Text, TheTitle.Font, oBrush, oBox, oFormat)
             End Using
             Return Area
         End Function
@@ -572,7 +599,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 Using oBrush As New SolidBrush(oItem.Value)
                     g.FillRectangle(oBrush, oBox.Left + 4, sY + 2, 14, sLine - 8)
                 End Using
-                g.DrawString(oItem.Key, oFont, Brushes.Black, New RectangleF(oBox.Left + 22, sY, iWidth - 24, sLine))
+                DrawText(g, oItem.Key, oFont, Brushes.Black, New RectangleF(oBox.Left + 22, sY, iWidth - 24, sLine))
                 sY += sLine
             Next
             Area.Width -= iWidth + 6
@@ -602,7 +629,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                     Dim sRadius As Single = iSide * 0.33!
                     Dim oCenter As New PointF(CSng(oCircle.Left + iSide / 2 + Math.Cos(dAngle) * sRadius), CSng(oCircle.Top + iSide / 2 + Math.Sin(dAngle) * sRadius))
                     Dim oSize As SizeF = g.MeasureString(tLabel, Font)
-                    g.DrawString(tLabel, Font, Brushes.Black, oCenter.X - oSize.Width / 2, oCenter.Y - oSize.Height / 2)
+                    DrawText(g, tLabel, Font, Brushes.Black, oCenter.X - oSize.Width / 2, oCenter.Y - oSize.Height / 2)
                 End If
                 sStart += sSweep
             Next
@@ -667,7 +694,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 Do While dTick <= dMax + dStep / 1000
                     Dim sY As Single = fY(dTick)
                     g.DrawLine(oGrid, oPlot.Left, sY, oPlot.Right, sY)
-                    g.DrawString(dTick.ToString("N0"), oFont, Brushes.Black, New RectangleF(Area.Left, sY - sText, iLeft - Area.Left - 4, sText * 2), oFormat)
+                    DrawText(g, dTick.ToString("N0"), oFont, Brushes.Black, New RectangleF(Area.Left, sY - sText, iLeft - Area.Left - 4, sText * 2), oFormat)
                     dTick += dStep
                 Loop
             End Using
@@ -699,7 +726,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                     If tLabel.Length > 0 Then
                         Dim oSize As SizeF = g.MeasureString(tLabel, oFont)
                         Dim sLabelY As Single = If(dValue >= 0, sBarTop - oSize.Height, sBarTop + sHeight)
-                        g.DrawString(tLabel, oFont, Brushes.Black, sX + (sBar - oSize.Width) / 2, sLabelY)
+                        DrawText(g, tLabel, oFont, Brushes.Black, sX + (sBar - oSize.Width) / 2, sLabelY)
                     End If
                 Next
             Next
@@ -717,16 +744,16 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 Next
                 Dim iEvery As Integer = Math.Max(1, CInt(Math.Ceiling((sLabelWidth + 4) / Math.Max(1, sCategory))))
                 For i As Integer = 0 To iCount - 1 Step iEvery
-                    g.DrawString(oLabels(i), oFont, Brushes.Black, New RectangleF(oPlot.Left + sCategory * i - sCategory * (iEvery - 1) / 2, oPlot.Bottom + 2, sCategory * iEvery, sText + 2), oCenter)
+                    DrawText(g, oLabels(i), oFont, Brushes.Black, New RectangleF(oPlot.Left + sCategory * i - sCategory * (iEvery - 1) / 2, oPlot.Bottom + 2, sCategory * iEvery, sText + 2), oCenter)
                 Next
                 If TheArea.AxisX.Title.Length > 0 Then
-                    g.DrawString(TheArea.AxisX.Title, oFont, Brushes.Black, New RectangleF(oPlot.Left, oPlot.Bottom + sText + 8, oPlot.Width, sText * 2), oCenter)
+                    DrawText(g, TheArea.AxisX.Title, oFont, Brushes.Black, New RectangleF(oPlot.Left, oPlot.Bottom + sText + 8, oPlot.Width, sText * 2), oCenter)
                 End If
                 If TheArea.AxisY.Title.Length > 0 Then
                     Dim oState As GraphicsState = g.Save()
                     g.TranslateTransform(Area.Left, oPlot.Top + oPlot.Height / 2.0!)
                     g.RotateTransform(-90)
-                    g.DrawString(TheArea.AxisY.Title, oFont, Brushes.Black, New RectangleF(-oPlot.Height / 2.0!, 0, oPlot.Height, sText * 3), oCenter)
+                    DrawText(g, TheArea.AxisY.Title, oFont, Brushes.Black, New RectangleF(-oPlot.Height / 2.0!, 0, oPlot.Height, sText * 3), oCenter)
                     g.Restore(oState)
                 End If
             End Using
