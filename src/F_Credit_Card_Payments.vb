@@ -188,7 +188,7 @@ Public Class F_Credit_Card_Payments
         ' Populate print source with list from listview
         ' *********************************************************************************************
         Dim l_tCTLTLB As New C_ConvertListviewToListbox(lvwCards, LocalINIValues.PrintColumnSpacing, LocalINIValues.PrintFontSize, True)
-        Dim moPSCreditCards As New C_Print_Source(l_tCTLTLB.Listbox(False))
+        Dim moPSCreditCards As New C_Print_Source(l_tCTLTLB(False))
         l_tCTLTLB = Nothing
 
         With moPSCreditCards

@@ -383,6 +383,23 @@ Public Class LedgersTests
     End Sub
 
     <Fact>
+    Public Sub VoidingACheck_PutsItsMoneyBackInTheCushionAndKeepsTheRegisterTotal()
+        AddEntry(LedgerTransType.Withdraw, 42.5D, "Grocer", "101")
+        Dim oForm As New F_Transaction_Register
+        oForm.Show()
+        Ctl(Of ListView)(oForm, "lvwRegister").Items(0).Selected = True
+        Dim oAnswers As New Answers
+        oAnswers.Box("OK")
+        CallPrivate(oForm, "cmnuRegister_VoidCheck_Click", Nothing, EventArgs.Empty)
+
+        Assert.Equal(42.5D, Ledger(strCUSHION_KEY).CurrentBalance)
+        Dim oEntries As C_Transaction_Register_Entries = Register()
+        Assert.Empty(oEntries.UnclearedItems)
+        Assert.Equal("Void (check number 101)", oEntries.Items.Single(Function(x) x.CheckNumber = "101").Description)
+        Assert.Equal(-42.5D, oEntries.Items.Sum(Function(x) If(x.TransType = LedgerTransType.Add, x.Amount, -x.Amount)))
+    End Sub
+
+    <Fact>
     Public Sub BalanceChecking_PostsAnUnbalancedDifferenceToTheCushion()
         Post(strCUSHION_KEY, 100D)
         MainWindow()

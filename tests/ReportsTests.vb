@@ -175,6 +175,21 @@ Public Class ReportsTests
     End Sub
 
     <Fact>
+    Public Sub EditDebtToIncomeRow_LoadsAndSavesIt()
+        EnterDTI(DTISide.Income, "Salary", "5000")
+        Dim tKey As String = New C_DTIRatios(gtApp_DTIRatio_Path).IncomeItems.Single.Key
+        Dim oForm As New F_DTI_Row With {.Mode = FormMode.EditItem, .Side = DTISide.Income, .ItemKey = tKey}
+        oForm.Show()
+        Assert.Equal("Salary", Ctl(Of TextBox)(oForm, "txtDescription").Text)
+        Ctl(Of TextBox)(oForm, "txtAmount").Text = "5200"
+        Ctl(Of Button)(oForm, "btnOK").PerformClick()
+
+        Dim oRow As C_DTIRatio = New C_DTIRatios(gtApp_DTIRatio_Path).IncomeItems.Single
+        Assert.Equal(tKey, oRow.Key)
+        Assert.Equal(5200D, oRow.Amount)
+    End Sub
+
+    <Fact>
     Public Sub PrintSource_PagesTheLinesUnderHeaderAndFooter()
         Dim oList As New ListBox
         For i As Integer = 1 To 150

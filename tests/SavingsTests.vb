@@ -309,6 +309,81 @@ Public Class SavingsTests
         Assert.True(oForm.LedgersChanged)
         Assert.Equal(60D, New C_Ledgers(gtApp_Ledgers_Path).ItemByParentKey(strSPENDING_MONEY_KEY).CurrentBalance)
     End Sub
+
+    Private Function AddFund(ByVal Name As String) As String
+        Dim oFunds As New C_Special_Focuses(gtApp_Special_Focus_Path)
+        Dim oFund As New C_Special_Focus With {.Name = Name, .GoalAmount = 600D, .StartDate = New Date(2027, 1, 1), .ReachByDate = New Date(2027, 6, 30)}
+        oFunds.Add(oFund, True)
+        oFunds.Save()
+        Return oFund.Key
+    End Function
+
+    <Fact>
+    Public Sub EditSinkingFund_SavesTheNewGoalAndDate()
+        Dim tKey As String = AddFund("Roof")
+        Dim oForm As New F_Sinking_Fund With {.Mode = EventMode.EditEvent, .Key = tKey, .PaymentsStartDate = moStart}
+        oForm.Show()
+        Assert.Equal("600.00", Ctl(Of TextBox)(oForm, "txtGoalAmount").Text)
+        Ctl(Of TextBox)(oForm, "txtGoalAmount").Text = "900"
+        Ctl(Of DateTimePicker)(oForm, "dtpReachByDate").Value = New Date(2027, 9, 30)
+        Ctl(Of Button)(oForm, "btnOK").PerformClick()
+
+        Dim oFund As C_Special_Focus = New C_Special_Focuses(gtApp_Special_Focus_Path).Items.Single
+        Assert.Equal(tKey, oFund.Key)
+        Assert.Equal(900D, oFund.GoalAmount)
+        Assert.Equal("20270930", oFund.ReachByDateSortDate)
+    End Sub
+
+    <Fact>
+    Public Sub DeleteSinkingFund_AfterConfirming_RemovesItAndItsLedger()
+        Dim tKey As String = AddFund("Roof")
+        Dim oMain As F_MDIMain = NewMain()
+        Dim oAnswers As New Answers
+        oAnswers.Box("OK")
+
+        CallPrivate(oMain, "DeleteSinkingFund", tKey)
+
+        Assert.Equal(0, oAnswers.Left)
+        Assert.Equal(0, New C_Special_Focuses(gtApp_Special_Focus_Path).Count)
+        Assert.Null(New C_Ledgers(gtApp_Ledgers_Path).ItemByParentKey(tKey))
+    End Sub
+
+    <Fact>
+    Public Sub ReorderAndListAllSinkingFunds()
+        AddFund("A")
+        AddFund("B")
+        NewMain()
+        Dim oReorder As New F_Sinking_Fund_Reorder
+        oReorder.Show()
+        Ctl(Of ListView)(oReorder, "lvwSpecialFocuses").Items(0).Selected = True
+        Click(Ctl(Of Control)(oReorder, "picDown"))
+        Ctl(Of Button)(oReorder, "btnOK").PerformClick()
+        Assert.True(oReorder.ChangesMade)
+
+        Dim oList As New F_Sinking_Fund_List_All
+        oList.Show()
+        Dim lvw As ListView = Ctl(Of ListView)(oList, "lvwSpecialFocus")
+        Assert.Equal({"B", "A"}, lvw.Items.Cast(Of ListViewItem).Take(2).Select(Function(x) x.SubItems(0).Text.Trim).ToArray)
+        Assert.Equal("600.00", lvw.Items(0).SubItems(2).Text)
+    End Sub
+
+    <Fact>
+    Public Sub PreviewSpendingMoney_ListsTheComingGets()
+        Dim oMain As F_MDIMain = NewMain()
+        oMain.InitializeDataSet()
+        Dim oMoneys As New C_Spending_Moneys(gtApp_Spending_Money_Path)
+        oMoneys.Item(0).PayWeekday = DayOfWeek.Friday
+        oMoneys.Item(0).FundedOn = FundedOn.Both
+        oMoneys.Item(0).AmountChangeItems(0).NewAmount = 20D
+        oMoneys.Save()
+
+        Dim oForm As New F_Allowance_Preview
+        oForm.Show()
+
+        Dim oRows As List(Of ListViewItem) = Ctl(Of ListView)(oForm, "lvwAllowance_Future").Items.Cast(Of ListViewItem).ToList
+        Assert.Contains(oRows, Function(x) x.SubItems(3).Text.Trim.Length > 0)
+        Assert.Contains(oRows, Function(x) x.SubItems(4).Text.Trim = "20.00" AndAlso x.SubItems(2).Text.StartsWith("Fri"))
+    End Sub
 #End Region
 
 #Region "Set-aside rules"
