@@ -29,6 +29,7 @@ Public Class CardsTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        Answers.StopAll()
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
             f.Dispose()
         Next
@@ -94,6 +95,20 @@ Public Class CardsTests
     Private Class Answers
         Private ReadOnly moSteps As New Queue(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
         Private WithEvents moTimer As New Timer With {.Interval = 30}
+        Private Shared ReadOnly moLive As New List(Of Answers)
+
+        Public Sub New()
+            moLive.Add(Me)
+        End Sub
+
+        ''' <summary>Unanswered steps of a failed test must not answer the next test's dialogs.</summary>
+        Public Shared Sub StopAll()
+            For Each oAnswers As Answers In moLive
+                oAnswers.moTimer.Stop()
+                oAnswers.moTimer.Dispose()
+            Next
+            moLive.Clear()
+        End Sub
 
         Public Sub [Then](ByVal Match As Func(Of Form, Boolean), ByVal Act As Action(Of Form))
             moSteps.Enqueue(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(Match, Act))
