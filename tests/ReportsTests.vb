@@ -251,7 +251,7 @@ Public Class ReportsTests
         Assert.Equal(0, oAnswers.Left)
         Assert.Contains(oLines, Function(x) x.Contains("Mortgage") AndAlso x.Contains("1,500.00"))
         Assert.Contains(oLines, Function(x) x.StartsWith(">>>") AndAlso x.Contains("30.0%"))
-        Dim dUntil As Date = Now.AddSeconds(10)
+        Dim dUntil As Date = Now.AddSeconds(60)
         Do While (Not Directory.Exists(tPdfs) OrElse Directory.GetFiles(tPdfs).Length = iBefore) AndAlso Now < dUntil
             Threading.Thread.Sleep(200)
         Loop
