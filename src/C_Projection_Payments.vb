@@ -13,13 +13,6 @@ Public Class C_Projection_Payments
         moProjectionPayments.Remove(Item)
     End Sub
 
-    ''' <summary>
-    ''' Sorts the payments into date order.
-    ''' </summary>
-    Public Sub Sort()
-        moProjectionPayments.Sort(Function(x As C_Projection_Payment, y As C_Projection_Payment) x.PaymentSortDate.CompareTo(y.PaymentSortDate))
-    End Sub
-
     Public ReadOnly Property Count() As Integer
         Get
             Return moProjectionPayments.Count

@@ -424,13 +424,14 @@ Partial Public Class F_MDIMain
     ''' </summary>
     ''' ----------------------------------------------------------------------------
     Private Sub SlideOutSlider(ByRef Slider As Panel)
-        Slider.BringToFront()
         ' Widths run 1, 11, 21 and so on. The last width set is the largest such value not
         ' above miSidePanelWidth, e.g. 300 ends at 291. A width below 1 skips the loop and
         ' leaves the panel's width as it was.
         For liWidth As Integer = 1 To miSidePanelWidth Step 10
             Slider.Width = liWidth
         Next
+        ' Raised once it has a width: under Mono a zero-width panel has no mapped window to raise.
+        Slider.BringToFront()
     End Sub
 #End Region
 

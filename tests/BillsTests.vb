@@ -131,6 +131,41 @@ Public Class BillsTests
         Dim oNew As ToolStripMenuItem = CType(oMain.GetType.GetProperty("cmnuLA_Bills_ChangeNextPayment_New", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(oMain), ToolStripMenuItem)
         Assert.Equal("20270101", oNew.Tag)
     End Sub
+    ''' <summary>Answers the modal dialogs of a job in turn, as a user would.</summary>
+    Private Class Answers
+        Private ReadOnly moSteps As New Queue(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
+        Private WithEvents moTimer As New Timer With {.Interval = 30}
+
+        Public Sub [Then](ByVal Match As Func(Of Form, Boolean), ByVal Act As Action(Of Form))
+            moSteps.Enqueue(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(Match, Act))
+            moTimer.Start()
+        End Sub
+
+        Public Shared Function AllControls(ByVal Parent As Control) As IEnumerable(Of Control)
+            Dim oAll As New List(Of Control)
+            For Each c As Control In Parent.Controls
+                oAll.Add(c)
+                oAll.AddRange(AllControls(c))
+            Next
+            Return oAll
+        End Function
+
+        Private Sub moTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles moTimer.Tick
+            If moSteps.Count = 0 Then moTimer.Stop() : Exit Sub
+            For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
+                If f.Visible AndAlso f.Modal AndAlso moSteps.Peek.Key(f) Then
+                    moSteps.Dequeue().Value.Invoke(f)
+                    Exit For
+                End If
+            Next
+        End Sub
+
+        Public ReadOnly Property Left() As Integer
+            Get
+                Return moSteps.Count
+            End Get
+        End Property
+    End Class
 #End Region
 
 #Region "Jobs"
@@ -271,6 +306,7 @@ Public Class BillsTests
     Public Sub OneOnlinePayment_IsRecordedAsAPaidPaymentInTheHistory()
         Dim oLedgers As New C_Ledgers(gtApp_Ledgers_Path)
         oLedgers.Add(New C_Ledger With {.TypeOfLedger = LedgerType.Cushion, .ParentKey = strCUSHION_KEY})
+        oLedgers.ItemByParentKey(strCUSHION_KEY).AddTransaction(New C_Ledgers_Transaction With {.Amount = 100D, .TransType = LedgerTransType.Add, .TransactionDate = mdToday.AddDays(-5), .Description = "Test"})
         oLedgers.Save()
         Dim tKey As String = SaveBill(NewBill("Water", Monthly(5), PatternType.Monthly))
         Dim oForm As New F_Bill_One_Online_Payment With {.BillKey = tKey}
@@ -281,8 +317,10 @@ Public Class BillsTests
 
         Dim oPayment As C_Unscheduled_Payment = Bill(tKey).UnscheduledPayments.Single
         Assert.True(oPayment.HasDatePaid AndAlso oPayment.OneOnlinePayment)
-        Dim oHistoryPayment As C_Payment = oPayment.GetAsOneOnlinePayment
-        Assert.Equal({"25", "20270103"}, {oHistoryPayment.Amount.ToString("0"), oHistoryPayment.PayDateSortString})
+        Dim oHistory As New F_History_Payments With {.BillKey = tKey}
+        oHistory.Show()
+        Dim oRow As ListViewItem = Ctl(Of ListView)(oHistory, "lvwPayments").Items.Cast(Of ListViewItem).Single
+        Assert.Equal({New Date(2027, 1, 3).ToShortDateString, "25.00"}, {oRow.SubItems(3).Text, oRow.SubItems(4).Text})
     End Sub
 
     <Fact>
@@ -314,6 +352,49 @@ Public Class BillsTests
         Assert.Equal({900D, 80D, 900D, 80D, 900D, 80D}, oRows("Cash payments & set asides"))
     End Sub
 
+    <Fact>
+    Public Sub ExportProjection_WritesTheRowsToACommaFile()
+        SaveBill(NewBill("Rent", Monthly(1), PatternType.Monthly, 900D))
+        Dim oMain As New F_MDIMain
+        Projection(oMain)
+        Dim tFile As String = Path.Combine(mtRoot, "plan.csv")
+        Dim oAnswers As New Answers
+        oAnswers.Then(Function(f) TypeOf f Is F_Export_Type, Sub(f) CallPrivate(f, "lnkComma_LinkClicked", f, Nothing))
+        oAnswers.Then(Function(f) f.GetType.FullName.Contains("CommonDialog"),
+                      Sub(f)
+                          Answers.AllControls(f).OfType(Of ComboBox)().First(Function(c) c.GetType Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = tFile
+                          Answers.AllControls(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Save").PerformClick()
+                      End Sub)
+        CallPrivate(oMain, "mnuProjection_Iwantto_Export_Click", oMain, EventArgs.Empty)
+
+        Assert.Equal(0, oAnswers.Left)
+        Assert.Contains(File.ReadAllLines(tFile), Function(x) x.Trim.StartsWith("Rent,900.00,"))
+        Assert.Equal(tFile, LocalINIValues.PlanExportCSVPath)
+    End Sub
+    <Fact>
+    Public Sub LinkToSaving_FromTheBillMenu_LinksTheBillToTheSaving()
+        Dim oSavings As New C_Savings(gtApp_Savings_Path)
+        Dim oSaving As New C_Saving With {.Name = "Car", .TypeOfSavings = SavingsType.Fixed}
+        oSavings.Add(oSaving, True)
+        oSavings.Save()
+        Dim tKey As String = SaveBill(NewBill("Car repairs", Monthly(1), PatternType.Monthly))
+        ' The dialog's grey-out creates the main window's handle; its start-up must not run here.
+        Dim oMain As New F_MDIMain
+        Dim oKeyField As FieldInfo = If(GetType(Control).GetField("HandleCreatedEvent", BindingFlags.NonPublic Or BindingFlags.Static),
+                                        GetType(Control).GetField("EventHandleCreated", BindingFlags.NonPublic Or BindingFlags.Static))
+        Dim oEvents As ComponentModel.EventHandlerList = DirectCast(GetType(ComponentModel.Component).GetProperty("Events", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(oMain, Nothing), ComponentModel.EventHandlerList)
+        oEvents.RemoveHandler(oKeyField.GetValue(Nothing), oEvents(oKeyField.GetValue(Nothing)))
+        oMain.GetType.GetField("moBill", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(oMain, Bill(tKey))
+        Dim oAnswers As New Answers
+        oAnswers.Then(Function(f) TypeOf f Is F_LinkToSaving, Sub(f) Ctl(Of Button)(f, "btnOK").PerformClick())
+
+        CallPrivate(oMain, "cmnuLA_Bills_Opening", oMain, New ComponentModel.CancelEventArgs)
+        CallPrivate(oMain, "cmnuLA_Bills_LinkToSaving_Click", oMain, EventArgs.Empty)
+
+        Assert.Equal(0, oAnswers.Left)
+        Assert.Equal({oSaving.Key, "Savings"}, {Bill(tKey).LinkLedgerKey, Bill(tKey).LinkLedgerType.ToString})
+        Assert.True(New C_Bills(gtApp_Bills_Path).LedgerIsLinked(oSaving.Key))
+    End Sub
 #End Region
 
 #Region "Rules"
@@ -349,12 +430,16 @@ Public Class BillsTests
     End Sub
 
     <Fact>
-    Public Sub LeadTime_PaysEarlier_AndPastDuePaymentsAreDropped()
+    Public Sub LeadTime_PaysWorkdaysEarlier_PastDueIsJudgedOnTheDueDate()
         Dim oBill As C_Bill = NewBill("Card", Monthly(4), PatternType.Monthly)
         oBill.PaymentLeadTime = 5
+        Dim oPayments As New C_Projection_Payments
+        oPayments.Add(New C_Projection_Payment With {.PaymentDate = New Date(2026, 12, 31)})
+        oPayments.Add(New C_Projection_Payment With {.PaymentDate = mdToday})
 
-        ' 4 Jan less five days falls before the first column and is past due.
-        Assert.Equal({"20270130=100", "20270227=100"}, Payments(oBill).Take(2).ToArray)
+        ' Due 4 Jan (in range), paid five workdays before it, on 28 Dec.
+        Assert.Equal({"20261228=100", "20270128=100"}, Payments(oBill).Take(2).ToArray)
+        Assert.Equal({"20270101"}, New C_Remove_Payments_Past_Due(oPayments, Dates().PaymentOverdueDate).ProjectionPayments.Items.Select(Function(x) x.PaymentSortDate).ToArray)
     End Sub
 
     <Fact>
