@@ -46,17 +46,20 @@ End Class
 Public Class StartTests
     Implements IDisposable
 
-    Private ReadOnly mtTemp As String = Path.Combine(Path.GetTempPath(), "arb_start_" & Guid.NewGuid.ToString("N"))
+    ' The licence stand-in's evaluation records. Each test starts as a machine it has not seen; the
+    ' records that were there are put back after it.
+    Private ReadOnly mtRecords As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData),
+                                                        "arealbudget-licence-standin", "records.txt")
+    Private ReadOnly mtKept As String = mtRecords & ".kept_" & Guid.NewGuid.ToString("N")
 
     Public Sub New()
-        Directory.CreateDirectory(mtTemp)
-        ' The licence stand-in keeps this run's evaluation record here, not in the user's own.
-        Environment.SetEnvironmentVariable("AREALBUDGET_LICENCE_DATA", Path.Combine(mtTemp, "licence.txt"))
+        Directory.CreateDirectory(Path.GetDirectoryName(mtRecords))
+        If File.Exists(mtRecords) Then File.Move(mtRecords, mtKept)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Environment.SetEnvironmentVariable("AREALBUDGET_LICENCE_DATA", Nothing)
-        Directory.Delete(mtTemp, True)
+        File.Delete(mtRecords)
+        If File.Exists(mtKept) Then File.Move(mtKept, mtRecords)
     End Sub
 
     <Fact>
@@ -118,7 +121,7 @@ Public Class StartTests
     <Fact>
     Public Sub AStartAfterTheEvaluationEndsIsCancelled()
         ' This machine's evaluation began 31 days ago, one day past its 30.
-        File.WriteAllText(Path.Combine(mtTemp, "licence.txt"),
+        File.WriteAllText(mtRecords,
                           "A Real Budget|" & Environment.MachineName & "=" & Date.Today.AddDays(-31).ToString("yyyy-MM-dd") & vbLf)
         Using loUi As New StartUi With {.Answer = DialogResult.No}
             Dim loStart As New C_DNA_Initialization(False)

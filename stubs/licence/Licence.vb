@@ -4,8 +4,7 @@
 '     "A Real Budget Licence.exe" status|activate <product> <machine> [<code>]
 ' and reads back the lines "state=evaluation|expired", "expires=yyyy-MM-dd" and, for activate,
 ' "code=refused".
-' It keeps one evaluation record per product and machine in its record file (AREALBUDGET_LICENCE_DATA,
-' else arealbudget-licence-standin/records.txt in the user's local application data): the first
+' It keeps one evaluation record per product and machine in its record file (arealbudget-licence-standin/records.txt in the user's local application data): the first
 ' request starts a 30-day evaluation on that day. It refuses every activation code; nothing here can
 ' activate the program.
 Imports System
@@ -23,11 +22,8 @@ Module M_Licence
             Return 2
         End If
 
-        Dim ltFile As String = Environment.GetEnvironmentVariable("AREALBUDGET_LICENCE_DATA")
-        If String.IsNullOrEmpty(ltFile) Then
-            ltFile = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData),
-                                  "arealbudget-licence-standin", "records.txt")
-        End If
+        Dim ltFile As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData),
+                                            "arealbudget-licence-standin", "records.txt")
 
         ' One line a record: product|machine=yyyy-MM-dd (the evaluation's first day)
         Dim loRecords As New Dictionary(Of String, String)
