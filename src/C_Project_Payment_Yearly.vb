@@ -84,6 +84,14 @@ Public Class C_Project_Payment_Yearly
 #Region " Private Code "
 
 
+    ''' <summary>
+    ''' The bill's pattern dates, as sort dates in date order, from the lifespan start to EndDate.
+    ''' The weekly and monthly projections inherit this class and give their own pattern's dates.
+    ''' </summary>
+    Protected Overridable Function PatternDates(ByVal Bill As C_Bill, ByVal EndDate As C_Date) As List(Of String)
+        Return Bill.YearlyPattern.GetDatesInRange(Bill.LifeSpan.StartDate, EndDate.BaseDate)
+    End Function
+
     Private Sub BuildDatesForYearly(ByVal SkipAdjustments As Boolean)
         ' This is the date processing for a pattern with a yearly reoccurance
         ' As in every 3rd year or every 5th year.
@@ -91,7 +99,7 @@ Public Class C_Project_Payment_Yearly
         Dim cleanDates As New List(Of String)
         ' Dates run from the lifespan start, not the projection start, so earlier occurrences
         ' still count toward OccursTimes.
-        cleanDates = moBill.YearlyPattern.GetDatesInRange(moBill.LifeSpan.StartDate, moProjectionDates.PaymentsEndDate(-1).BaseDate)
+        cleanDates = PatternDates(moBill, moProjectionDates.PaymentsEndDate(-1))
 
         Dim intOccursTimesCount As Integer = 1
 
