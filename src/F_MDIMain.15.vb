@@ -804,10 +804,10 @@ Partial Public Class F_MDIMain
                 lblStaticStatus.Text = String.Empty
                 lblStaticStatus.Visible = False
 
-                ' Without a static plan, the Development compile mode pins the current date to
-                ' compDate, and every other mode uses the clock.
+                ' Without a static plan, a Custom compile mode pins the current date to compDate,
+                ' and every other mode uses the clock.
                 Select Case compMode
-                    Case CompileMode.Development
+                    Case CompileMode.Custom
                         M_Common.goCurrentDate.BaseDate = compDate
                     Case Else
                         M_Common.goCurrentDate.BaseDate = Now

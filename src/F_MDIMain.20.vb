@@ -39,6 +39,7 @@ Partial Public Class F_MDIMain
         Development = 0
         Alpha = 1
         Live = 2
+        Custom = 3
     End Enum
 End Class
 #Enable Warning BC42105 ' Function doesn't return a value on all code paths
