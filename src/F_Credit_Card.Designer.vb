@@ -151,6 +151,7 @@ Partial Class F_Credit_Card
         Me.cmbHowPaid.Location = New System.Drawing.Point(170, 143)
         Me.cmbHowPaid.Size = New System.Drawing.Size(190, 21)
         Me.cmbHowPaid.Name = "cmbHowPaid"
+        Me.cmbHowPaid.DisplayMember = "DisplayText"
         Me.cmbHowPaid.TabIndex = 10
         '
         'lblOnWeekend
@@ -168,6 +169,7 @@ Partial Class F_Credit_Card
         Me.cmbOnWeekend.Location = New System.Drawing.Point(170, 169)
         Me.cmbOnWeekend.Size = New System.Drawing.Size(190, 21)
         Me.cmbOnWeekend.Name = "cmbOnWeekend"
+        Me.cmbOnWeekend.DisplayMember = "DisplayText"
         Me.cmbOnWeekend.TabIndex = 12
         '
         'chkRefundsAsPayments

@@ -71,6 +71,7 @@ Partial Class F_Credit_Card_Transaction
         Me.cmbType.Location = New System.Drawing.Point(100, 38)
         Me.cmbType.Size = New System.Drawing.Size(160, 21)
         Me.cmbType.Name = "cmbType"
+        Me.cmbType.DisplayMember = "DisplayText"
         Me.cmbType.TabIndex = 3
         '
         'lblDescription
@@ -103,6 +104,7 @@ Partial Class F_Credit_Card_Transaction
         Me.cmbCategories.Location = New System.Drawing.Point(100, 91)
         Me.cmbCategories.Size = New System.Drawing.Size(260, 21)
         Me.cmbCategories.Name = "cmbCategories"
+        Me.cmbCategories.DisplayMember = "DisplayText"
         Me.cmbCategories.TabIndex = 7
         '
         'lblMemo
