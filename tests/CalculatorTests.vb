@@ -13,6 +13,8 @@ Public Class CalculatorTests
         M_Common.gtDecimalPoint = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
         M_Common.gtGroupSeparator = Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberGroupSeparator
         M_Common.gtApp_CC_Path = Path.Combine(mtTemp, "IncComp_debt_credit_cards.xml")
+        ' The calculators run without the main window; a test before may leave its disposed one here.
+        M_Common.moF_MDIMain = Nothing
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
