@@ -87,9 +87,16 @@ Public Class F_Map_Transaction_File
     End Sub
 
     ''' <summary>
-    ''' A map needs a first row, a date column and at least one amount column.
+    ''' A map needs a first row, a date column and at least one amount column. The typed numbers
+    ''' are put into Value first: Mono's NumericUpDown leaves a typed number out of Value when it
+    ''' is the first change after the control set its own text.
     ''' </summary>
     Private Function MapIsValid() As Boolean
+        Dim lcTyped As Decimal
+        For Each loNud As NumericUpDown In New NumericUpDown() {nudFirstRowOfData, nudDateColumn, nudCheckNumberColumn, nudDescriptionColumn, _
+                                                                nudCategoryColumn, nudDebitColumn, nudCreditColumn, nudStatusColumn}
+            If Decimal.TryParse(loNud.Text, lcTyped) Then loNud.Value = Math.Min(Math.Max(lcTyped, loNud.Minimum), loNud.Maximum)
+        Next
         If nudFirstRowOfData.Value < 1 Then
             DisplayError("The first row of data must be 1 or more", "Error", False)
             nudFirstRowOfData.Focus()

@@ -266,7 +266,8 @@ Public Class LedgersTests
         oForm.MapType = MapType.CheckingAccount
         oForm.Show()
         Ctl(Of NumericUpDown)(oForm, "nudFirstRowOfData").Value = 2
-        Ctl(Of NumericUpDown)(oForm, "nudDateColumn").Value = 1
+        ' Typed, as a user does (under Mono a first typed change does not reach Value by itself).
+        Ctl(Of NumericUpDown)(oForm, "nudDateColumn").Text = "1"
         Ctl(Of NumericUpDown)(oForm, "nudDescriptionColumn").Value = 3
         Ctl(Of NumericUpDown)(oForm, "nudDebitColumn").Value = 4
         Ctl(Of Button)(oForm, "btnOK").PerformClick()
