@@ -121,7 +121,7 @@ Partial Public Class F_MDIMain
           ' menu passes True.
           loDNA_Initialize = New C_DNA_Initialization(False)
           If loDNA_Initialize.AppCancelled Then
-            System.Windows.Forms.Application.Exit()
+            End
             Exit Sub
           End If
         Case Else
