@@ -158,14 +158,7 @@ Public Class F_Amount_Changes
             Exit Sub
         End If
 
-        Dim oLifespan As C_Lifespan
-        If rdoOccurs.Checked Then
-            oLifespan = New C_Lifespan(M_Enums.LifespanEnding.OccursNTimes, dtpStart.Value.Date, Convert.ToInt32(nudOccurs.Value))
-        ElseIf rdoStopDate.Checked Then
-            oLifespan = New C_Lifespan(M_Enums.LifespanEnding.StopDate, dtpStart.Value.Date, 0, dtpStop.Value.Date)
-        Else
-            oLifespan = New C_Lifespan(M_Enums.LifespanEnding.NoEndDate, dtpStart.Value.Date)
-        End If
+        Dim oLifespan As C_Lifespan = (New C_Show_Pattern_Tabs).ReadLifespan(dtpStart, rdoOccurs, nudOccurs, rdoStopDate, dtpStop)
         If oLifespan.AnError Then
             DisplayError(oLifespan.ErrorMsg, "Error", False)
             Exit Sub

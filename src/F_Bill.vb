@@ -88,7 +88,8 @@ Public Class F_Bill
     Private Sub btnMonthlyAddDay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMonthlyAddDay.Click
         Dim oItem As C_ComboboxItemWithTag = CType(cmbMonthlyDayInMonth.SelectedItem, C_ComboboxItemWithTag)
         If oItem Is Nothing Then Exit Sub
-        AddMonthlyDay(oItem.ItemTag, oItem.DisplayText)
+        Dim oShow As New C_Show_Pattern_Tabs
+        oShow.AddMonthlyDay(lvwMonthlyDays, oItem.ItemTag, oItem.DisplayText)
     End Sub
 
     Private Sub btnMonthlyRemoveDay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMonthlyRemoveDay.Click
@@ -133,15 +134,6 @@ Public Class F_Bill
 #End Region
 
 #Region " Private "
-
-    Private Sub AddMonthlyDay(ByVal Tag As String, ByVal Text As String)
-        For Each oItem As ListViewItem In lvwMonthlyDays.Items
-            If oItem.Tag.ToString = Tag Then Exit Sub
-        Next
-        Dim oNew As New ListViewItem(Text)
-        oNew.Tag = Tag
-        lvwMonthlyDays.Items.Add(oNew)
-    End Sub
 
     ''' <summary>
     ''' The card list is offered for payment by card only; an unscheduled bill has no amount,
@@ -206,13 +198,7 @@ Public Class F_Bill
                 Return False
             End If
 
-            If rdoOccurs.Checked Then
-                oLifespan = New C_Lifespan(M_Enums.LifespanEnding.OccursNTimes, dtpStart.Value.Date, Convert.ToInt32(nudOccurs.Value))
-            ElseIf rdoStopDate.Checked Then
-                oLifespan = New C_Lifespan(M_Enums.LifespanEnding.StopDate, dtpStart.Value.Date, 0, dtpStop.Value.Date)
-            Else
-                oLifespan = New C_Lifespan(M_Enums.LifespanEnding.NoEndDate, dtpStart.Value.Date)
-            End If
+            oLifespan = (New C_Show_Pattern_Tabs).ReadLifespan(dtpStart, rdoOccurs, nudOccurs, rdoStopDate, dtpStop)
             If oLifespan.AnError Then
                 DisplayError(oLifespan.ErrorMsg, "Error", False)
                 Return False
@@ -288,19 +274,8 @@ Public Class F_Bill
         nudPaymentLeadTime.Value = Math.Min(nudPaymentLeadTime.Maximum, oBill.PaymentLeadTime)
         chkShowWhenNoPayments.Checked = oBill.ShowWhenNoPaymentsScheduled
 
-        With oBill.LifeSpan
-            If .StartDateSortString.Length > 0 Then dtpStart.Value = .StartDate
-            Select Case .LifespanEnd
-                Case M_Enums.LifespanEnding.OccursNTimes
-                    rdoOccurs.Checked = True
-                    nudOccurs.Value = Math.Max(1, .OccursTimes)
-                Case M_Enums.LifespanEnding.StopDate
-                    rdoStopDate.Checked = True
-                    dtpStop.Value = .StopDate
-                Case Else
-                    rdoNoEndDate.Checked = True
-            End Select
-        End With
+        Dim oShow As New C_Show_Pattern_Tabs
+        oShow.ShowLifespan(oBill.LifeSpan, dtpStart, rdoOccurs, nudOccurs, rdoStopDate, dtpStop, rdoNoEndDate)
 
         For i As Integer = 0 To clbHolidays.Items.Count - 1
             If oBill.Holidays.Contains(CType(clbHolidays.Items(i), C_Holiday).Key) Then clbHolidays.SetItemChecked(i, True)
@@ -309,58 +284,16 @@ Public Class F_Bill
         Select Case oBill.TypeOfPattern
             Case M_Enums.PatternType.Weekly
                 tabPattern.SelectedTab = tabWeekly
-                With oBill.WeeklyPattern
-                    nudWeeklyEveryNWeeks.Value = Math.Max(1, .EveryNthWeek)
-                    Dim oRadios() As RadioButton = {rdoWeekly0, rdoWeekly1, rdoWeekly2, rdoWeekly3, rdoWeekly4, rdoWeekly5, rdoWeekly6}
-                    oRadios(.WeekdayNumber - 1).Checked = True
-                End With
+                oShow.ShowWeeklyTab(oBill.WeeklyPattern, nudWeeklyEveryNWeeks, tabWeekly)
             Case M_Enums.PatternType.Monthly
                 tabPattern.SelectedTab = tabMonthly
-                With oBill.MonthlyPattern
-                    Select Case .TypeOfPattern
-                        Case M_Enums.TypeOfMonthlyPattern.NthDay
-                            rdoMonthlyDayInMonth.Checked = True
-                            For Each iDay As Integer In .NthValue
-                                SelectComboboxItemByTag(cmbMonthlyDayInMonth, iDay.ToString)
-                                AddMonthlyDay(iDay.ToString, cmbMonthlyDayInMonth.Text)
-                            Next
-                        Case M_Enums.TypeOfMonthlyPattern.NthWorkday
-                            rdoMonthlyWorkday.Checked = True
-                            SelectComboboxItemByTag(cmbMonthlyWorkdayInMonth, .NthValue(0).ToString)
-                        Case Else
-                            rdoMonthlyOrdinal.Checked = True
-                            SelectComboboxItemByTag(cmbMonthlyWeekInMonth, .NthValue(0).ToString)
-                            SelectComboboxItemByTag(cmbMonthlyDayOfWeek, .OrdinalSelectionPattern.ToString)
-                    End Select
-                    If .MonthlyProgressionPattern = M_Enums.MonthlyProgression.EveryNMonths Then
-                        rdoMonthlyEveryMMonths.Checked = True
-                        nudMonthlyEveryMMonths.Value = Math.Max(1, .EveryMMonths)
-                    Else
-                        rdoMonthlyInMonths.Checked = True
-                        Dim oMonths() As CheckBox = {chkMonth1, chkMonth2, chkMonth3, chkMonth4, chkMonth5, chkMonth6, chkMonth7, chkMonth8, chkMonth9, chkMonth10, chkMonth11, chkMonth12}
-                        For i As Integer = 0 To 11
-                            oMonths(i).Checked = .Months(i)
-                        Next
-                    End If
-                End With
+                oShow.ShowMonthlyTab(oBill.MonthlyPattern, rdoMonthlyDayInMonth, cmbMonthlyDayInMonth, lvwMonthlyDays, rdoMonthlyWorkday, cmbMonthlyWorkdayInMonth, _
+                                     rdoMonthlyOrdinal, cmbMonthlyWeekInMonth, cmbMonthlyDayOfWeek, rdoMonthlyEveryMMonths, nudMonthlyEveryMMonths, rdoMonthlyInMonths, grpMonths)
             Case M_Enums.PatternType.Yearly
                 tabPattern.SelectedTab = tabYearly
-                With oBill.YearlyPattern
-                    Select Case .TypeOfPattern
-                        Case M_Enums.TypeOfYearlyPattern.NthDay
-                            rdoYearlyDayInMonth.Checked = True
-                            SelectComboboxItemByTag(cmbYearlyDayInMonth, .NthValue.ToString)
-                        Case M_Enums.TypeOfYearlyPattern.NthWorkday
-                            rdoYearlyWorkday.Checked = True
-                            SelectComboboxItemByTag(cmbYearlyWorkdayInMonth, .NthValue.ToString)
-                        Case Else
-                            rdoYearlyOrdinal.Checked = True
-                            SelectComboboxItemByTag(cmbYearlyWeekInMonth, .NthValue.ToString)
-                            SelectComboboxItemByTag(cmbYearlyDayOfWeek, .OrdinalSelectionPattern.ToString)
-                    End Select
-                    SelectComboboxItemByTag(cmbYearlyMonth, .SelectedMonth.ToString)
-                    nudYearlyEveryYYears.Value = Math.Max(1, .EveryYYears)
-                End With
+                oShow.ShowYearlyTab(oBill.YearlyPattern, rdoYearlyDayInMonth, rdoYearlyWorkday, rdoYearlyOrdinal, cmbYearlyDayInMonth, cmbYearlyWorkdayInMonth, _
+                                    cmbYearlyWeekInMonth, cmbYearlyDayOfWeek, cmbYearlyMonth)
+                nudYearlyEveryYYears.Value = Math.Max(1, oBill.YearlyPattern.EveryYYears)
         End Select
 
     End Sub

@@ -20,19 +20,9 @@ Public Class F_Holiday
             With oHoliday
                 txtName.Text = .Name
                 mtOrigName = .Name
-                Select Case .Pattern.TypeOfPattern
-                    Case M_Enums.TypeOfYearlyPattern.NthDay
-                        rdoDayInTheMonth.Checked = True
-                        SelectComboboxItemByTag(cmbDayInMonth, .Pattern.NthValue.ToString)
-                    Case M_Enums.TypeOfYearlyPattern.NthWorkday
-                        rdoWorkdayInTheMonth.Checked = True
-                        SelectComboboxItemByTag(cmbWorkdayInMonth, .Pattern.NthValue.ToString)
-                    Case Else
-                        rdoWeekdayInTheMonth.Checked = True
-                        SelectComboboxItemByTag(cmbWeekInTheMonth, .Pattern.NthValue.ToString)
-                        SelectComboboxItemByTag(cmbDayOfWeek, .Pattern.OrdinalSelectionPattern.ToString)
-                End Select
-                SelectComboboxItemByTag(cmbMonth, .Pattern.SelectedMonth.ToString)
+                Dim oShow As New C_Show_Pattern_Tabs
+                oShow.ShowYearlyTab(.Pattern, rdoDayInTheMonth, rdoWorkdayInTheMonth, rdoWeekdayInTheMonth, cmbDayInMonth, cmbWorkdayInMonth, _
+                                    cmbWeekInTheMonth, cmbDayOfWeek, cmbMonth)
                 nudNumberDays.Value = Math.Max(1, .NumberDays)
                 chkObserveOnWeekend.Checked = .ObserveOnWeekend
             End With

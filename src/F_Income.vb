@@ -76,7 +76,8 @@ Public Class F_Income
     Private Sub btnMonthlyAddDay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMonthlyAddDay.Click
         Dim oItem As C_ComboboxItemWithTag = CType(cmbMonthlyDayInMonth.SelectedItem, C_ComboboxItemWithTag)
         If oItem Is Nothing Then Exit Sub
-        AddMonthlyDay(oItem.ItemTag, oItem.DisplayText)
+        Dim oShow As New C_Show_Pattern_Tabs
+        oShow.AddMonthlyDay(lvwMonthlyDays, oItem.ItemTag, oItem.DisplayText)
     End Sub
 
     Private Sub btnMonthlyRemoveDay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMonthlyRemoveDay.Click
@@ -115,15 +116,6 @@ Public Class F_Income
 #End Region
 
 #Region " Private "
-
-    Private Sub AddMonthlyDay(ByVal Tag As String, ByVal Text As String)
-        For Each oItem As ListViewItem In lvwMonthlyDays.Items
-            If oItem.Tag.ToString = Tag Then Exit Sub
-        Next
-        Dim oNew As New ListViewItem(Text)
-        oNew.Tag = Tag
-        lvwMonthlyDays.Items.Add(oNew)
-    End Sub
 
     ''' <summary>
     ''' Hourly pay is projected for weekly and monthly patterns only, so the hourly choice and the
@@ -225,14 +217,7 @@ Public Class F_Income
             Return False
         End If
 
-        Dim oLifespan As C_Lifespan
-        If rdoOccurs.Checked Then
-            oLifespan = New C_Lifespan(M_Enums.LifespanEnding.OccursNTimes, dtpStart.Value.Date, Convert.ToInt32(nudOccurs.Value))
-        ElseIf rdoStopDate.Checked Then
-            oLifespan = New C_Lifespan(M_Enums.LifespanEnding.StopDate, dtpStart.Value.Date, 0, dtpStop.Value.Date)
-        Else
-            oLifespan = New C_Lifespan(M_Enums.LifespanEnding.NoEndDate, dtpStart.Value.Date)
-        End If
+        Dim oLifespan As C_Lifespan = (New C_Show_Pattern_Tabs).ReadLifespan(dtpStart, rdoOccurs, nudOccurs, rdoStopDate, dtpStop)
         If oLifespan.AnError Then
             DisplayError(oLifespan.ErrorMsg, "Error", False)
             Return False
@@ -302,19 +287,8 @@ Public Class F_Income
         SelectComboboxItemByTag(cmbOnWeekend, CInt(oIncome.OnWeekend).ToString)
         nudPaycheckDelay.Value = oIncome.PaycheckDelay
 
-        With oIncome.LifeSpan
-            If .StartDateSortString.Length > 0 Then dtpStart.Value = .StartDate
-            Select Case .LifespanEnd
-                Case M_Enums.LifespanEnding.OccursNTimes
-                    rdoOccurs.Checked = True
-                    nudOccurs.Value = Math.Max(1, .OccursTimes)
-                Case M_Enums.LifespanEnding.StopDate
-                    rdoStopDate.Checked = True
-                    dtpStop.Value = .StopDate
-                Case Else
-                    rdoNoEndDate.Checked = True
-            End Select
-        End With
+        Dim oShow As New C_Show_Pattern_Tabs
+        oShow.ShowLifespan(oIncome.LifeSpan, dtpStart, rdoOccurs, nudOccurs, rdoStopDate, dtpStop, rdoNoEndDate)
 
         For i As Integer = 0 To clbHolidays.Items.Count - 1
             If oIncome.Holidays.Contains(CType(clbHolidays.Items(i), C_Holiday).Key) Then clbHolidays.SetItemChecked(i, True)
@@ -334,58 +308,16 @@ Public Class F_Income
                 End With
             Case M_Enums.PatternType.Weekly
                 tabPattern.SelectedTab = tabWeekly
-                With oIncome.WeeklyPattern
-                    nudWeeklyEveryNWeeks.Value = Math.Max(1, .EveryNthWeek)
-                    Dim oRadios() As RadioButton = {rdoWeekly0, rdoWeekly1, rdoWeekly2, rdoWeekly3, rdoWeekly4, rdoWeekly5, rdoWeekly6}
-                    oRadios(.WeekdayNumber - 1).Checked = True
-                End With
+                oShow.ShowWeeklyTab(oIncome.WeeklyPattern, nudWeeklyEveryNWeeks, tabWeekly)
             Case M_Enums.PatternType.Monthly
                 tabPattern.SelectedTab = tabMonthly
-                With oIncome.MonthlyPattern
-                    Select Case .TypeOfPattern
-                        Case M_Enums.TypeOfMonthlyPattern.NthDay
-                            rdoMonthlyDayInMonth.Checked = True
-                            For Each iDay As Integer In .NthValue
-                                SelectComboboxItemByTag(cmbMonthlyDayInMonth, iDay.ToString)
-                                AddMonthlyDay(iDay.ToString, cmbMonthlyDayInMonth.Text)
-                            Next
-                        Case M_Enums.TypeOfMonthlyPattern.NthWorkday
-                            rdoMonthlyWorkday.Checked = True
-                            SelectComboboxItemByTag(cmbMonthlyWorkdayInMonth, .NthValue(0).ToString)
-                        Case Else
-                            rdoMonthlyOrdinal.Checked = True
-                            SelectComboboxItemByTag(cmbMonthlyWeekInMonth, .NthValue(0).ToString)
-                            SelectComboboxItemByTag(cmbMonthlyDayOfWeek, .OrdinalSelectionPattern.ToString)
-                    End Select
-                    If .MonthlyProgressionPattern = M_Enums.MonthlyProgression.EveryNMonths Then
-                        rdoMonthlyEveryMMonths.Checked = True
-                        nudMonthlyEveryMMonths.Value = Math.Max(1, .EveryMMonths)
-                    Else
-                        rdoMonthlyInMonths.Checked = True
-                        Dim oMonths() As CheckBox = {chkMonth1, chkMonth2, chkMonth3, chkMonth4, chkMonth5, chkMonth6, chkMonth7, chkMonth8, chkMonth9, chkMonth10, chkMonth11, chkMonth12}
-                        For i As Integer = 0 To 11
-                            oMonths(i).Checked = .Months(i)
-                        Next
-                    End If
-                End With
+                oShow.ShowMonthlyTab(oIncome.MonthlyPattern, rdoMonthlyDayInMonth, cmbMonthlyDayInMonth, lvwMonthlyDays, rdoMonthlyWorkday, cmbMonthlyWorkdayInMonth, _
+                                     rdoMonthlyOrdinal, cmbMonthlyWeekInMonth, cmbMonthlyDayOfWeek, rdoMonthlyEveryMMonths, nudMonthlyEveryMMonths, rdoMonthlyInMonths, grpMonths)
             Case M_Enums.PatternType.Yearly
                 tabPattern.SelectedTab = tabYearly
-                With oIncome.YearlyPattern
-                    Select Case .TypeOfPattern
-                        Case M_Enums.TypeOfYearlyPattern.NthDay
-                            rdoYearlyDayInMonth.Checked = True
-                            SelectComboboxItemByTag(cmbYearlyDayInMonth, .NthValue.ToString)
-                        Case M_Enums.TypeOfYearlyPattern.NthWorkday
-                            rdoYearlyWorkday.Checked = True
-                            SelectComboboxItemByTag(cmbYearlyWorkdayInMonth, .NthValue.ToString)
-                        Case Else
-                            rdoYearlyOrdinal.Checked = True
-                            SelectComboboxItemByTag(cmbYearlyWeekInMonth, .NthValue.ToString)
-                            SelectComboboxItemByTag(cmbYearlyDayOfWeek, .OrdinalSelectionPattern.ToString)
-                    End Select
-                    SelectComboboxItemByTag(cmbYearlyMonth, .SelectedMonth.ToString)
-                    nudYearlyEveryYYears.Value = Math.Max(1, .EveryYYears)
-                End With
+                oShow.ShowYearlyTab(oIncome.YearlyPattern, rdoYearlyDayInMonth, rdoYearlyWorkday, rdoYearlyOrdinal, cmbYearlyDayInMonth, cmbYearlyWorkdayInMonth, _
+                                    cmbYearlyWeekInMonth, cmbYearlyDayOfWeek, cmbYearlyMonth)
+                nudYearlyEveryYYears.Value = Math.Max(1, oIncome.YearlyPattern.EveryYYears)
         End Select
 
     End Sub
