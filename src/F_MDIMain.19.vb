@@ -588,7 +588,7 @@ Partial Public Class F_MDIMain
         lvwCol.Text = ColText
         lvwCol.Width = ColWidth
         lvwCol.TextAlign = ColAlign
-        lvwProjection_Projection.Columns.Add(lvwCol)
+        lvwProjection_Projection.Columns.AddRange(New ColumnHeader() {lvwCol})
 
     End Sub
 
@@ -608,7 +608,9 @@ Partial Public Class F_MDIMain
 
         With lvwItem
             If GrpKey.Length > 0 Then
-                .Group = lvwProjection_Projection.Groups(GrpKey)
+                ' A row kept only in the temporary list gets a group of its own: Mono lays out a row
+                ' for every item of a shown group, even one that is not in the list.
+                .Group = If(AddToTempListviewOnly, New ListViewGroup(GrpKey, GrpKey), lvwProjection_Projection.Groups(GrpKey))
                 lsGroupNumber = lvwProjection_Projection.Groups(GrpKey).Name
             End If
             .Tag = ItemKey
@@ -663,9 +665,10 @@ Partial Public Class F_MDIMain
                 lvwProjection_Projection.Items.Add(lvwItem)
                 If AddToTempListview Then
                     ' A ListViewItem can belong to only one ListView, so the temporary list gets a
-                    ' clone, given the row's group (Mono's Clone leaves it out).
+                    ' clone with a group of the same name (Mono's Clone leaves the group out, and the
+                    ' shown group itself would lay out a row for the clone too).
                     Dim lvwClone As ListViewItem = CType(lvwItem.Clone, ListViewItem)
-                    lvwClone.Group = lvwItem.Group
+                    lvwClone.Group = New ListViewGroup(lvwItem.Group.Name, lvwItem.Group.Header)
                     moTempListview.Items.Add(lvwClone)
                 End If
         End Select

@@ -131,6 +131,27 @@ Public Class BillsTests
         Dim oNew As ToolStripMenuItem = CType(oMain.GetType.GetProperty("cmnuLA_Bills_ChangeNextPayment_New", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(oMain), ToolStripMenuItem)
         Assert.Equal("20270101", oNew.Tag)
     End Sub
+
+    <Fact>
+    Public Sub ShowGroups_EachGroupHoldsOnlyTheRowsOfTheList()
+        ' Mono lays out a row for every item of a shown group, so rows kept only for lookups must
+        ' stay out of the list's groups, or the last rows are not painted.
+        Dim oIncomes As New C_Incomes(gtApp_Incomes_Path)
+        oIncomes.Add(New C_Income With {.Name = "Pay", .NormalAmount = 1000D, .TypeOfPattern = PatternType.Monthly, .Pattern = Monthly(1),
+                                        .LifeSpan = New C_Lifespan(LifespanEnding.NoEndDate, mdToday)})
+        oIncomes.Save()
+        Dim oMain As New F_MDIMain
+        oMain.GetType.GetField("mbShowGroups", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(oMain, True)
+        Dim lvw As ListView = Ctl(Of ListView)(oMain, "lvwProjection_Projection")
+        For Each bSubtotal As Boolean In {False, True}
+            CType(oMain.GetType.GetProperty("mnuProjection_Spreadsheet_Subtotal_Income", BindingFlags.NonPublic Or BindingFlags.Instance) _
+                .GetValue(oMain), ToolStripMenuItem).Checked = bSubtotal
+            Projection(oMain)
+            For Each oGroup As ListViewGroup In lvw.Groups
+                Assert.Equal(lvw.Items.Cast(Of ListViewItem).Count(Function(x) x.Group Is oGroup), oGroup.Items.Count)
+            Next
+        Next
+    End Sub
     ''' <summary>Answers the modal dialogs of a job in turn, as a user would.</summary>
     Private Class Answers
         Private ReadOnly moSteps As New Queue(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
