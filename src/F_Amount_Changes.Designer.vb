@@ -167,6 +167,7 @@ Partial Class F_Amount_Changes
         '
         Me.rdoOccurs.AutoSize = True
         Me.rdoOccurs.Location = New System.Drawing.Point(10, 42)
+        Me.rdoOccurs.Size = New System.Drawing.Size(52, 17)
         Me.rdoOccurs.Text = "After"
         Me.rdoOccurs.TabIndex = 1
         Me.rdoOccurs.Name = "rdoOccurs"
@@ -193,6 +194,7 @@ Partial Class F_Amount_Changes
         '
         Me.rdoStopDate.AutoSize = True
         Me.rdoStopDate.Location = New System.Drawing.Point(10, 66)
+        Me.rdoStopDate.Size = New System.Drawing.Size(58, 17)
         Me.rdoStopDate.Text = "Stop"
         Me.rdoStopDate.TabIndex = 4
         Me.rdoStopDate.Name = "rdoStopDate"

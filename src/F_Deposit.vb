@@ -52,9 +52,22 @@ Public Class F_Deposit
     End Sub
 
     ''' <summary>
-    ''' Adds the deposit to the checking account register file.
+    ''' Adds the deposit to the checking account register file and to the unallocated (cushion)
+    ''' ledger, so the ledgers keep matching the account.
     ''' </summary>
     Friend Shared Sub SaveDeposit(ByVal EntryDate As Date, ByVal Description As String, ByVal Memo As String, ByVal Amount As Decimal)
+        Dim oTransaction As New C_Ledgers_Transaction
+        With oTransaction
+            .Amount = Amount
+            .Description = Description
+            .Memo = Memo
+            .TransactionDate = EntryDate
+            .TransType = M_Enums.LedgerTransType.Add
+        End With
+        Dim oLedgers As New C_Ledgers(gtApp_Ledgers_Path)
+        oLedgers.ItemByParentKey(strCUSHION_KEY).AddTransaction(oTransaction)
+        oLedgers.Save()
+
         Dim oEntry As New C_Transaction_Register_Entry
         With oEntry
             .Amount = Amount

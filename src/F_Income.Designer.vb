@@ -212,6 +212,7 @@ Partial Class F_Income
         '
         Me.rdoPaycheck.AutoSize = True
         Me.rdoPaycheck.Location = New System.Drawing.Point(10, 16)
+        Me.rdoPaycheck.Size = New System.Drawing.Size(76, 17)
         Me.rdoPaycheck.Text = "Paycheck"
         Me.rdoPaycheck.Checked = True
         Me.rdoPaycheck.TabIndex = 0
@@ -348,6 +349,7 @@ Partial Class F_Income
         '
         Me.rdoDailyEveryNDays.AutoSize = True
         Me.rdoDailyEveryNDays.Location = New System.Drawing.Point(10, 15)
+        Me.rdoDailyEveryNDays.Size = New System.Drawing.Size(52, 17)
         Me.rdoDailyEveryNDays.Text = "Every"
         Me.rdoDailyEveryNDays.Checked = True
         Me.rdoDailyEveryNDays.TabIndex = 0
@@ -384,6 +386,7 @@ Partial Class F_Income
         '
         Me.chkDaily0.AutoSize = True
         Me.chkDaily0.Location = New System.Drawing.Point(30, 80)
+        Me.chkDaily0.Size = New System.Drawing.Size(76, 17)
         Me.chkDaily0.Text = "Day0"
         Me.chkDaily0.TabIndex = 10
         Me.chkDaily0.Name = "chkDaily0"
@@ -392,6 +395,7 @@ Partial Class F_Income
         '
         Me.chkDaily1.AutoSize = True
         Me.chkDaily1.Location = New System.Drawing.Point(108, 80)
+        Me.chkDaily1.Size = New System.Drawing.Size(76, 17)
         Me.chkDaily1.Text = "Day1"
         Me.chkDaily1.TabIndex = 11
         Me.chkDaily1.Name = "chkDaily1"
@@ -400,6 +404,7 @@ Partial Class F_Income
         '
         Me.chkDaily2.AutoSize = True
         Me.chkDaily2.Location = New System.Drawing.Point(186, 80)
+        Me.chkDaily2.Size = New System.Drawing.Size(76, 17)
         Me.chkDaily2.Text = "Day2"
         Me.chkDaily2.TabIndex = 12
         Me.chkDaily2.Name = "chkDaily2"
@@ -408,6 +413,7 @@ Partial Class F_Income
         '
         Me.chkDaily3.AutoSize = True
         Me.chkDaily3.Location = New System.Drawing.Point(264, 80)
+        Me.chkDaily3.Size = New System.Drawing.Size(76, 17)
         Me.chkDaily3.Text = "Day3"
         Me.chkDaily3.TabIndex = 13
         Me.chkDaily3.Name = "chkDaily3"
@@ -416,6 +422,7 @@ Partial Class F_Income
         '
         Me.chkDaily4.AutoSize = True
         Me.chkDaily4.Location = New System.Drawing.Point(342, 80)
+        Me.chkDaily4.Size = New System.Drawing.Size(76, 17)
         Me.chkDaily4.Text = "Day4"
         Me.chkDaily4.TabIndex = 14
         Me.chkDaily4.Name = "chkDaily4"
@@ -424,6 +431,7 @@ Partial Class F_Income
         '
         Me.chkDaily5.AutoSize = True
         Me.chkDaily5.Location = New System.Drawing.Point(420, 80)
+        Me.chkDaily5.Size = New System.Drawing.Size(76, 17)
         Me.chkDaily5.Text = "Day5"
         Me.chkDaily5.TabIndex = 15
         Me.chkDaily5.Name = "chkDaily5"
@@ -466,6 +474,7 @@ Partial Class F_Income
         '
         Me.rdoWeekly0.AutoSize = True
         Me.rdoWeekly0.Location = New System.Drawing.Point(30, 50)
+        Me.rdoWeekly0.Size = New System.Drawing.Size(76, 17)
         Me.rdoWeekly0.Text = "Day0"
         Me.rdoWeekly0.TabIndex = 10
         Me.rdoWeekly0.Name = "rdoWeekly0"
@@ -474,6 +483,7 @@ Partial Class F_Income
         '
         Me.rdoWeekly1.AutoSize = True
         Me.rdoWeekly1.Location = New System.Drawing.Point(108, 50)
+        Me.rdoWeekly1.Size = New System.Drawing.Size(76, 17)
         Me.rdoWeekly1.Text = "Day1"
         Me.rdoWeekly1.TabIndex = 11
         Me.rdoWeekly1.Name = "rdoWeekly1"
@@ -482,6 +492,7 @@ Partial Class F_Income
         '
         Me.rdoWeekly2.AutoSize = True
         Me.rdoWeekly2.Location = New System.Drawing.Point(186, 50)
+        Me.rdoWeekly2.Size = New System.Drawing.Size(76, 17)
         Me.rdoWeekly2.Text = "Day2"
         Me.rdoWeekly2.TabIndex = 12
         Me.rdoWeekly2.Name = "rdoWeekly2"
@@ -490,6 +501,7 @@ Partial Class F_Income
         '
         Me.rdoWeekly3.AutoSize = True
         Me.rdoWeekly3.Location = New System.Drawing.Point(264, 50)
+        Me.rdoWeekly3.Size = New System.Drawing.Size(76, 17)
         Me.rdoWeekly3.Text = "Day3"
         Me.rdoWeekly3.TabIndex = 13
         Me.rdoWeekly3.Name = "rdoWeekly3"
@@ -498,6 +510,7 @@ Partial Class F_Income
         '
         Me.rdoWeekly4.AutoSize = True
         Me.rdoWeekly4.Location = New System.Drawing.Point(342, 50)
+        Me.rdoWeekly4.Size = New System.Drawing.Size(76, 17)
         Me.rdoWeekly4.Text = "Day4"
         Me.rdoWeekly4.TabIndex = 14
         Me.rdoWeekly4.Name = "rdoWeekly4"
@@ -506,6 +519,7 @@ Partial Class F_Income
         '
         Me.rdoWeekly5.AutoSize = True
         Me.rdoWeekly5.Location = New System.Drawing.Point(420, 50)
+        Me.rdoWeekly5.Size = New System.Drawing.Size(76, 17)
         Me.rdoWeekly5.Text = "Day5"
         Me.rdoWeekly5.TabIndex = 15
         Me.rdoWeekly5.Checked = True
@@ -635,6 +649,7 @@ Partial Class F_Income
         '
         Me.rdoMonthlyEveryMMonths.AutoSize = True
         Me.rdoMonthlyEveryMMonths.Location = New System.Drawing.Point(10, 18)
+        Me.rdoMonthlyEveryMMonths.Size = New System.Drawing.Size(52, 17)
         Me.rdoMonthlyEveryMMonths.Text = "Every"
         Me.rdoMonthlyEveryMMonths.Checked = True
         Me.rdoMonthlyEveryMMonths.TabIndex = 0
@@ -899,6 +914,7 @@ Partial Class F_Income
         '
         Me.rdoOccurs.AutoSize = True
         Me.rdoOccurs.Location = New System.Drawing.Point(10, 42)
+        Me.rdoOccurs.Size = New System.Drawing.Size(52, 17)
         Me.rdoOccurs.Text = "After"
         Me.rdoOccurs.TabIndex = 1
         Me.rdoOccurs.Name = "rdoOccurs"
@@ -925,6 +941,7 @@ Partial Class F_Income
         '
         Me.rdoStopDate.AutoSize = True
         Me.rdoStopDate.Location = New System.Drawing.Point(10, 68)
+        Me.rdoStopDate.Size = New System.Drawing.Size(68, 17)
         Me.rdoStopDate.Text = "Stop date"
         Me.rdoStopDate.TabIndex = 4
         Me.rdoStopDate.Name = "rdoStopDate"

@@ -250,7 +250,11 @@ Public Class IncomeTests
     End Sub
 
     <Fact>
-    Public Sub DepositIsWrittenToTheCheckingAccountRegister()
+    Public Sub DepositIsWrittenToTheCheckingAccountRegisterAndTheUnallocatedLedger()
+        M_Common.goCurrentDate = New C_Date
+        Dim oLedgers As New C_Ledgers(M_Common.gtApp_Ledgers_Path)
+        oLedgers.Add(M_Common.NewLedger(M_Enums.LedgerType.Cushion, M_Common.strCUSHION_KEY))
+        oLedgers.Save()
         Using oForm As New F_Deposit
             oForm.Show()
             Ctl(Of DateTimePicker)(oForm, "dtpEntryDate").Value = New Date(2027, 1, 15)
@@ -262,6 +266,7 @@ Public Class IncomeTests
         Assert.Equal(1, oEntries.Items.Count)
         Assert.Equal(1000D, oEntries.Items(0).Amount)
         Assert.Equal(M_Enums.LedgerTransType.Add, oEntries.Items(0).TransType)
+        Assert.Equal(1000D, New C_Ledgers(M_Common.gtApp_Ledgers_Path).ItemByParentKey(M_Common.strCUSHION_KEY).CurrentBalance)
     End Sub
 
     <Fact>
