@@ -320,6 +320,7 @@ Partial Class F_Bill
         '
         Me.rdoWeekly0.AutoSize = True
         Me.rdoWeekly0.Location = New System.Drawing.Point(30, 50)
+        Me.rdoWeekly0.Size = New System.Drawing.Size(76, 17)
         Me.rdoWeekly0.Text = "Day0"
         Me.rdoWeekly0.TabIndex = 10
         Me.rdoWeekly0.Name = "rdoWeekly0"
@@ -328,6 +329,7 @@ Partial Class F_Bill
         '
         Me.rdoWeekly1.AutoSize = True
         Me.rdoWeekly1.Location = New System.Drawing.Point(108, 50)
+        Me.rdoWeekly1.Size = New System.Drawing.Size(76, 17)
         Me.rdoWeekly1.Text = "Day1"
         Me.rdoWeekly1.TabIndex = 11
         Me.rdoWeekly1.Name = "rdoWeekly1"
@@ -336,6 +338,7 @@ Partial Class F_Bill
         '
         Me.rdoWeekly2.AutoSize = True
         Me.rdoWeekly2.Location = New System.Drawing.Point(186, 50)
+        Me.rdoWeekly2.Size = New System.Drawing.Size(76, 17)
         Me.rdoWeekly2.Text = "Day2"
         Me.rdoWeekly2.TabIndex = 12
         Me.rdoWeekly2.Name = "rdoWeekly2"
@@ -344,6 +347,7 @@ Partial Class F_Bill
         '
         Me.rdoWeekly3.AutoSize = True
         Me.rdoWeekly3.Location = New System.Drawing.Point(264, 50)
+        Me.rdoWeekly3.Size = New System.Drawing.Size(76, 17)
         Me.rdoWeekly3.Text = "Day3"
         Me.rdoWeekly3.TabIndex = 13
         Me.rdoWeekly3.Name = "rdoWeekly3"
@@ -352,6 +356,7 @@ Partial Class F_Bill
         '
         Me.rdoWeekly4.AutoSize = True
         Me.rdoWeekly4.Location = New System.Drawing.Point(342, 50)
+        Me.rdoWeekly4.Size = New System.Drawing.Size(76, 17)
         Me.rdoWeekly4.Text = "Day4"
         Me.rdoWeekly4.TabIndex = 14
         Me.rdoWeekly4.Name = "rdoWeekly4"
@@ -360,6 +365,7 @@ Partial Class F_Bill
         '
         Me.rdoWeekly5.AutoSize = True
         Me.rdoWeekly5.Location = New System.Drawing.Point(420, 50)
+        Me.rdoWeekly5.Size = New System.Drawing.Size(76, 17)
         Me.rdoWeekly5.Text = "Day5"
         Me.rdoWeekly5.TabIndex = 15
         Me.rdoWeekly5.Checked = True
@@ -489,6 +495,7 @@ Partial Class F_Bill
         '
         Me.rdoMonthlyEveryMMonths.AutoSize = True
         Me.rdoMonthlyEveryMMonths.Location = New System.Drawing.Point(10, 18)
+        Me.rdoMonthlyEveryMMonths.Size = New System.Drawing.Size(52, 17)
         Me.rdoMonthlyEveryMMonths.Text = "Every"
         Me.rdoMonthlyEveryMMonths.Checked = True
         Me.rdoMonthlyEveryMMonths.TabIndex = 0
@@ -753,6 +760,7 @@ Partial Class F_Bill
         '
         Me.rdoOccurs.AutoSize = True
         Me.rdoOccurs.Location = New System.Drawing.Point(10, 42)
+        Me.rdoOccurs.Size = New System.Drawing.Size(52, 17)
         Me.rdoOccurs.Text = "After"
         Me.rdoOccurs.TabIndex = 1
         Me.rdoOccurs.Name = "rdoOccurs"
@@ -779,6 +787,7 @@ Partial Class F_Bill
         '
         Me.rdoStopDate.AutoSize = True
         Me.rdoStopDate.Location = New System.Drawing.Point(10, 68)
+        Me.rdoStopDate.Size = New System.Drawing.Size(68, 17)
         Me.rdoStopDate.Text = "Stop date"
         Me.rdoStopDate.TabIndex = 4
         Me.rdoStopDate.Name = "rdoStopDate"
