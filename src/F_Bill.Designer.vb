@@ -376,6 +376,7 @@ Partial Class F_Bill
         '
         Me.rdoWeekly6.AutoSize = True
         Me.rdoWeekly6.Location = New System.Drawing.Point(498, 50)
+        Me.rdoWeekly6.Size = New System.Drawing.Size(76, 17)
         Me.rdoWeekly6.Text = "Day6"
         Me.rdoWeekly6.TabIndex = 16
         Me.rdoWeekly6.Name = "rdoWeekly6"
@@ -384,6 +385,7 @@ Partial Class F_Bill
         '
         Me.rdoMonthlyDayInMonth.AutoSize = True
         Me.rdoMonthlyDayInMonth.Location = New System.Drawing.Point(10, 12)
+        Me.rdoMonthlyDayInMonth.Size = New System.Drawing.Size(96, 17)
         Me.rdoMonthlyDayInMonth.Text = "Day(s)"
         Me.rdoMonthlyDayInMonth.Checked = True
         Me.rdoMonthlyDayInMonth.TabIndex = 0
@@ -431,6 +433,7 @@ Partial Class F_Bill
         '
         Me.rdoMonthlyWorkday.AutoSize = True
         Me.rdoMonthlyWorkday.Location = New System.Drawing.Point(10, 44)
+        Me.rdoMonthlyWorkday.Size = New System.Drawing.Size(96, 17)
         Me.rdoMonthlyWorkday.Text = "Workday"
         Me.rdoMonthlyWorkday.TabIndex = 5
         Me.rdoMonthlyWorkday.Name = "rdoMonthlyWorkday"
@@ -447,6 +450,7 @@ Partial Class F_Bill
         '
         Me.rdoMonthlyOrdinal.AutoSize = True
         Me.rdoMonthlyOrdinal.Location = New System.Drawing.Point(10, 76)
+        Me.rdoMonthlyOrdinal.Size = New System.Drawing.Size(96, 17)
         Me.rdoMonthlyOrdinal.Text = "The"
         Me.rdoMonthlyOrdinal.TabIndex = 7
         Me.rdoMonthlyOrdinal.Name = "rdoMonthlyOrdinal"
@@ -532,6 +536,7 @@ Partial Class F_Bill
         '
         Me.chkMonth1.AutoSize = True
         Me.chkMonth1.Location = New System.Drawing.Point(10, 44)
+        Me.chkMonth1.Size = New System.Drawing.Size(88, 17)
         Me.chkMonth1.Text = "Month1"
         Me.chkMonth1.TabIndex = 20
         Me.chkMonth1.Name = "chkMonth1"
@@ -540,6 +545,7 @@ Partial Class F_Bill
         '
         Me.chkMonth2.AutoSize = True
         Me.chkMonth2.Location = New System.Drawing.Point(103, 44)
+        Me.chkMonth2.Size = New System.Drawing.Size(88, 17)
         Me.chkMonth2.Text = "Month2"
         Me.chkMonth2.TabIndex = 21
         Me.chkMonth2.Name = "chkMonth2"
@@ -548,6 +554,7 @@ Partial Class F_Bill
         '
         Me.chkMonth3.AutoSize = True
         Me.chkMonth3.Location = New System.Drawing.Point(196, 44)
+        Me.chkMonth3.Size = New System.Drawing.Size(88, 17)
         Me.chkMonth3.Text = "Month3"
         Me.chkMonth3.TabIndex = 22
         Me.chkMonth3.Name = "chkMonth3"
@@ -556,6 +563,7 @@ Partial Class F_Bill
         '
         Me.chkMonth4.AutoSize = True
         Me.chkMonth4.Location = New System.Drawing.Point(289, 44)
+        Me.chkMonth4.Size = New System.Drawing.Size(88, 17)
         Me.chkMonth4.Text = "Month4"
         Me.chkMonth4.TabIndex = 23
         Me.chkMonth4.Name = "chkMonth4"
@@ -564,6 +572,7 @@ Partial Class F_Bill
         '
         Me.chkMonth5.AutoSize = True
         Me.chkMonth5.Location = New System.Drawing.Point(382, 44)
+        Me.chkMonth5.Size = New System.Drawing.Size(88, 17)
         Me.chkMonth5.Text = "Month5"
         Me.chkMonth5.TabIndex = 24
         Me.chkMonth5.Name = "chkMonth5"
@@ -572,6 +581,7 @@ Partial Class F_Bill
         '
         Me.chkMonth6.AutoSize = True
         Me.chkMonth6.Location = New System.Drawing.Point(475, 44)
+        Me.chkMonth6.Size = New System.Drawing.Size(88, 17)
         Me.chkMonth6.Text = "Month6"
         Me.chkMonth6.TabIndex = 25
         Me.chkMonth6.Name = "chkMonth6"
@@ -580,6 +590,7 @@ Partial Class F_Bill
         '
         Me.chkMonth7.AutoSize = True
         Me.chkMonth7.Location = New System.Drawing.Point(10, 68)
+        Me.chkMonth7.Size = New System.Drawing.Size(88, 17)
         Me.chkMonth7.Text = "Month7"
         Me.chkMonth7.TabIndex = 26
         Me.chkMonth7.Name = "chkMonth7"
@@ -588,6 +599,7 @@ Partial Class F_Bill
         '
         Me.chkMonth8.AutoSize = True
         Me.chkMonth8.Location = New System.Drawing.Point(103, 68)
+        Me.chkMonth8.Size = New System.Drawing.Size(88, 17)
         Me.chkMonth8.Text = "Month8"
         Me.chkMonth8.TabIndex = 27
         Me.chkMonth8.Name = "chkMonth8"
@@ -596,6 +608,7 @@ Partial Class F_Bill
         '
         Me.chkMonth9.AutoSize = True
         Me.chkMonth9.Location = New System.Drawing.Point(196, 68)
+        Me.chkMonth9.Size = New System.Drawing.Size(88, 17)
         Me.chkMonth9.Text = "Month9"
         Me.chkMonth9.TabIndex = 28
         Me.chkMonth9.Name = "chkMonth9"
@@ -604,6 +617,7 @@ Partial Class F_Bill
         '
         Me.chkMonth10.AutoSize = True
         Me.chkMonth10.Location = New System.Drawing.Point(289, 68)
+        Me.chkMonth10.Size = New System.Drawing.Size(88, 17)
         Me.chkMonth10.Text = "Month10"
         Me.chkMonth10.TabIndex = 29
         Me.chkMonth10.Name = "chkMonth10"
@@ -612,6 +626,7 @@ Partial Class F_Bill
         '
         Me.chkMonth11.AutoSize = True
         Me.chkMonth11.Location = New System.Drawing.Point(382, 68)
+        Me.chkMonth11.Size = New System.Drawing.Size(88, 17)
         Me.chkMonth11.Text = "Month11"
         Me.chkMonth11.TabIndex = 30
         Me.chkMonth11.Name = "chkMonth11"
@@ -628,6 +643,7 @@ Partial Class F_Bill
         '
         Me.rdoYearlyDayInMonth.AutoSize = True
         Me.rdoYearlyDayInMonth.Location = New System.Drawing.Point(10, 12)
+        Me.rdoYearlyDayInMonth.Size = New System.Drawing.Size(96, 17)
         Me.rdoYearlyDayInMonth.Text = "Day"
         Me.rdoYearlyDayInMonth.Checked = True
         Me.rdoYearlyDayInMonth.TabIndex = 0
@@ -646,6 +662,7 @@ Partial Class F_Bill
         '
         Me.rdoYearlyWorkday.AutoSize = True
         Me.rdoYearlyWorkday.Location = New System.Drawing.Point(10, 44)
+        Me.rdoYearlyWorkday.Size = New System.Drawing.Size(96, 17)
         Me.rdoYearlyWorkday.Text = "Workday"
         Me.rdoYearlyWorkday.TabIndex = 2
         Me.rdoYearlyWorkday.Name = "rdoYearlyWorkday"
@@ -662,6 +679,7 @@ Partial Class F_Bill
         '
         Me.rdoYearlyOrdinal.AutoSize = True
         Me.rdoYearlyOrdinal.Location = New System.Drawing.Point(10, 76)
+        Me.rdoYearlyOrdinal.Size = New System.Drawing.Size(96, 17)
         Me.rdoYearlyOrdinal.Text = "The"
         Me.rdoYearlyOrdinal.TabIndex = 4
         Me.rdoYearlyOrdinal.Name = "rdoYearlyOrdinal"

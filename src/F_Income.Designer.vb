@@ -530,6 +530,7 @@ Partial Class F_Income
         '
         Me.rdoWeekly6.AutoSize = True
         Me.rdoWeekly6.Location = New System.Drawing.Point(498, 50)
+        Me.rdoWeekly6.Size = New System.Drawing.Size(76, 17)
         Me.rdoWeekly6.Text = "Day6"
         Me.rdoWeekly6.TabIndex = 16
         Me.rdoWeekly6.Name = "rdoWeekly6"
@@ -538,6 +539,7 @@ Partial Class F_Income
         '
         Me.rdoMonthlyDayInMonth.AutoSize = True
         Me.rdoMonthlyDayInMonth.Location = New System.Drawing.Point(10, 12)
+        Me.rdoMonthlyDayInMonth.Size = New System.Drawing.Size(96, 17)
         Me.rdoMonthlyDayInMonth.Text = "Day(s)"
         Me.rdoMonthlyDayInMonth.Checked = True
         Me.rdoMonthlyDayInMonth.TabIndex = 0
@@ -585,6 +587,7 @@ Partial Class F_Income
         '
         Me.rdoMonthlyWorkday.AutoSize = True
         Me.rdoMonthlyWorkday.Location = New System.Drawing.Point(10, 44)
+        Me.rdoMonthlyWorkday.Size = New System.Drawing.Size(96, 17)
         Me.rdoMonthlyWorkday.Text = "Workday"
         Me.rdoMonthlyWorkday.TabIndex = 5
         Me.rdoMonthlyWorkday.Name = "rdoMonthlyWorkday"
@@ -601,6 +604,7 @@ Partial Class F_Income
         '
         Me.rdoMonthlyOrdinal.AutoSize = True
         Me.rdoMonthlyOrdinal.Location = New System.Drawing.Point(10, 76)
+        Me.rdoMonthlyOrdinal.Size = New System.Drawing.Size(96, 17)
         Me.rdoMonthlyOrdinal.Text = "The"
         Me.rdoMonthlyOrdinal.TabIndex = 7
         Me.rdoMonthlyOrdinal.Name = "rdoMonthlyOrdinal"
@@ -686,6 +690,7 @@ Partial Class F_Income
         '
         Me.chkMonth1.AutoSize = True
         Me.chkMonth1.Location = New System.Drawing.Point(10, 44)
+        Me.chkMonth1.Size = New System.Drawing.Size(88, 17)
         Me.chkMonth1.Text = "Month1"
         Me.chkMonth1.TabIndex = 20
         Me.chkMonth1.Name = "chkMonth1"
@@ -694,6 +699,7 @@ Partial Class F_Income
         '
         Me.chkMonth2.AutoSize = True
         Me.chkMonth2.Location = New System.Drawing.Point(103, 44)
+        Me.chkMonth2.Size = New System.Drawing.Size(88, 17)
         Me.chkMonth2.Text = "Month2"
         Me.chkMonth2.TabIndex = 21
         Me.chkMonth2.Name = "chkMonth2"
@@ -702,6 +708,7 @@ Partial Class F_Income
         '
         Me.chkMonth3.AutoSize = True
         Me.chkMonth3.Location = New System.Drawing.Point(196, 44)
+        Me.chkMonth3.Size = New System.Drawing.Size(88, 17)
         Me.chkMonth3.Text = "Month3"
         Me.chkMonth3.TabIndex = 22
         Me.chkMonth3.Name = "chkMonth3"
@@ -710,6 +717,7 @@ Partial Class F_Income
         '
         Me.chkMonth4.AutoSize = True
         Me.chkMonth4.Location = New System.Drawing.Point(289, 44)
+        Me.chkMonth4.Size = New System.Drawing.Size(88, 17)
         Me.chkMonth4.Text = "Month4"
         Me.chkMonth4.TabIndex = 23
         Me.chkMonth4.Name = "chkMonth4"
@@ -718,6 +726,7 @@ Partial Class F_Income
         '
         Me.chkMonth5.AutoSize = True
         Me.chkMonth5.Location = New System.Drawing.Point(382, 44)
+        Me.chkMonth5.Size = New System.Drawing.Size(88, 17)
         Me.chkMonth5.Text = "Month5"
         Me.chkMonth5.TabIndex = 24
         Me.chkMonth5.Name = "chkMonth5"
@@ -726,6 +735,7 @@ Partial Class F_Income
         '
         Me.chkMonth6.AutoSize = True
         Me.chkMonth6.Location = New System.Drawing.Point(475, 44)
+        Me.chkMonth6.Size = New System.Drawing.Size(88, 17)
         Me.chkMonth6.Text = "Month6"
         Me.chkMonth6.TabIndex = 25
         Me.chkMonth6.Name = "chkMonth6"
@@ -734,6 +744,7 @@ Partial Class F_Income
         '
         Me.chkMonth7.AutoSize = True
         Me.chkMonth7.Location = New System.Drawing.Point(10, 68)
+        Me.chkMonth7.Size = New System.Drawing.Size(88, 17)
         Me.chkMonth7.Text = "Month7"
         Me.chkMonth7.TabIndex = 26
         Me.chkMonth7.Name = "chkMonth7"
@@ -742,6 +753,7 @@ Partial Class F_Income
         '
         Me.chkMonth8.AutoSize = True
         Me.chkMonth8.Location = New System.Drawing.Point(103, 68)
+        Me.chkMonth8.Size = New System.Drawing.Size(88, 17)
         Me.chkMonth8.Text = "Month8"
         Me.chkMonth8.TabIndex = 27
         Me.chkMonth8.Name = "chkMonth8"
@@ -750,6 +762,7 @@ Partial Class F_Income
         '
         Me.chkMonth9.AutoSize = True
         Me.chkMonth9.Location = New System.Drawing.Point(196, 68)
+        Me.chkMonth9.Size = New System.Drawing.Size(88, 17)
         Me.chkMonth9.Text = "Month9"
         Me.chkMonth9.TabIndex = 28
         Me.chkMonth9.Name = "chkMonth9"
@@ -758,6 +771,7 @@ Partial Class F_Income
         '
         Me.chkMonth10.AutoSize = True
         Me.chkMonth10.Location = New System.Drawing.Point(289, 68)
+        Me.chkMonth10.Size = New System.Drawing.Size(88, 17)
         Me.chkMonth10.Text = "Month10"
         Me.chkMonth10.TabIndex = 29
         Me.chkMonth10.Name = "chkMonth10"
@@ -766,6 +780,7 @@ Partial Class F_Income
         '
         Me.chkMonth11.AutoSize = True
         Me.chkMonth11.Location = New System.Drawing.Point(382, 68)
+        Me.chkMonth11.Size = New System.Drawing.Size(88, 17)
         Me.chkMonth11.Text = "Month11"
         Me.chkMonth11.TabIndex = 30
         Me.chkMonth11.Name = "chkMonth11"
@@ -782,6 +797,7 @@ Partial Class F_Income
         '
         Me.rdoYearlyDayInMonth.AutoSize = True
         Me.rdoYearlyDayInMonth.Location = New System.Drawing.Point(10, 12)
+        Me.rdoYearlyDayInMonth.Size = New System.Drawing.Size(96, 17)
         Me.rdoYearlyDayInMonth.Text = "Day"
         Me.rdoYearlyDayInMonth.Checked = True
         Me.rdoYearlyDayInMonth.TabIndex = 0
@@ -800,6 +816,7 @@ Partial Class F_Income
         '
         Me.rdoYearlyWorkday.AutoSize = True
         Me.rdoYearlyWorkday.Location = New System.Drawing.Point(10, 44)
+        Me.rdoYearlyWorkday.Size = New System.Drawing.Size(96, 17)
         Me.rdoYearlyWorkday.Text = "Workday"
         Me.rdoYearlyWorkday.TabIndex = 2
         Me.rdoYearlyWorkday.Name = "rdoYearlyWorkday"
@@ -816,6 +833,7 @@ Partial Class F_Income
         '
         Me.rdoYearlyOrdinal.AutoSize = True
         Me.rdoYearlyOrdinal.Location = New System.Drawing.Point(10, 76)
+        Me.rdoYearlyOrdinal.Size = New System.Drawing.Size(96, 17)
         Me.rdoYearlyOrdinal.Text = "The"
         Me.rdoYearlyOrdinal.TabIndex = 4
         Me.rdoYearlyOrdinal.Name = "rdoYearlyOrdinal"
