@@ -24,6 +24,8 @@ Public Class C_Populate_Ledger_Listview
         mbIncludeZeroBalances = IncludeZeroBalances
     End Sub
     Public Sub AddGroups()
+        ' Rows left from an earlier listing go first: Mono's ListView fails laying out rows whose group is gone.
+        moListview.Items.Clear()
         moListview.Groups.Clear()
         For Each eType As M_Enums.LedgerType In meTypes
             Dim oGroup As New ListViewGroup

@@ -80,11 +80,11 @@ Public Class C_Spending_Money
         Get
             Select Case meFundedOn
                 Case M_Enums.FundedOn.Fifteenth
-                    Return "15th"
+                    Return M_Common.strFIFTEENTH
                 Case M_Enums.FundedOn.Both
-                    Return "1st and 15th"
+                    Return M_Common.strBOTH
                 Case Else
-                    Return "1st"
+                    Return M_Common.strFIRST
             End Select
         End Get
     End Property

@@ -64,9 +64,9 @@ Partial Class F_Savings
         '
         'grpType
         '
+        Me.grpType.Controls.Add(Me.rdoUnscheduled)
         Me.grpType.Controls.Add(Me.rdoFixed)
         Me.grpType.Controls.Add(Me.rdoPercent)
-        Me.grpType.Controls.Add(Me.rdoUnscheduled)
         Me.grpType.Location = New System.Drawing.Point(12, 40)
         Me.grpType.Name = "grpType"
         Me.grpType.Size = New System.Drawing.Size(340, 44)

@@ -310,6 +310,24 @@ Public Class SavingsTests
         Assert.Equal(60D, New C_Ledgers(gtApp_Ledgers_Path).ItemByParentKey(strSPENDING_MONEY_KEY).CurrentBalance)
     End Sub
 
+    <Fact>
+    Public Sub GetSpendingMoney_SaveAndEnterAnother_ListsTheLedgersAgain()
+        Dim oMain As F_MDIMain = NewMain()
+        oMain.InitializeDataSet()
+        Dim oLedgers As New C_Ledgers(gtApp_Ledgers_Path)
+        oLedgers.ItemByParentKey(strSPENDING_MONEY_KEY).AddTransaction(New C_Ledgers_Transaction With {.Amount = 100D, .TransType = LedgerTransType.Add, .TransactionDate = New Date(2027, 1, 1), .Description = "Set aside"})
+        oLedgers.Save()
+
+        Dim oForm As New F_Get_Allowance With {.Balance = 100D}
+        oForm.Show()
+        Ctl(Of TextBox)(oForm, "txtATMAmount").Text = "15.00"
+        Ctl(Of TextBox)(oForm, "txtTotal").Text = "15.00"
+        Ctl(Of Button)(oForm, "btnAgain").PerformClick()
+
+        Assert.Equal(85D, New C_Ledgers(gtApp_Ledgers_Path).ItemByParentKey(strSPENDING_MONEY_KEY).CurrentBalance)
+        Assert.NotEmpty(Ctl(Of ListView)(oForm, "lvwLedgers").Items)
+    End Sub
+
     Private Function AddFund(ByVal Name As String) As String
         Dim oFunds As New C_Special_Focuses(gtApp_Special_Focus_Path)
         Dim oFund As New C_Special_Focus With {.Name = Name, .GoalAmount = 600D, .StartDate = New Date(2027, 1, 1), .ReachByDate = New Date(2027, 6, 30)}
