@@ -51,8 +51,19 @@ Public Class C_Print_Source
             oBounds = New RectangleF(oBounds.X * 0.72!, oBounds.Y * 0.72!, oBounds.Width * 0.72!, oBounds.Height * 0.72!)
             sFontScale = 0.72!
         End If
-        Dim oFont As Font = New Font(moLines.Font.FontFamily, moLines.Font.Size * sFontScale, moLines.Font.Style)
-        Dim sLineHeight As Single = moLines.Font.GetHeight(oGraphics)
+        ' Lines wider than the margins print smaller, so no column runs off the page. Rule lines
+        ' (no letter or digit) are longer than the columns they underline, so they are left out
+        ' of the measure. It is taken in points from a bitmap's pixels at ten times the size, as
+        ' Mono's printer measures at its own printing scale and small sizes round to whole pixels.
+        Dim tWidest As String = moLines.Select(Function(x) x.TrimEnd).Where(Function(x) x.Any(AddressOf Char.IsLetterOrDigit)).OrderByDescending(Function(x) x.Length).FirstOrDefault
+        Dim sFit As Single = 1.0!
+        If tWidest IsNot Nothing Then
+            Using oMeasure As Graphics = Graphics.FromImage(New Bitmap(1, 1)), oLarge As New Font(moLines.Font.FontFamily, moLines.Font.Size * 10, moLines.Font.Style)
+                sFit = Math.Min(1.0!, e.MarginBounds.Width * 0.72! / Math.Max(1.0!, oMeasure.MeasureString(tWidest, oLarge).Width * 7.2! / oMeasure.DpiX))
+            End Using
+        End If
+        Dim oFont As Font = New Font(moLines.Font.FontFamily, moLines.Font.Size * sFontScale * sFit, moLines.Font.Style)
+        Dim sLineHeight As Single = moLines.Font.GetHeight(oGraphics) * sFit
         Dim sY As Single = oBounds.Top
         Dim oCenter As New StringFormat With {.Alignment = StringAlignment.Center}
         Dim oRight As New StringFormat With {.Alignment = StringAlignment.Far}

@@ -374,6 +374,8 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                     If oDialog.ShowDialog() <> DialogResult.OK Then Exit Sub
                 End Using
             End If
+            ' A preview leaves the document drawing previews under Mono, so printing sets it back.
+            moDocument.PrintController = New StandardPrintController
             moDocument.Print()
         End Sub
 
