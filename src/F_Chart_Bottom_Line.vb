@@ -6,13 +6,30 @@ Imports System.Windows.Forms.DataVisualization.Charting
 Public Class F_Chart_Bottom_Line
 
     Private mtTitle As String = String.Empty
+    Private mtSeriesName As String = "Net cash flow"
+    Private mtValuesTitle As String = "Net cash flow"
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    ''' <summary>
+    ''' The same bar chart of another row of the projection (F_Chart_Spending_Money,
+    ''' F_Chart_Chg_In_Cushion_Balance), under its own names.
+    ''' </summary>
+    Protected Sub New(ByVal FormText As String, ByVal SeriesName As String, ByVal ValuesTitle As String)
+        Me.New()
+        Me.Text = FormText
+        mtSeriesName = SeriesName
+        mtValuesTitle = ValuesTitle
+    End Sub
 
     ''' <summary>
     ''' One bar per projection column date (dates 1 to UBound - 2, as the projection's columns). The
     ''' values are the row's cells after its description; row total cells past the dates are left out.
     ''' </summary>
     Public Sub SetSubtotals(ByVal Row As ListViewItem, ByVal Dates As C_Projection_Dates)
-        Dim oSeries As New Series("Net cash flow")
+        Dim oSeries As New Series(mtSeriesName)
         oSeries.ChartType = SeriesChartType.Column
         oSeries.IsValueShownAsLabel = True
         oSeries.BorderWidth = 1
@@ -32,7 +49,7 @@ Public Class F_Chart_Bottom_Line
             .Series.Add(oSeries)
             .ChartAreas(0).AxisX.Interval = 1
             .ChartAreas(0).AxisX.Title = "Column Dates"
-            .ChartAreas(0).AxisY.Title = "Net cash flow"
+            .ChartAreas(0).AxisY.Title = mtValuesTitle
         End With
     End Sub
 

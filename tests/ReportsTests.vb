@@ -366,7 +366,7 @@ Public Class ReportsTests
             Dim oAnswers As New Answers
             oAnswers.Form(Of Form)(Sub(f)
                                        Dim oChart As Object = f.Controls.OfType(Of Control).Single(Function(c) c.Name.StartsWith("cht"))
-                                       oOpened.Add(f.Name & ":" & oChart.Series.Count.ToString)
+                                       oOpened.Add(f.GetType.Name & ":" & oChart.Series.Count.ToString)
                                        f.Close()
                                    End Sub)
             CallPrivate(oMain, "mnuProjection_Budget_Charts_" & tMenu & "_Click", oMain, EventArgs.Empty)
