@@ -52,17 +52,23 @@ Public Class F_AnnualPercentYield
         If lnRate > 1 Then lnRate /= 100
 
         Dim lnInterval As Double = CDbl(CType(cmbIntervals.SelectedItem, C_ComboboxItemWithTag).ItemTag)
-        Dim lnYield As Double
-        If lnInterval = 0 Then
-            lnYield = Math.Exp(lnRate) - 1
-        Else
-            lnYield = (1 + lnRate / lnInterval) ^ lnInterval - 1
-        End If
-
-        txtCalculatedValue.Text = MoneyFormat(Convert.ToDecimal(lnYield * 100), True, 3, False)
+        txtCalculatedValue.Text = CalculatedValue(lnRate, lnInterval)
         btnCalculate.Enabled = False
         btnCopy.Enabled = True
     End Sub
+
+    ''' <summary>
+    ''' The yield of Rate (a fraction) compounded Interval times a year (0: continuously), as shown.
+    ''' </summary>
+    Protected Overridable Function CalculatedValue(ByVal Rate As Double, ByVal Interval As Double) As String
+        Dim lnYield As Double
+        If Interval = 0 Then
+            lnYield = Math.Exp(Rate) - 1
+        Else
+            lnYield = (1 + Rate / Interval) ^ Interval - 1
+        End If
+        Return MoneyFormat(Convert.ToDecimal(lnYield * 100), True, 3, False)
+    End Function
 
     Private Sub ClearCalculatedValue()
         txtCalculatedValue.Text = String.Empty
