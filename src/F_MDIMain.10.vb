@@ -694,8 +694,9 @@ Partial Public Class F_MDIMain
 
         'Store current subtotal settings and set income only.
         SaveSubtotalSettings()
-        ' All subtotals are cleared and then income alone is set. The earlier choices come back
-        ' from LocalINIValues after the chart closes.
+        Dim loSubtotals As S_Local_INI = M_Common.LocalINIValues
+        ' All subtotals are cleared and then income alone is set. SetSubtotal saves the settings
+        ' again, so the earlier choices come back from the copy after the chart closes.
         SetSubtotal(Subtotal.CheckAll, False)
         SetSubtotal(Subtotal.Income, True)
 
@@ -772,13 +773,13 @@ Partial Public Class F_MDIMain
 
         'Restore previous subtotal settings.
         mbIgnoreClick = True
-        With M_Common.LocalINIValues
+        With loSubtotals
             mnuProjection_Spreadsheet_Subtotal_Income.Checked = .SubtotalIncome
             mnuProjection_Spreadsheet_Subtotal_Bills.Checked = .SubtotalBills
             mnuProjection_Spreadsheet_Subtotal_CreditCards.Checked = .SubtotalCreditCards
             mnuProjection_Spreadsheet_Subtotal_SpecialFocus.Checked = .SubtotalSpecialFocus
             mnuProjection_Spreadsheet_Subtotal_Saving.Checked = .SubtotalSavings
-            .ShowRowTotals = bShowingRowTotals
+            M_Common.LocalINIValues.ShowRowTotals = bShowingRowTotals
         End With
         mbIgnoreClick = False
 

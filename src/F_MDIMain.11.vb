@@ -20,8 +20,10 @@ Private Sub ManagedNetIncomeVs(ByVal ChartType As IncomeChart)
 		' Need proper subtotals inplace (more than just what is currently shown)
 		' so save the current settings
 		SaveSubtotalSettings()
+		' SetSubtotal saves the settings again, so a copy keeps the user's own.
+		Dim loSubtotals As S_Local_INI = LocalINIValues
 		' Only Income is subtotaled, which gives the chart one subtotal row per outgo group. The
-		' menu checks are reset from LocalINIValues afterwards.
+		' menu checks are reset from the copy afterwards.
 		SetSubtotal(Subtotal.CheckAll, False)
 		SetSubtotal(Subtotal.Income, True)
 		oFormGrey = New C_GreyOutForm(Me)
@@ -84,13 +86,13 @@ Private Sub ManagedNetIncomeVs(ByVal ChartType As IncomeChart)
 		oChartValues.ShowDialog(Me)
 		' Set while the menu checks are changed in code below.
 		mbIgnoreClick = True
-		With LocalINIValues
+		With loSubtotals
 			mnuProjection_Spreadsheet_Subtotal_Income.Checked = .SubtotalIncome
 			mnuProjection_Spreadsheet_Subtotal_Bills.Checked = .SubtotalBills
 			mnuProjection_Spreadsheet_Subtotal_CreditCards.Checked = .SubtotalCreditCards
 			mnuProjection_Spreadsheet_Subtotal_SpecialFocus.Checked = .SubtotalSpecialFocus
 			mnuProjection_Spreadsheet_Subtotal_Saving.Checked = .SubtotalSavings
-			.ShowRowTotals = bSaveShowRowTotals
+			LocalINIValues.ShowRowTotals = bSaveShowRowTotals
 		End With
 		mbIgnoreClick = False
 		' Redraws the sheet so the numbered names and the forced subtotals are replaced.

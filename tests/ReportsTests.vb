@@ -361,6 +361,8 @@ Public Class ReportsTests
         oMain.InitializeDataSet()
         CallPrivate(oMain, "PopulateProjection")
         Dim oOpened As New List(Of String)
+        ' The income charts force their own subtotals and give the user's back when they close.
+        oMain.mnuProjection_Spreadsheet_Subtotal_Bills.Checked = False
 
         For Each tMenu As String In {"Income", "IncomeVsOutgo", "IncomeVsExpenses", "SpendingMoney", "NetCashFlow", "ChgInUnallBal", "RowTotals_Outgo_Amts", "RowTotals_WithUnallBal_Pcts"}
             Dim oAnswers As New Answers
@@ -373,6 +375,7 @@ Public Class ReportsTests
             Assert.Equal(0, oAnswers.Left)
         Next
 
+        Assert.False(oMain.mnuProjection_Spreadsheet_Subtotal_Bills.Checked)
         Assert.Equal({"F_Chart_Income:1", "F_Chart_Income_vs:2", "F_Chart_Income_vs:2", "F_Chart_Spending_Money:1", "F_Chart_Bottom_Line:1", "F_Chart_Chg_In_Cushion_Balance:1", "F_Chart_Outgo:1", "F_Chart_Outgo:1"}, oOpened.ToArray)
     End Sub
 #End Region
