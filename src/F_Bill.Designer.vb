@@ -797,7 +797,7 @@ Partial Class F_Bill
         '
         Me.lblOccurs.AutoSize = True
         Me.lblOccurs.Location = New System.Drawing.Point(146, 43)
-        Me.lblOccurs.Text = "receipts"
+        Me.lblOccurs.Text = "payments"
         Me.lblOccurs.TabIndex = 3
         Me.lblOccurs.Name = "lblOccurs"
         '
