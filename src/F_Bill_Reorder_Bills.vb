@@ -68,8 +68,8 @@ Public Class F_Bill_Reorder_Bills
 
     Private Sub btnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOK.Click
         If mbChangeMade Then
-            Me.DialogResult = DialogResult.OK
             mbOKClicked = True
+            Me.DialogResult = DialogResult.OK
         Else
             Me.DialogResult = DialogResult.Cancel
         End If

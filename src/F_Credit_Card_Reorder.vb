@@ -177,8 +177,8 @@ Public Class F_Credit_Card_Reorder
         Select Case mbChangeMade
             ' mbOKClicked lets FormClosing save without asking.
             Case True
-                Me.DialogResult = DialogResult.OK
                 mbOKClicked = True
+                Me.DialogResult = DialogResult.OK
 
             Case False
                 ' With nothing changed, closing takes the prompt path with mbChangeMade False.

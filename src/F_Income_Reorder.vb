@@ -145,8 +145,8 @@ Public Class F_Income_Reorder
         Select Case mbChangeMade
             Case Is = True
                 ' The caller sees OK only when something changed; otherwise the result is Cancel.
-                Me.DialogResult = Windows.Forms.DialogResult.OK
                 mbOKClicked = True
+                Me.DialogResult = Windows.Forms.DialogResult.OK
             Case Else
                 Me.DialogResult = Windows.Forms.DialogResult.Cancel
         End Select

@@ -101,8 +101,8 @@ Public Class F_Savings_Reorder
     Private Sub btnOK_Click(sender As Object, e As System.EventArgs) Handles btnOK.Click
         Select Case mbChangeMade
             Case True
-                Me.DialogResult = System.Windows.Forms.DialogResult.OK
                 mbOKClicked = True
+                Me.DialogResult = System.Windows.Forms.DialogResult.OK
             Case False
                 Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
         End Select

@@ -203,8 +203,8 @@ Public Class F_Sinking_Fund_Reorder
         ' OK with nothing changed closes as Cancel, so the caller sees no change.
         If mbChangeMade Then
 
-            Me.DialogResult = DialogResult.OK
             mbOKClicked = True
+            Me.DialogResult = DialogResult.OK
 
         Else
 
