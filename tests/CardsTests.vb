@@ -207,12 +207,16 @@ Public Class CardsTests
     Public Sub ReorderCards_SavesTheNewOrder()
         NewCard("First")
         NewCard("Second")
-        Dim oForm As New F_Credit_Card_Reorder
-        oForm.Show()
-        Dim oList As ListView = Ctl(Of ListView)(oForm, "lvwCreditCards")
-        oList.Items(0).Selected = True
-        Click(Ctl(Of PictureBox)(oForm, "picDown"))
-        Ctl(Of Button)(oForm, "btnOK").PerformClick()
+        Dim oAnswers As New Answers
+        oAnswers.Form(Of F_Credit_Card_Reorder)(Sub(f)
+                                                     Ctl(Of ListView)(f, "lvwCreditCards").Items(0).Selected = True
+                                                     Click(Ctl(Of PictureBox)(f, "picDown"))
+                                                     ' After this tick, so that a prompt it raised could be answered.
+                                                     f.BeginInvoke(New Action(AddressOf Ctl(Of Button)(f, "btnOK").PerformClick))
+                                                 End Sub)
+        ' OK saves without asking; were "Save changes?" asked, No would drop the new order.
+        oAnswers.Box("No")
+        Call New F_Credit_Card_Reorder().ShowDialog()
 
         Dim oCards As New C_Credit_Cards(gtApp_Credit_Card_Path)
         Assert.Equal({"Second", "First"}, oCards.Items.Select(Function(x) x.CardName).ToArray)
