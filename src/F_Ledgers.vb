@@ -161,6 +161,7 @@ Public Class F_Ledgers
         End If
 
         loMoveMoney = New F_Move_Money
+        loMoveMoney.CallingForm = moF_MDIMain
         ' A nonzero balance pre-fills the amount with the whole balance. A zero balance leaves the
         ' amount blank.
         If lcAvailable <> 0D Then loMoveMoney.txtAmount.Text = MoneyFormat(lcAvailable, True, 2, False)

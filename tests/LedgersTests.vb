@@ -318,6 +318,26 @@ Public Class LedgersTests
     End Sub
 
     <Fact>
+    Public Sub LedgersMoveMoney_RefreshesTheMainWindowThroughItsCaller()
+        Post(strCUSHION_KEY, 100D)
+        Dim oMain As New F_MDIMain
+        moF_MDIMain = oMain
+        Dim oForm As New F_Ledgers
+        oForm.RowKey = strCUSHION_KEY
+        oForm.Show()
+        Dim oCaller As Object = Nothing
+        Dim oAnswers As New Answers
+        oAnswers.Form(Of F_Move_Money)(Sub(f)
+                                           oCaller = GetType(F_Move_Money).GetField("moCF", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+                                           f.Close()
+                                       End Sub)
+        Ctl(Of Button)(oForm, "btnMoveMoney").PerformClick()
+
+        ' Moving money from the Ledgers window hands on the main window, so it is redrawn after the move.
+        Assert.Same(oMain, oCaller)
+    End Sub
+
+    <Fact>
     Public Sub ConsolidateMoney_EmptiesTheListedLedgersIntoOne()
         Dim oCar As C_Saving = NewSaving("Car")
         Dim oBoat As C_Saving = NewSaving("Boat")
