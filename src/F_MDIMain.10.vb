@@ -782,6 +782,10 @@ Partial Public Class F_MDIMain
             M_Common.LocalINIValues.ShowRowTotals = bShowingRowTotals
         End With
         mbIgnoreClick = False
+        ' The settings and the INI file get the user's subtotals and row totals back too, as the
+        ' chart window wrote the forced ones when it closed.
+        SaveSubtotalSettings()
+        LocalINIValues.WriteINI()
 
         ' This refresh runs after ShowRowTotals and the subtotal menus are restored, so the
         ' projection is redrawn with the user's own settings.

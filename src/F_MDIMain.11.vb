@@ -95,6 +95,10 @@ Private Sub ManagedNetIncomeVs(ByVal ChartType As IncomeChart)
 			LocalINIValues.ShowRowTotals = bSaveShowRowTotals
 		End With
 		mbIgnoreClick = False
+		' The settings and the INI file get the user's subtotals and row totals back too, as the
+		' chart window wrote the forced ones when it closed.
+		SaveSubtotalSettings()
+		LocalINIValues.WriteINI()
 		' Redraws the sheet so the numbered names and the forced subtotals are replaced.
 		ShowCurrentPanel(M_Enums.ShownMainPanel.Allowance, "", "")
 		oFormClear = New C_ClearForm(Me)

@@ -376,6 +376,7 @@ Public Class ReportsTests
         Next
 
         Assert.False(oMain.mnuProjection_Spreadsheet_Subtotal_Bills.Checked)
+        Assert.False(LocalINIValues.SubtotalBills)
         Assert.Equal({"F_Chart_Income:1", "F_Chart_Income_vs:2", "F_Chart_Income_vs:2", "F_Chart_Spending_Money:1", "F_Chart_Bottom_Line:1", "F_Chart_Chg_In_Cushion_Balance:1", "F_Chart_Outgo:1", "F_Chart_Outgo:1"}, oOpened.ToArray)
     End Sub
 #End Region
