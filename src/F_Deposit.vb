@@ -44,7 +44,11 @@ Public Class F_Deposit
         SaveDeposit(dtpEntryDate.Value, txtDescription.Text.Trim, txtMemo.Text.Trim, cAmount)
 
         Dim oMain As F_MDIMain = TryCast(Me.Owner, F_MDIMain)
-        If oMain IsNot Nothing Then oMain.UpdateLedgerSummary()
+        If oMain IsNot Nothing Then
+            oMain.UpdateLedgerSummary()
+            ' The projection's Unallocated balance row comes from the ledgers too.
+            oMain.PopulateProjection()
+        End If
 
         Me.DialogResult = DialogResult.OK
         Me.Close()
