@@ -58,7 +58,7 @@ Public Class C_Print_Source
         Dim tWidest As String = moLines.Select(Function(x) x.TrimEnd).Where(Function(x) x.Any(AddressOf Char.IsLetterOrDigit)).OrderByDescending(Function(x) x.Length).FirstOrDefault
         Dim sFit As Single = 1.0!
         If tWidest IsNot Nothing Then
-            Using oMeasure As Graphics = Graphics.FromImage(New Bitmap(1, 1)), oLarge As New Font(moLines.Font.FontFamily, moLines.Font.Size * 10, moLines.Font.Style)
+            Using oBitmap As New Bitmap(1, 1), oMeasure As Graphics = Graphics.FromImage(oBitmap), oLarge As New Font(moLines.Font.FontFamily, moLines.Font.Size * 10, moLines.Font.Style)
                 sFit = Math.Min(1.0!, e.MarginBounds.Width * 0.72! / Math.Max(1.0!, oMeasure.MeasureString(tWidest, oLarge).Width * 7.2! / oMeasure.DpiX))
             End Using
         End If

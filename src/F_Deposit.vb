@@ -44,11 +44,8 @@ Public Class F_Deposit
         SaveDeposit(dtpEntryDate.Value, txtDescription.Text.Trim, txtMemo.Text.Trim, cAmount)
 
         Dim oMain As F_MDIMain = TryCast(Me.Owner, F_MDIMain)
-        If oMain IsNot Nothing Then
-            oMain.UpdateLedgerSummary()
-            ' The projection's Unallocated balance row comes from the ledgers too.
-            oMain.PopulateProjection()
-        End If
+        ' The projection and its ledger summary (PopulateProjection updates both) come from the ledgers.
+        If oMain IsNot Nothing Then oMain.PopulateProjection()
 
         Me.DialogResult = DialogResult.OK
         Me.Close()
