@@ -273,6 +273,9 @@ Public Class F_DebtPayoffPlan
             ldInterestPayment = -Financial.IPmt(ldRate / lsngRate, 1, 1, ldBeginBalance, 0, liDueDate)
             ldPrincipalPayment = ldBeginBalance
             lsPayment = ldPrincipalPayment + ldInterestPayment
+            ldInterestTotal += ldInterestPayment
+            ldPaymentTotal += lsPayment
+            ldPrincipalTotal += ldPrincipalPayment
             loItem = New ListViewItem
             With loItem
                 .SubItems(0).Text = String.Empty

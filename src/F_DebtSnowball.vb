@@ -904,6 +904,8 @@ ExitRoutine2:
             NbrPayments = .NumberOfPayments
             RemainingBal = .RemainingBalance
         End With
+        ' A balance left after the full payments is paid a month after them, with that month's interest.
+        If RemainingBal > 0D Then CalculateRemainingBalance(RemainingBal, IntRate, 1, 0D, RemainingBal)
 
     End Sub
 

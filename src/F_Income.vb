@@ -281,8 +281,6 @@ Public Class F_Income
         txtName.Text = oIncome.Name
         chkShown.Checked = oIncome.Shown
         txtAmount.Text = MoneyFormat(oIncome.NormalAmount, True, 2, False)
-        rdoHourly.Checked = (oIncome.TypeOfIncome = M_Enums.IncomeType.Hourly)
-        rdoPaycheck.Checked = Not rdoHourly.Checked
         SetHours(oIncome.HoursPerDay)
         SelectComboboxItemByTag(cmbOnWeekend, CInt(oIncome.OnWeekend).ToString)
         nudPaycheckDelay.Value = oIncome.PaycheckDelay
@@ -319,6 +317,9 @@ Public Class F_Income
                                     cmbYearlyWeekInMonth, cmbYearlyDayOfWeek, cmbYearlyMonth)
                 nudYearlyEveryYYears.Value = Math.Max(1, oIncome.YearlyPattern.EveryYYears)
         End Select
+        ' Set after the pattern's tab is chosen, as hourly pay is offered on the weekly and monthly tabs only.
+        rdoHourly.Checked = (oIncome.TypeOfIncome = M_Enums.IncomeType.Hourly)
+        rdoPaycheck.Checked = Not rdoHourly.Checked
 
     End Sub
 

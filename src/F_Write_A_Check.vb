@@ -85,7 +85,8 @@ Public Class F_Write_A_Check
         loEntries.Add(loEntry)
         loEntries.Save()
 
-        If moF_MDIMain IsNot Nothing Then moF_MDIMain.UpdateLedgerSummary()
+        ' The projection and its ledger summary (PopulateProjection updates both) come from the ledgers.
+        If moF_MDIMain IsNot Nothing Then moF_MDIMain.PopulateProjection()
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub

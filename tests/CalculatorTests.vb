@@ -191,37 +191,56 @@ Public Class CalculatorTests
 
     <Fact>
     Public Sub OneDebtPayoffPlanWithAResidualPayment()
-        ' 1000 at 12% paying 100 a month: 10 payments leave 1000 * 1.01^10 - 100 * (1.01^10 - 1) / 0.01 = 58.40,
-        ' so the residual 11th payment is 58.40 * 1.01 = 58.98
+        ' 4000 at 6% paying 500 a month: 8 payments leave 4000 * 1.005^8 - 500 * (1.005^8 - 1) / 0.005 = 92.12,
+        ' so the residual 9th payment is 92.12 * 1.005 = 92.58; the totals count it too.
         Dim loForm As New F_DebtPayoffPlan
-        Calculate(loForm, "", "txtName", "txtName", "Car", "txtBalance", "1000", "txtRate", "12", "tabMethod", "0", "txtPayment", "100")
-        Assert.Equal("10", StartUi.Ctl(loForm, "txtResultingNumberOfPayments").Text)
+        Calculate(loForm, "", "txtName", "txtName", "Boat", "txtBalance", "4000", "txtRate", "6", "tabMethod", "0", "txtPayment", "500")
+        Assert.Equal("8", StartUi.Ctl(loForm, "txtResultingNumberOfPayments").Text)
         StartUi.Click(StartUi.Ctl(loForm, "picCalculate"))
         Dim loRows As ListView.ListViewItemCollection = CType(StartUi.Ctl(loForm, "lvwSchedule"), ListView).Items
-        Assert.Equal({"100.00", "90.00", "10.00", "910.00"}, {3, 4, 5, 6}.Select(Function(i) loRows(0).SubItems(i).Text))
-        Assert.Equal({"100.00", "90.90", "9.10", "819.10"}, {3, 4, 5, 6}.Select(Function(i) loRows(1).SubItems(i).Text))
-        Assert.Equal({"11", "58.98", "58.40", "0.58"}, {1, 3, 4, 5}.Select(Function(i) loRows(10).SubItems(i).Text))
+        Assert.Equal({"500.00", "480.00", "20.00", "3,520.00"}, {3, 4, 5, 6}.Select(Function(i) loRows(0).SubItems(i).Text))
+        Assert.Equal({"500.00", "482.40", "17.60", "3,037.60"}, {3, 4, 5, 6}.Select(Function(i) loRows(1).SubItems(i).Text))
+        Assert.Equal({"9", "92.58", "92.12", "0.46"}, {1, 3, 4, 5}.Select(Function(i) loRows(8).SubItems(i).Text))
+        Assert.Equal({"4092.58", "4000.00", "92.58"}, {3, 4, 5}.Select(Function(i) loRows(10).SubItems(i).Text))
     End Sub
+
+    ''' <summary>
+    ''' Saves the debts (name, balance, minimum, yearly rate in percent), all selected and due next month.
+    ''' </summary>
+    Private Shared Sub SaveDebts(ByVal ParamArray Debts()() As String)
+        Dim loDebts As New C_Debt_Credit_Cards(M_Common.gtApp_CC_Path)
+        For Each loDebt As String() In Debts
+            loDebts.Add(New C_Debt_Credit_Card With {.Name = loDebt(0), .Balance = CDec(loDebt(1)), .MinimumPayment = CDec(loDebt(2)), .InterestRate = CDec(loDebt(3)),
+                                                     .NextDueDate = Date.Today.AddMonths(1), .Payments = CInt(CDec(loDebt(1)) / CDec(loDebt(2))), .Checked = True})
+        Next
+        loDebts.Save()
+    End Sub
+
+    ''' <summary>
+    ''' Runs the snowball paying Paying a month and gives each schedule row's amount cells (Columns), trimmed.
+    ''' </summary>
+    Private Function Snowball(ByVal Paying As String, ByVal ParamArray Columns() As Integer) As List(Of String)
+        Calculate(New F_DebtSnowball, "picCalculate", "txtPaying", "txtPaying", Paying)
+        Dim loSchedule As F_Snowball_Schedule = Application.OpenForms.OfType(Of F_Snowball_Schedule).Single
+        Return loSchedule.lvwSchedule.Items.Cast(Of ListViewItem).Select(
+            Function(r) String.Join("|", Columns.Select(Function(i) r.SubItems(i).Text.Trim))).ToList
+    End Function
 
     <Fact>
     Public Sub DebtSnowballPaysTheSmallestDebtFirstThenRollsItsPaymentOver()
         ' 250 a month on 300 (minimum 50) and 1000 (minimum 100), no interest: the first debt gets
         ' 150 for 2 months while the second gets 100; then the second gets 250 for 3 months and 50.
-        Dim ldDue As Date = Date.Today.AddMonths(1)
-        Dim loDebts As New C_Debt_Credit_Cards(M_Common.gtApp_CC_Path)
-        For Each loDebt As String() In {({"Store card", "300", "50"}), ({"Visa", "1000", "100"})}
-            loDebts.Add(New C_Debt_Credit_Card With {.Name = loDebt(0), .Balance = CDec(loDebt(1)), .MinimumPayment = CDec(loDebt(2)),
-                                                     .NextDueDate = ldDue, .Payments = CInt(CDec(loDebt(1)) / CDec(loDebt(2))), .Checked = True})
-        Next
-        loDebts.Save()
+        SaveDebts({"Store card", "300", "50", "0"}, {"Visa", "1000", "100", "0"})
+        Assert.Equal({"150.00|100.00|250.00", "150.00|100.00|250.00", "|250.00|250.00", "|250.00|250.00", "|250.00|250.00", "|50.00|50.00"},
+                     Snowball("250", 3, 5, 7))
+        Assert.Equal("Store card", Application.OpenForms.OfType(Of F_Snowball_Schedule).Single.lvwDebts.Items(0).Text)
+    End Sub
 
-        Calculate(New F_DebtSnowball, "picCalculate", "txtPaying", "txtPaying", "250")
-
-        Dim loSchedule As F_Snowball_Schedule = Application.OpenForms.OfType(Of F_Snowball_Schedule).Single
-        Dim loRows = loSchedule.lvwSchedule.Items.Cast(Of ListViewItem).Select(
-            Function(r) String.Join("|", {3, 5, 7}.Select(Function(i) r.SubItems(i).Text.Trim))).ToList
-        Assert.Equal({"150.00|100.00|250.00", "150.00|100.00|250.00", "|250.00|250.00", "|250.00|250.00", "|250.00|250.00", "|50.00|50.00"}, loRows)
-        Assert.Equal("Store card", loSchedule.lvwDebts.Items(0).Text)
+    <Fact>
+    Public Sub DebtSnowballsLastPaymentOfADebtWithInterestIncludesThatMonthsInterest()
+        ' After the car loan's (6%) last full payment 82.52 is left, paid the month after with 0.5% interest: 82.93.
+        SaveDebts({"Store card", "400", "40", "0"}, {"Visa", "1200", "60", "0"}, {"Car loan", "2400", "150", "6"})
+        Assert.Equal("82.93", Snowball("400", 7).Where(Function(x) x.Length > 0).Last)
     End Sub
 
     <Theory>

@@ -124,7 +124,12 @@ Public Class IncomeTests
 
     <Fact>
     Public Sub EditIncomeThroughTheDialogKeepsItsPatternAndChangesIt()
-        Dim tKey As String = SaveIncome(NewIncome(New C_WeeklyPattern With {.EveryNthWeek = 2, .WeekdayNumber = 6}, M_Enums.PatternType.Weekly))
+        ' An hourly income: 15 an hour, 8 hours Monday to Friday, paid every 2 weeks on Friday.
+        Dim oHourly As C_Income = NewIncome(New C_WeeklyPattern With {.EveryNthWeek = 2, .WeekdayNumber = 6}, M_Enums.PatternType.Weekly)
+        oHourly.TypeOfIncome = M_Enums.IncomeType.Hourly
+        oHourly.NormalAmount = 15D
+        oHourly.HoursPerDay = {0D, 8D, 8D, 8D, 8D, 8D, 0D}
+        Dim tKey As String = SaveIncome(oHourly)
         Using oForm As New F_Income
             oForm.Mode = M_Enums.EventMode.EditEvent
             oForm.IncomeKey = tKey
@@ -132,12 +137,15 @@ Public Class IncomeTests
             Assert.Equal("Pay", Ctl(Of TextBox)(oForm, "txtName").Text)
             Assert.Same(Ctl(Of TabPage)(oForm, "tabWeekly"), Ctl(Of TabControl)(oForm, "tabPattern").SelectedTab)
             Assert.Equal(2D, Ctl(Of NumericUpDown)(oForm, "nudWeeklyEveryNWeeks").Value)
-            Ctl(Of TextBox)(oForm, "txtAmount").Text = "900"
+            Assert.True(Ctl(Of RadioButton)(oForm, "rdoHourly").Checked)
+            Ctl(Of TextBox)(oForm, "txtAmount").Text = "16"
             Ctl(Of Button)(oForm, "btnOK").PerformClick()
         End Using
         Dim oIncome As C_Income = Stored(tKey)
-        Assert.Equal(900D, oIncome.NormalAmount)
+        Assert.Equal(M_Enums.IncomeType.Hourly, oIncome.TypeOfIncome)
+        Assert.Equal(16D, oIncome.NormalAmount)
         Assert.Equal({"20270101", "20270115"}, FirstDates(oIncome, 2))
+        Assert.Equal(1280D, Receipts(oIncome).Item(1).ReceiptAmount)
     End Sub
 
     <Fact>
@@ -284,30 +292,34 @@ Public Class IncomeTests
 
     <Fact>
     Public Sub AutoDepositOffersTheReceiptsDueSinceTheSpaceWasLastOpened()
-        Dim oMain As New F_MDIMain
-        M_Common.moF_MDIMain = oMain
-        M_Common.goCurrentDate = New C_Date
-        File.WriteAllText(Path.Combine(mtFolder, "IncComp_payments_" & New C_Date(Date.Today.AddDays(-1)).SortDateString & ".xml"), "")
-        M_Common.LocalINIValues.ShowAutoDeposit = True
-        M_Common.LocalINIValues.LastDateDataSetOpened = New C_Date(Date.Today.AddDays(-1)).SortDateString
+        ' Showing a deposit over the main window creates its handle, which starts the program on the
+        ' machine's own folders; NewMachine keeps them as they were.
+        Using oMachine As New NewMachine
+            Dim oMain As New F_MDIMain
+            M_Common.moF_MDIMain = oMain
+            M_Common.goCurrentDate = New C_Date
+            File.WriteAllText(Path.Combine(mtFolder, "IncComp_payments_" & New C_Date(Date.Today.AddDays(-1)).SortDateString & ".xml"), "")
+            M_Common.LocalINIValues.ShowAutoDeposit = True
+            M_Common.LocalINIValues.LastDateDataSetOpened = New C_Date(Date.Today.AddDays(-1)).SortDateString
 
-        ' A daily income: the projection moves the receipts up to today into the past-due list.
-        Dim oIncome As C_Income = NewIncome(New C_DailyPattern, M_Enums.PatternType.Daily, New C_Date(Date.Today.AddDays(-10)).SortDateString)
-        Dim oDates As New C_Projection_Dates(12)
-        Dim oReceipts As C_Projection_Incomes = New C_Get_Projection_Incomes(oIncome, oDates).ProjectionIncomes
-        Dim oRemove As New C_Remove_Old_Receipts(oIncome, oDates, oReceipts)
-        CallPrivate(oMain, "AutoDeposit")
+            ' A daily income: the projection moves the receipts up to today into the past-due list.
+            Dim oIncome As C_Income = NewIncome(New C_DailyPattern, M_Enums.PatternType.Daily, New C_Date(Date.Today.AddDays(-10)).SortDateString)
+            Dim oDates As New C_Projection_Dates(12)
+            Dim oReceipts As C_Projection_Incomes = New C_Get_Projection_Incomes(oIncome, oDates).ProjectionIncomes
+            Dim oRemove As New C_Remove_Old_Receipts(oIncome, oDates, oReceipts)
+            CallPrivate(oMain, "AutoDeposit")
 
-        Dim oOffered As List(Of Form) = Application.OpenForms.OfType(Of F_Deposit).Cast(Of Form).ToList
-        Try
-            Assert.Equal(1, oOffered.Count)
-            Assert.Equal(Date.Today, Ctl(Of DateTimePicker)(oOffered(0), "dtpEntryDate").Value.Date)
-            Assert.Equal(1000D, Decimal.Parse(Ctl(Of TextBox)(oOffered(0), "txtAmount").Text))
-            Assert.Equal(New C_Date().SortDateString, M_Common.LocalINIValues.LastDateDataSetOpened)
-        Finally
-            oOffered.ForEach(Sub(x) x.Close())
-            oMain.Dispose()
-        End Try
+            Dim oOffered As List(Of Form) = Application.OpenForms.OfType(Of F_Deposit).Cast(Of Form).ToList
+            Try
+                Assert.Equal(1, oOffered.Count)
+                Assert.Equal(Date.Today, Ctl(Of DateTimePicker)(oOffered(0), "dtpEntryDate").Value.Date)
+                Assert.Equal(1000D, Decimal.Parse(Ctl(Of TextBox)(oOffered(0), "txtAmount").Text))
+                Assert.Equal(New C_Date().SortDateString, M_Common.LocalINIValues.LastDateDataSetOpened)
+            Finally
+                oOffered.ForEach(Sub(x) x.Close())
+                oMain.Dispose()
+            End Try
+        End Using
     End Sub
 
 #End Region

@@ -246,6 +246,8 @@ Public Class LedgersTests
     <Fact>
     Public Sub WriteACheck_TakesTheMoneyFromTheLedgerAndLeavesTheCheckOutstanding()
         Post(strCUSHION_KEY, 300D)
+        Dim oMain As F_MDIMain = MainWindow()
+        CallPrivate(oMain, "PopulateProjection")
         Dim oForm As New F_Write_A_Check
         oForm.Show()
         Ctl(Of TextBox)(oForm, "txtCheckNumber").Text = "104"
@@ -258,6 +260,9 @@ Public Class LedgersTests
         Assert.Equal({"104", "Landlord"}, {oCheck.CheckNumber, oCheck.Description})
         Assert.Equal(250D, oCheck.Amount)
         Assert.Equal(LedgerTransType.Withdraw, oCheck.TransType)
+        ' The projection's unallocated balance is redrawn from the ledgers.
+        Dim oRow As ListViewItem = Ctl(Of ListView)(oMain, "lvwProjection_Projection").Items.Cast(Of ListViewItem).First(Function(x) x.Text.Trim = "Unallocated balance")
+        Assert.Equal(50D, Decimal.Parse(oRow.SubItems(1).Text))
     End Sub
 
     <Fact>

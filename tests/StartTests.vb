@@ -43,64 +43,70 @@ Friend Class StartUi
     End Sub
 End Class
 
-Public Class StartTests
+''' <summary>
+''' Makes this machine one that the program has not seen, for a test that starts the program: the
+''' budget spaces' folder (welsaTia\IncComp in the common application data) and the licence
+''' stand-in's evaluation records are moved aside, and put back after the test.
+''' </summary>
+Friend Class NewMachine
     Implements IDisposable
 
-    ' The licence stand-in's evaluation records. Each test starts as a machine it has not seen; the
-    ' records that were there are put back after it.
-    Private ReadOnly mtRecords As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData),
-                                                        "arealbudget-licence-standin", "records.txt")
-    Private ReadOnly mtKept As String = mtRecords & ".kept_" & Guid.NewGuid.ToString("N")
+    Private ReadOnly mtMaker As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "welsaTia")
+    Private ReadOnly mbMakerWasThere As Boolean = Directory.Exists(mtMaker)
+    Private ReadOnly mtCommon As String = Path.Combine(mtMaker, "IncComp")
+    Public ReadOnly Records As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData),
+                                                     "arealbudget-licence-standin", "records.txt")
+    Private ReadOnly mtKept As String = ".kept_" & Guid.NewGuid.ToString("N")
 
     Public Sub New()
-        Directory.CreateDirectory(Path.GetDirectoryName(mtRecords))
-        If File.Exists(mtRecords) Then File.Move(mtRecords, mtKept)
+        Directory.CreateDirectory(Path.GetDirectoryName(Records))
+        If File.Exists(Records) Then File.Move(Records, Records & mtKept)
+        If Directory.Exists(mtCommon) Then Directory.Move(mtCommon, mtCommon & mtKept)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        File.Delete(mtRecords)
-        If File.Exists(mtKept) Then File.Move(mtKept, mtRecords)
+        File.Delete(Records)
+        If File.Exists(Records & mtKept) Then File.Move(Records & mtKept, Records)
+        If Directory.Exists(mtCommon) Then Directory.Delete(mtCommon, True)
+        If Directory.Exists(mtCommon & mtKept) Then Directory.Move(mtCommon & mtKept, mtCommon)
+        If Not mbMakerWasThere AndAlso Directory.Exists(mtMaker) Then Directory.Delete(mtMaker, True)
+    End Sub
+End Class
+
+Public Class StartTests
+    Implements IDisposable
+
+    Private ReadOnly moMachine As New NewMachine
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        moMachine.Dispose()
     End Sub
 
     <Fact>
     Public Sub FirstStartReachesTheMainWindowWithItsProjection()
-        ' The program keeps its budget spaces in the machine's common application data folder.
-        ' One that is there already is moved aside for the test and put back after it.
-        Dim ltCommon As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "welsaTia", "IncComp")
-        Dim ltKept As String = ltCommon & ".kept_" & Guid.NewGuid.ToString("N")
-        If Directory.Exists(ltCommon) Then Directory.Move(ltCommon, ltKept)
-        Try
-            Using loUi As New StartUi
-                Dim loMain As New F_MDIMain
-                loMain.Show()
-                Application.DoEvents()
+        Using loUi As New StartUi
+            Dim loMain As New F_MDIMain
+            loMain.Show()
+            Application.DoEvents()
 
-                Assert.Same(loMain, M_Common.moF_MDIMain)
-                Assert.Equal(M_Enums.AppMode.Evaluation, M_Common.geAppMode)
-                Assert.True(File.Exists(M_Common.gtApp_Data_Set_Path))
-                Dim loProjection As ListView = CType(StartUi.Ctl(loMain, "lvwProjection_Projection"), ListView)
-                Assert.True(loProjection.Visible)
-                Assert.NotEmpty(loProjection.Items)
+            Assert.Same(loMain, M_Common.moF_MDIMain)
+            Assert.Equal(M_Enums.AppMode.Evaluation, M_Common.geAppMode)
+            Assert.True(File.Exists(M_Common.gtApp_Data_Set_Path))
+            Dim loProjection As ListView = CType(StartUi.Ctl(loMain, "lvwProjection_Projection"), ListView)
+            Assert.True(loProjection.Visible)
+            Assert.NotEmpty(loProjection.Items)
 
-                ' A panel button brings its panel to the front.
-                Dim loPanel As Control = StartUi.Ctl(loMain, "pnlCalculators")
-                Assert.NotEqual(0, loPanel.Parent.Controls.GetChildIndex(loPanel))
-                StartUi.Click(StartUi.Ctl(loMain, "btnCalculators"))
-                Assert.Equal(0, loPanel.Parent.Controls.GetChildIndex(loPanel))
-                ' A budget button slides out its panel.
-                Assert.Equal(0, StartUi.Ctl(loMain, "pnlIncome").Width)
-                StartUi.Click(StartUi.Ctl(loMain, "btnBudget_Income"))
-                Assert.True(StartUi.Ctl(loMain, "pnlIncome").Width > 0)
-                loMain.Dispose()
-            End Using
-        Finally
-            If Directory.Exists(ltKept) Then
-                If Directory.Exists(ltCommon) Then Directory.Delete(ltCommon, True)
-                Directory.Move(ltKept, ltCommon)
-            ElseIf Directory.Exists(ltCommon) Then
-                Directory.Delete(ltCommon, True)
-            End If
-        End Try
+            ' A panel button brings its panel to the front.
+            Dim loPanel As Control = StartUi.Ctl(loMain, "pnlCalculators")
+            Assert.NotEqual(0, loPanel.Parent.Controls.GetChildIndex(loPanel))
+            StartUi.Click(StartUi.Ctl(loMain, "btnCalculators"))
+            Assert.Equal(0, loPanel.Parent.Controls.GetChildIndex(loPanel))
+            ' A budget button slides out its panel.
+            Assert.Equal(0, StartUi.Ctl(loMain, "pnlIncome").Width)
+            StartUi.Click(StartUi.Ctl(loMain, "btnBudget_Income"))
+            Assert.True(StartUi.Ctl(loMain, "pnlIncome").Width > 0)
+            loMain.Dispose()
+        End Using
     End Sub
 
     <Fact>
@@ -121,7 +127,7 @@ Public Class StartTests
     <Fact>
     Public Sub AStartAfterTheEvaluationEndsIsCancelled()
         ' This machine's evaluation began 31 days ago, one day past its 30.
-        File.WriteAllText(mtRecords,
+        File.WriteAllText(moMachine.Records,
                           "A Real Budget|" & Environment.MachineName & "=" & Date.Today.AddDays(-31).ToString("yyyy-MM-dd") & vbLf)
         Using loUi As New StartUi With {.Answer = DialogResult.No}
             Dim loStart As New C_DNA_Initialization(False)
@@ -129,6 +135,14 @@ Public Class StartTests
             Assert.True(loStart.AppCancelled)
             Assert.Single(loUi.Messages)
             Assert.StartsWith("The evaluation period ended on " & Date.Today.AddDays(-1).ToShortDateString, loUi.Messages(0))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AboutNamesTheCopyrightHolder()
+        Using loAbout As New F_About
+            loAbout.Show()
+            Assert.Equal("Copyright © welsaTia All rights reserved.", StartUi.Ctl(loAbout, "lblCopyright").Text)
         End Using
     End Sub
 End Class
