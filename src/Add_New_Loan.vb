@@ -56,6 +56,7 @@ Public Class C_EditCreditCardTransaction
                     End If
                     mbEditOk = True
                 End If
+                tfrmNew.Dispose()
             End If
         End If
     End Sub
