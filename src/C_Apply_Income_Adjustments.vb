@@ -35,6 +35,8 @@ Public Class C_Apply_Income_Adjustments
          Dim liProjectionIncomeKey As Integer = 0
          Dim liIndexOfDate As Integer = 0
          Dim loDateProperties As New C_DateProperties
+         Dim loSavedLifeSpan As C_Lifespan = Income.LifeSpan
+         Dim lcSavedNormalAmount As Decimal = Income.NormalAmount
          '
          ' Calculate and apply adjustments
          '
@@ -98,6 +100,8 @@ Public Class C_Apply_Income_Adjustments
             loTempProjectionIncomes = Nothing
             '
          Next
+         Income.LifeSpan = loSavedLifeSpan
+         Income.NormalAmount = lcSavedNormalAmount
          '
       End If
 
