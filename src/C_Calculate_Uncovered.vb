@@ -14,8 +14,8 @@ Public Class C_Calculate_Uncovered
 
         'Set start position
         mcUncoveredAmount = 0.00
-        ' Paid is taken off the stored balance itself, so a second call without setting NewBalance
-        ' again subtracts it twice.
+        ' Paid is taken off the stored balance for the calculation and added back at the end, so
+        ' the balance keeps its value between calls.
         mcNewBalance -= mcPaid
 
         ' Example with positive balance and activity: balance 100, paid 20, activity 50, scheduled
@@ -135,6 +135,7 @@ Public Class C_Calculate_Uncovered
         If mcUncoveredAmount < 0 Then
             mcUncoveredAmount = 0
         End If
+        mcNewBalance += mcPaid
 
     End Sub
 
