@@ -56,9 +56,11 @@ Public Class C_CleanNumericString
     Private Sub CleaningProcess(ByVal OriginalString As String)
 
         Dim DecPointPos As Integer = OriginalString.IndexOf(M_Common.gtDecimalPoint)
-        ' When no point is found the count keeps its earlier value, which is 0 for a new instance.
+        ' When no point is found the count is 0.
         If DecPointPos > -1 Then
             miOriginalDecimalPlaces = OriginalString.Length - DecPointPos - 1
+        Else
+            miOriginalDecimalPlaces = 0
         End If
 
         Dim StartPos As Integer = 0
@@ -91,6 +93,8 @@ Public Class C_CleanNumericString
         ' Counts the digits after the single kept point, so extra points are not included.
         If DecPointPos > -1 Then
             miDecimalPlaces = mtCleanedString.Length - DecPointPos - 1
+        Else
+            miDecimalPlaces = 0
         End If
 
     End Sub
