@@ -14,6 +14,7 @@ Public Class C_CopyChart
         g.Clear(Color.White)
 
         TheChart.Printing.PrintPaint(g, New Rectangle(Point.Empty, TheChart.Size))
+        g.Dispose()
 
         Clipboard.SetImage(bmp)
         MsgBox("Chart copied to clipboard")
