@@ -34,6 +34,8 @@ Public Class C_CopyForm
         theForm.ClientSize.Height, formGraphics, 0, 0, SRCCOPY)
         g.ReleaseHdc(formGraphics)
         g1.ReleaseHdc(imgGraphics)
+        g1.Dispose()
+        g.Dispose()
 
         ' Place the image on the clipboard.
         ' (You can alternatively draw the form to a Bitmap, add the bitmap to 
@@ -51,6 +53,9 @@ Public Class C_CopyForm
             Dim g3 As Graphics = Graphics.FromImage(newImg)
             g3.DrawImage(img, New Point(borderWidth, borderWidth))
             g3.DrawRectangle(OurPen, 0, 0, newSize.Width, newSize.Height)
+            g3.Dispose()
+            OurPen.Dispose()
+            img.Dispose()
             Clipboard.SetImage(newImg)
         Else
             Clipboard.SetImage(img)
