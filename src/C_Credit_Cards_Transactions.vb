@@ -13,6 +13,7 @@ Public Class C_Credit_Cards_Transactions
     '===============================================================================
     Private moCreditCardTransactions As New List(Of C_Credit_Cards_Transaction)
     Private mtCollectionPath As String = String.Empty
+    Private mbLoadFailed As Boolean = False
 
 #End Region
 
@@ -30,11 +31,11 @@ Public Class C_Credit_Cards_Transactions
             Dim oStreamReader As New System.IO.StreamReader(CollectionPath)
             Dim oXmlSerializer As New System.Xml.Serialization.XmlSerializer(moCreditCardTransactions.GetType)
             ' If the file cannot be read as this list, the exception is dropped and the collection
-            ' stays empty. A later Save then deletes the file and writes only what was added
-            ' since.
+            ' stays empty. A later Save then leaves the file as it is.
             Try
                 moCreditCardTransactions = oXmlSerializer.Deserialize(oStreamReader)
             Catch ex As Exception
+                mbLoadFailed = True
             End Try
 
             'Close and Dispose.
@@ -117,6 +118,7 @@ Public Class C_Credit_Cards_Transactions
         For Each oTransaction In oTransactions
             moCreditCardTransactions.Remove(oTransaction)
         Next
+        UpdateListOrder()
 
     End Sub
 
@@ -132,6 +134,7 @@ Public Class C_Credit_Cards_Transactions
         For Each oTransaction In oTransactions
             moCreditCardTransactions.Remove(oTransaction)
         Next
+        UpdateListOrder()
 
     End Sub
 
@@ -141,6 +144,7 @@ Public Class C_Credit_Cards_Transactions
     ''' </summary>
     Public Sub Save()
 
+        If mbLoadFailed Then Exit Sub
         'Remove the file.
         System.IO.File.Delete(mtCollectionPath)
 
