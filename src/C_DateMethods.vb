@@ -557,7 +557,7 @@ Public Class C_DateMethods
                 .Append(DateYear)
                 .Append(strHASHTAG)
 
-                Return Convert.ToDateTime(.ToString)
+                Return New Date(CInt(DateYear), CInt(DateMonth), CInt(DateDay))
             End With
         Catch ex As Exception
             Return System.DateTime.MinValue
