@@ -113,7 +113,7 @@ Public Class C_DateProperties
 
         Dim strNbr As String = Number.ToString
         Dim strDesignation As String = "th"
-        Select Case Number
+        Select Case Number Mod 100
             Case 11, 12, 13  ' these all use "th"
             Case Else
                 Select Case strNbr.Substring(strNbr.Length - 1, 1)
