@@ -54,19 +54,19 @@ Public Class C_Debt_Remaining_Balance
     ''' </returns>
     Private Function CalculateRemainingBalance() As Boolean
 
-        Dim sngStartBalance As Single = Convert.ToSingle(meBalance)
-        Dim sngIntRate As Single = Convert.ToSingle(meInterestRate)
+        Dim sngStartBalance As Double = Convert.ToDouble(meBalance)
+        Dim sngIntRate As Double = Convert.ToDouble(meInterestRate)
         If sngIntRate > 1 Then ' value is entered in percent
             sngIntRate = sngIntRate / 100  ' but needs to be converted to decimal for calculations
         End If
         sngIntRate = sngIntRate / 12 ' Convert to monthly interest
-        Dim sngNbrOfPmnt As Single = Convert.ToSingle(miNumberOfPayments)
-        Dim sngPayAmt As Single = Convert.ToSingle(mePaymentAmount)
-        Dim sngRemBalance As Single
+        Dim sngNbrOfPmnt As Double = Convert.ToDouble(miNumberOfPayments)
+        Dim sngPayAmt As Double = Convert.ToDouble(mePaymentAmount)
+        Dim sngRemBalance As Double
         Dim blnRemBalCalcSuccess As Boolean = True
         Try
             If sngIntRate > 0 Then 'Does loan have interest
-                sngRemBalance = CSng((sngStartBalance * (1 + sngIntRate) ^ sngNbrOfPmnt) _
+                sngRemBalance = CDbl((sngStartBalance * (1 + sngIntRate) ^ sngNbrOfPmnt) _
                                     - (sngPayAmt * ((((1 + sngIntRate) ^ sngNbrOfPmnt) _
                                     - 1) / sngIntRate)))
             Else 'Loan has no interest
