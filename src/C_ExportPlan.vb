@@ -6,7 +6,7 @@ Public Class C_ExportPlan
                    Optional ByVal SkipColOne As Boolean = False)
         Dim bConvertNumbers As Boolean = True
         If AskType Then
-            Dim tNewFrm As New F_Export_Type
+            Using tNewFrm As New F_Export_Type
             tNewFrm.ShowDialog()
             Select Case tNewFrm.ExportType
                 Case SpreadsheetType.CommaDelimited
@@ -16,6 +16,7 @@ Public Class C_ExportPlan
                 Case Else
                     Exit Sub
             End Select
+            End Using
         End If
 
         Dim oStr As New C_Folders_And_Files
@@ -51,6 +52,7 @@ Public Class C_ExportPlan
             Exit Sub
         End Try
 
+        Try
         Dim tiStartCol As Integer = 0
         If SkipColOne Then tiStartCol = 1
         Dim iMaxColCount As Integer = SkedLView.Columns.Count - 1
@@ -97,7 +99,9 @@ Public Class C_ExportPlan
             .WriteINI()
         End With
 
-        sw.Close()
-        sw.Dispose()
+        Finally
+            sw.Close()
+            sw.Dispose()
+        End Try
     End Sub
 End Class
