@@ -226,7 +226,7 @@ Public Class C_Folders_And_Files
       Dim iStringLength As Integer = TestString.Length
       Dim iCommandLength As Integer = TestCommand.Length
 
-      If iStringLength > iCommandLength Then
+      If iStringLength >= iCommandLength Then
         'Compare substrings in BaseString with StringToLocate
         'Till we find a match or are thru the BaseString
         If iCommandLength > 0 Then
@@ -252,7 +252,9 @@ Public Class C_Folders_And_Files
 
     If GraphicPath.ToLower.EndsWith(".bmp") Then
       Try
-        Clipboard.SetDataObject(New Bitmap(GraphicPath))
+        Using bmp As New Bitmap(GraphicPath)
+          Clipboard.SetDataObject(bmp, True)
+        End Using
         Return True
 
       Catch ex As Exception
@@ -314,10 +316,11 @@ Public Class C_Folders_And_Files
     Const blnSHOWERROR As Boolean = True
 
     Try
-      Dim fs As New System.IO.FileStream(FilePath, System.IO.FileMode.Create)
-      Dim xs As New System.Xml.Serialization.XmlSerializer(ObjType)
-      xs.Serialize(fs, XML_Object)
-      fs.Close()
+      Using fs As New System.IO.FileStream(FilePath, System.IO.FileMode.Create)
+        Dim xs As New System.Xml.Serialization.XmlSerializer(ObjType)
+        xs.Serialize(fs, XML_Object)
+        fs.Close()
+      End Using
 
     Catch ex As Exception
       Dim Builder As New C_StringBuilder
@@ -355,10 +358,11 @@ Public Class C_Folders_And_Files
     ErrorMsg = ""
 
     Try
-      Dim fs As New System.IO.FileStream(Path, IO.FileMode.CreateNew)
-      Dim formatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter(Nothing, New System.Runtime.Serialization.StreamingContext(Runtime.Serialization.StreamingContextStates.File))
-      formatter.Serialize(fs, ArrayList)
-      fs.Dispose()
+      Using fs As New System.IO.FileStream(Path, IO.FileMode.CreateNew)
+        Dim formatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter(Nothing, New System.Runtime.Serialization.StreamingContext(Runtime.Serialization.StreamingContextStates.File))
+        formatter.Serialize(fs, ArrayList)
+        fs.Dispose()
+      End Using
 
     Catch ex As Exception
       ErrorMsg = ex.Message
@@ -368,7 +372,7 @@ Public Class C_Folders_And_Files
   End Sub
 
   Public Function BinaryDeserializeArraylist(ByVal Path As String, _
-                                  Optional ByVal ErrorMsg As String = "") As ArrayList
+                                  Optional ByRef ErrorMsg As String = "") As ArrayList
 
     ErrorMsg = ""
     Dim AList As New ArrayList
@@ -376,10 +380,11 @@ Public Class C_Folders_And_Files
 
     If IO.File.Exists(AppPathPlusFilename) Then
       Try
-        Dim fs As New IO.FileStream(AppPathPlusFilename, IO.FileMode.Open)
-        Dim formatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter(Nothing, New System.Runtime.Serialization.StreamingContext(Runtime.Serialization.StreamingContextStates.File))
-        AList = CType(formatter.Deserialize(fs), ArrayList)
-        fs.Dispose()
+        Using fs As New IO.FileStream(AppPathPlusFilename, IO.FileMode.Open)
+          Dim formatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter(Nothing, New System.Runtime.Serialization.StreamingContext(Runtime.Serialization.StreamingContextStates.File))
+          AList = CType(formatter.Deserialize(fs), ArrayList)
+          fs.Dispose()
+        End Using
 
       Catch ex As Exception
         ErrorMsg = ex.Message
@@ -399,10 +404,11 @@ Public Class C_Folders_And_Files
     ErrMsg = ""
 
     Try
-      Dim fs As New System.IO.FileStream(Path, IO.FileMode.CreateNew)
-      Dim formatter As New System.Runtime.Serialization.Formatters.Soap.SoapFormatter
-      formatter.Serialize(fs, ArrayList)
-      fs.Dispose()
+      Using fs As New System.IO.FileStream(Path, IO.FileMode.CreateNew)
+        Dim formatter As New System.Runtime.Serialization.Formatters.Soap.SoapFormatter
+        formatter.Serialize(fs, ArrayList)
+        fs.Dispose()
+      End Using
 
     Catch ex As Exception
       ErrMsg = ex.Message
@@ -419,10 +425,11 @@ Public Class C_Folders_And_Files
 
     If IO.File.Exists(Path) Then
       Try
-        Dim fs As New System.IO.FileStream(Path, IO.FileMode.Open)
-        Dim formatter As New System.Runtime.Serialization.Formatters.Soap.SoapFormatter
-        AList = CType(formatter.Deserialize(fs), ArrayList)
-        fs.Dispose()
+        Using fs As New System.IO.FileStream(Path, IO.FileMode.Open)
+          Dim formatter As New System.Runtime.Serialization.Formatters.Soap.SoapFormatter
+          AList = CType(formatter.Deserialize(fs), ArrayList)
+          fs.Dispose()
+        End Using
 
       Catch ex As Exception
         ErrMsg = ex.Message
@@ -630,7 +637,7 @@ Public Class C_Folders_And_Files
 
       End If
     Else
-      Return ""
+      Return FilePath
     End If
 
   End Function
