@@ -128,10 +128,10 @@ Public Class C_Get_Projection_Spending_Money
         'First do the totals
         For Each lcProjectionItem In coProjectionPayments.Items
             For X As Integer = 0 To moProjectionDates.UBound - 1
-                If X >= 0 Then
+                If X > 0 Then
                     ' Sort strings are compared as text. Range X runs from date X up to but not
-                    ' including date X+1. A payment before date 0 or on or after date UBound
-                    ' matches no range, so it is neither totalled nor listed.
+                    ' including date X+1. A payment on or before date 0 is listed but not totalled;
+                    ' one on or after date UBound matches no range, so it is neither totalled nor listed.
                     If (lcProjectionItem.PaymentSortDate >= moProjectionDates.SortDateString(X)) AndAlso (lcProjectionItem.PaymentSortDate < moProjectionDates.SortDateString(X + 1)) Then
                         ' Range X is added to column X - 1, so with UBound 5 the ranges 1 to 4
                         ' fill columns 0 to 3.
