@@ -14,8 +14,8 @@ Public Class C_Holiday_Download_List
     Dim sHoliday_file_list_url As String = "https://www.vendor.example/holiday_files/Holiday_file_list.txt"
     ' The ARB_HOLIDAY_FILES_URL setting (the folder address, ending in "/") replaces the default server.
     If Environment.GetEnvironmentVariable("ARB_HOLIDAY_FILES_URL") IsNot Nothing Then sHoliday_file_list_url = Environment.GetEnvironmentVariable("ARB_HOLIDAY_FILES_URL") & "Holiday_file_list.txt"
-    Dim objStreamReader As IO.StreamReader
-    Dim objWebResponse As WebResponse
+    Dim objStreamReader As IO.StreamReader = Nothing
+    Dim objWebResponse As WebResponse = Nothing
 
     Try
       objWebResponse = WebRequest.Create(sHoliday_file_list_url).GetResponse
@@ -29,6 +29,10 @@ Public Class C_Holiday_Download_List
                             "Error", False)
       moHolidayList.Text = String.Empty
       mbAnError = True
+
+    Finally
+      If objStreamReader IsNot Nothing Then objStreamReader.Dispose()
+      If objWebResponse IsNot Nothing Then objWebResponse.Close()
 
     End Try
 
