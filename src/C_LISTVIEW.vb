@@ -284,9 +284,9 @@ Public Class C_Listview
         ' ISCASESENSITIVE IS ALWAYS TRUE, SO THIS BRANCH RUNS WHEN CASESENSITIVE IS TRUE. THE
         ' OTHER BRANCH LOWERS THE ITEM TEXT TO MATCH THE SEARCH STRING, WHICH WAS LOWERED ABOVE.
         Case IsCaseSensitive
-          ItemTagString = CurrentItem.Tag.ToString
+          ItemTagString = Convert.ToString(CurrentItem.Tag)
         Case Else
-          ItemTagString = CurrentItem.Tag.ToString.ToLower
+          ItemTagString = Convert.ToString(CurrentItem.Tag).ToLower
       End Select
 
       'COMPARE SEARCH STRING TO FINDSTRING
@@ -757,9 +757,9 @@ Public Class C_Listview
           'GET THE SEARCH STRING FOR THE I'th CurrentItem
           Select Case CaseSensitive
             Case IsCaseSensitive
-              ItemTagString = CurrentItem.Tag.ToString
+              ItemTagString = Convert.ToString(CurrentItem.Tag)
             Case Else
-              ItemTagString = CurrentItem.Tag.ToString.ToLower
+              ItemTagString = Convert.ToString(CurrentItem.Tag).ToLower
           End Select
 
           'COMPARE SEARCH STRING TO FINDSTRING
