@@ -196,8 +196,8 @@ Public Class C_Outgo_Categorys
 
     Public ReadOnly Property ItemsSorted As List(Of C_Outgo_Category)
         Get
-            ' This refers to the stored list, so the sort by name reorders the collection itself.
-            Dim loSortedList As List(Of C_Outgo_Category) = moOutgoCategories
+            ' This is a copy of the stored list, so the sort by name leaves the collection's order alone.
+            Dim loSortedList As New List(Of C_Outgo_Category)(moOutgoCategories)
 
             loSortedList.Sort(Function(x, y) x.Name.CompareTo(y.Name))
 
