@@ -27,6 +27,7 @@ Public Class C_Populate_Transaction_Listview
       ' The order of these pairs sets the ListView column order, so Date, when mapped, is always
       ' column 0.
       With mcAllColumns
+         .Clear()
          .Add(New KeyValuePair(Of Decimal, String)(mcDateColumn, "Date"))
          .Add(New KeyValuePair(Of Decimal, String)(mcCheckNumberColumn, "Check Number"))
          .Add(New KeyValuePair(Of Decimal, String)(mcDescriptionColumn, "Description"))
@@ -40,6 +41,7 @@ Public Class C_Populate_Transaction_Listview
 
       LV.BeginUpdate()
       LV.Items.Clear()
+      LV.Columns.Clear()
 
       Dim bRightJustify As Boolean
       Dim tColumnHeading As String
