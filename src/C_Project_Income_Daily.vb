@@ -77,11 +77,11 @@ Public Class C_Project_Income_Daily
             Loop
         Else
             lxDateNext.BaseDate = moIncome.LifeSpan.StartDate
+            lnCtr = 1
         End If
 
-        ' The counter restarts here, so the OccursNTimes check below counts only receipts added by
-        ' this loop.
-        lnCtr = 1
+        ' The counter carries on from the dates before the projection, so the OccursNTimes check
+        ' below counts those as well as receipts added by this loop.
         Dim lxDatePaycheck As New C_Date
         Do
             ' Copies the schedule date each pass, so the paycheck delay never builds up in
@@ -122,8 +122,8 @@ Public Class C_Project_Income_Daily
             lxDateNext.BaseDate = moIncome.LifeSpan.StartDate
         End If
 
-        ' The earlier count only decides whether to project at all; the count restarts here at -1.
-        lnNumberOccurances = -1
+        ' The earlier count only decides whether to project at all; the count restarts here at 0.
+        lnNumberOccurances = 0
         Dim lxDatePaycheck As New C_Date
         Do
             lxDatePaycheck.BaseDate = lxDateNext.BaseDate
