@@ -91,8 +91,8 @@ Public Class C_Project_Income_Monthly
         Dim lxDateWeeklySchedulesEnd As C_Date = moProjectionDates.IncomeEndDate
         lxDateWeeklySchedulesEnd.AddMonths(6)
         Dim lxWeeklySchedulesInRange As Hashtable = lxWeeklySchedules.SchedulesInDateRange(moIncome.Key, lxDateWeeklySchedulesStart.BaseDate, lxDateWeeklySchedulesEnd.BaseDate)
-        ' Every pattern date walked counts toward OccursTimes, whether it is inside the projection
-        ' or not.
+        ' Every pattern date from the income start on counts toward OccursTimes, whether it is
+        ' inside the projection or not.
         Dim lnNumberOccurances As Integer = 1
 
         Dim lxPayDate As New C_Date
@@ -104,6 +104,8 @@ Public Class C_Project_Income_Monthly
         Dim lnIncomeForPayDate As Decimal = 0.0
         Dim lxScheduleWeek As New C_Weeks_Hours
         For lnDateCtr = 1 To lxDates.Count - 1
+            ' Earlier pattern dates only bound the first period.
+            If lxDates(lnDateCtr) < moIncome.LifeSpan.StartDateSortString Then Continue For
             lnIncomeForPayDate = 0.0
             lnHoursWorked = 0.0
             lxPayDate.SortDateString = lxDates(lnDateCtr)
