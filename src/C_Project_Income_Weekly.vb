@@ -129,13 +129,13 @@ Public Class C_Project_Income_Weekly
 
             If moProjectionDates(lxPayDate) = lbNextMonth Then
 
-                ' The period covers the N weeks ending on the delayed pay date. For a two-week
-                ' cycle paid on the 28th, that is the 15th to the 28th. The monthly builder ends
-                ' its period on the undelayed date instead.
-                lxDateToCheck.BaseDate = lxPayDate.BaseDate
+                ' The period covers the N weeks ending on the undelayed pay date. For a two-week
+                ' cycle paid on the 28th, that is the 15th to the 28th. The monthly builder also ends
+                ' its period on the undelayed date.
+                lxDateToCheck.BaseDate = lxDateNext.BaseDate
                 lxDateToCheck.AddWeeks(lnEveryNthWeek * -1)
                 lxDateToCheck.AddDays(1)
-                Do Until lxDateToCheck.SortDateString > lxPayDate.SortDateString
+                Do Until lxDateToCheck.SortDateString > lxDateNext.SortDateString
                     ' A date with a schedule entry uses its own regular and overtime hours instead
                     ' of the HoursPerDay default.
                     If lxWeeklySchedulesInRange.ContainsKey(lxDateToCheck.SortDateString) Then
