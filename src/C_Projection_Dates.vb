@@ -126,7 +126,7 @@ Public Class C_Projection_Dates
          Try
             Return tProperties.SortDateString(Me.maDates(Index))
          Catch loEx As Exception
-            Return CStr(goCurrentDate.BaseDate)
+            Throw
          End Try
 
       End Get
