@@ -5,6 +5,7 @@ Public Class C_Savings
 
     Private moSavings As New List(Of C_Saving)
     Private mtCollectionPath As String = String.Empty
+    Private mbLoadFailed As Boolean = False
 
     Public Sub New(ByVal CollectionPath As String)
 
@@ -17,9 +18,10 @@ Public Class C_Savings
 
             Try
                 ' An unreadable file leaves the list empty without an error. A later Save then
-                ' replaces the file with whatever the list holds.
+                ' leaves the file as it is.
                 moSavings = oSerializer.Deserialize(oStreamReader)
             Catch ex As Exception
+                mbLoadFailed = True
             End Try
 
             oStreamReader.Close()
@@ -102,6 +104,7 @@ Public Class C_Savings
 
         ' The file is removed first. An empty list writes no file, which the constructor reads
         ' back as empty.
+        If mbLoadFailed Then Exit Sub
         IO.File.Delete(mtCollectionPath)
 
         If moSavings.Count > 0 Then
