@@ -13,6 +13,7 @@ Public Class C_Special_Focuses
     '===============================================================================
     Private moSpecialFocuses As New List(Of C_Special_Focus)
     Private mtCollectionPath As String = String.Empty
+    Private mbLoadFailed As Boolean = False
 
 #End Region
 
@@ -28,11 +29,12 @@ Public Class C_Special_Focuses
             'YES - Get the information in the file and load to the collection.
             Dim oStreamReader As New System.IO.StreamReader(CollectionPath)
             ' A file that cannot be read as this list leaves the collection empty. A later Save
-            ' then deletes the file and writes only what was added since.
+            ' then leaves the file as it is.
             Dim oXmlSerializer As New System.Xml.Serialization.XmlSerializer(moSpecialFocuses.GetType)
             Try
                 moSpecialFocuses = oXmlSerializer.Deserialize(oStreamReader)
             Catch ex As Exception
+                mbLoadFailed = True
             End Try
             oStreamReader.Close()
             oStreamReader.Dispose()
@@ -181,6 +183,7 @@ Public Class C_Special_Focuses
     ''' </summary>
     Public Sub Save()
 
+        If mbLoadFailed Then Exit Sub
         'Remove the file.
         System.IO.File.Delete(mtCollectionPath)
 
