@@ -34,6 +34,7 @@ Public Class C_Updates
         End If
         Dim obProc As Process
         obProc = Process.Start(obExecute)
+        If obProc IsNot Nothing Then obProc.Dispose()
     End Sub
     Private Sub ReinstallMsg(ByVal ErrMsg As String)
         Dim StrBuild As New C_StringBuilder
