@@ -59,8 +59,8 @@ Public Class F_AnnuityGrowing
     End Sub
 
     Private Sub TextboxKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtFirstPayment.KeyDown, txtRate.KeyDown, _
-                txtPeriods.KeyDown
-        Call moNT.ValidateKeystroke(CType(sender, TextBox), e, False, True)
+                txtGrowthRate.KeyDown, txtPeriods.KeyDown
+        Call moNT.ValidateKeystroke(CType(sender, TextBox), e, sender Is txtGrowthRate, True)
     End Sub
 
     Private Sub txtFirstPayment_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) _
@@ -170,13 +170,13 @@ Public Class F_AnnuityGrowing
             If cmbDueAt.SelectedIndex = 0 Then
                 lnCalculatedValue = lnCalculatedValue * (1 + lnRate)
             End If
+
+            txtCalculatedValue.Text = MoneyFormat(Convert.ToDecimal(lnCalculatedValue))
         Catch lpException As Exception
             DisplayError("Calculation failed with the given values")
             lblCalculating.Focus()
             Exit Sub
         End Try
-
-        txtCalculatedValue.Text = MoneyFormat(Convert.ToDecimal(lnCalculatedValue))
 
         ' Calculate stays disabled and Copy enabled until an input changes.
         picCalculate.Enabled = False
