@@ -124,8 +124,8 @@ Public Class F_AnnuityOrdinaryDue
         If txtPayment.TextLength <= 0 Then txtPayment.Text = "0"
         Dim ocDecimalString As New C_CleanNumericString
 
-        Dim tnPayment As Single = Convert.ToSingle(ocDecimalString.CleanString(txtPayment.Text, False))
-        tnPayment = RoundSingle(tnPayment, ocDecimalString.OriginalDecimalPlaces)
+        Dim tnPayment As Double = Convert.ToDouble(ocDecimalString.CleanString(txtPayment.Text, False))
+        tnPayment = Math.Round(tnPayment, Math.Min(ocDecimalString.OriginalDecimalPlaces, 15))
         If tnPayment <= 0 Then
             DisplayError("The Payment must be more than zero", "Error", False)
             txtPayment.Focus()
@@ -167,7 +167,8 @@ Public Class F_AnnuityOrdinaryDue
         End If
 
         'Check for PV vs. FV, calculate, and display
-        Dim tnCalculatedValue As Single = 0
+        Dim tnCalculatedValue As Double = 0
+        Dim tnResult As Decimal = 0
         Try
             If tnRate > 0 Then
                 If rdoPresentValue.Checked Then
@@ -191,13 +192,14 @@ Public Class F_AnnuityOrdinaryDue
                 ' is the plain sum of payments, e.g. 100 × 12 = 1200.
                 tnCalculatedValue = tnPayment * tnPeriods
             End If
+            tnResult = Convert.ToDecimal(tnCalculatedValue)
         Catch ex As Exception
             DisplayError("Calculation failed with the given values", "Error", False)
             lblCalculating.Focus()
             Exit Sub
         End Try
 
-        txtCalculatedValue.Text = MoneyFormat(Convert.ToDecimal(tnCalculatedValue), False, 2, False)
+        txtCalculatedValue.Text = MoneyFormat(tnResult, False, 2, False)
         ' Calculate stays off until an input changes, and Copy is on only while a result is shown.
         picCalculate.Enabled = False
         picCopy.Enabled = True
