@@ -190,6 +190,9 @@ Public Class F_AnnuitySolveForN
 
             'Divide by the Log of the interest rate to get the final answer
             vlCalculatedValue = vlCalculatedValue / System.Math.Log(1 + vlRate)
+            If Single.IsNaN(vlCalculatedValue) OrElse Single.IsInfinity(vlCalculatedValue) Then
+                Throw New ArithmeticException()
+            End If
 
         Catch ex As Exception
             DisplayError("Calculation failed with the given values")
