@@ -5,6 +5,7 @@ Public Class F_Balance_Checking
     Private mbCancelClicked As Boolean = True
     Private mbHasMap As Boolean = False
     Private mbJustOpened As Boolean = True
+    Private mbToggling As Boolean = False
     Private meAdds As Decimal = 0
     Private meLedgersBal As Decimal = 0
     Private meWithdrawals As Decimal = 0
@@ -112,9 +113,9 @@ Public Class F_Balance_Checking
                         For liCount As Integer = lvwTransactions.SelectedItems.Count - 1 To 0 Step -1
                             lvwTransactions.SelectedItems(liCount).Remove()    ' delete
                         Next
+                        lvwTransactions.EndUpdate()
+                        lvwRegister.Focus()
                     End If
-                    lvwTransactions.EndUpdate()
-                    lvwRegister.Focus()
                     Exit Sub
             End Select
         End If
@@ -391,12 +392,15 @@ Public Class F_Balance_Checking
                             ' Set the item to salmon
                             loListview.SetBackcolor(lvwTransactions.Items(liCount), mrXColor)
                             ' Check the corresponding entry in the transaction register
-                            lvwRegister.Items(liMatchIndex).Selected = True
-                            ' ClearSelectedItem toggles the first selected row, and Calculate
-                            ' leaves the selection empty afterwards, so exactly the row selected
-                            ' just above gets marked. Its amount slot is then set to -1 so no
-                            ' later download can match it again.
-                            Call ClearSelectedItem()
+                            If lvwRegister.Items(liMatchIndex).SubItems(5).Text <> "X" Then
+                                lvwRegister.SelectedItems.Clear()
+                                lvwRegister.Items(liMatchIndex).Selected = True
+                                ' ClearSelectedItem toggles the first selected row, and Calculate
+                                ' leaves the selection empty afterwards, so exactly the row selected
+                                ' just above gets marked. Its amount slot is then set to -1 so no
+                                ' later download can match it again.
+                                Call ClearSelectedItem()
+                            End If
                             ' Set the flag to prevent rematching
                             llAmountArray(liMatchIndex) = -1
                         End If
@@ -439,6 +443,7 @@ Public Class F_Balance_Checking
                     ' assume there was a name change
                     Call SelectComboBoxItem(cmbContacts, .txtName.Text.Trim)
                 End If
+                Call .Dispose()
             End With
         Else
             Beep()
@@ -455,6 +460,7 @@ Public Class F_Balance_Checking
                 Call SelectComboBoxItem(cmbContacts, .txtName.Text.Trim)
                 btnShowContact.Enabled = True
             End If
+            Call .Dispose()
         End With
         lvwTransactions.Focus()
     End Sub
@@ -536,7 +542,7 @@ Public Class F_Balance_Checking
     Private Sub Calculate()
         Dim leDifference As Decimal
 
-        If lvwRegister.SelectedItems.Count > 0 Then
+        If mbToggling AndAlso lvwRegister.SelectedItems.Count > 0 Then
             If lvwRegister.SelectedItems.Item(0).SubItems(5).Text = "X" Then
                 meWithdrawals -= DecimalFromText(lvwRegister.SelectedItems.Item(0).SubItems(6).Text)
                 meAdds -= DecimalFromText(lvwRegister.SelectedItems.Item(0).SubItems(7).Text)
@@ -601,7 +607,9 @@ Public Class F_Balance_Checking
             End Select
         End With
 
+        mbToggling = True
         Call Calculate()
+        mbToggling = False
     End Sub
     ''' <summary>
     ''' Refills the list with uncleared register entries and starts both totals at the full
