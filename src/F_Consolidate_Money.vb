@@ -268,6 +268,7 @@ Done:
       If (oFRM.ShowDialog = Windows.Forms.DialogResult.OK) Then
          txtMemo.Text = oFRM.lvwList.SelectedItems(0).SubItems(0).Text
       End If
+      oFRM.Dispose()
 
       txtMemo.Focus()
 
@@ -366,6 +367,7 @@ Done:
             picRight.Visible = False
          End If
       End With
+      oFRM.Dispose()
 
    End Sub
 
@@ -558,9 +560,9 @@ Done:
          Return False
       End If
 
-      ' miToIndex is set only by clicking lvwTo and is reset by any box change, so this
+      ' With no box checked, the selected lvwTo row is the destination, so this
       ' same-ledger check runs only when a ledger is the destination.
-      If (miToIndex >= 0) Then
+      If Not (chkToATM.Checked) AndAlso Not (chkToCheckRegister.Checked) AndAlso Not (chkToETransfer.Checked) Then
          For iCT = 0 To lvwFrom_List.Items.Count - 2
             If (lvwFrom_List.Items(iCT).Tag.ToString = lvwTo.SelectedItems(0).Tag.ToString) Then
                picLeft.Visible = True
