@@ -575,11 +575,10 @@ Public Class F_Credit_Card_Activity
             Dim lix_Transaction As Integer = lvwTransactions.SelectedItems(0).Index
             lvwTransactions.Items(lix_Transaction).Focused = False
 
-            ' The amount columns are always read as separate debit and credit here, whatever
-            ' meMapAmountCol holds.
+            ' The amount columns are read in the mode held by meMapAmountCol.
             Dim lo_Transaction As New C_Download_CC_Transaction(loItem, miDateColumn, miDescriptionColumn, _
                                                                 miDebitColumn, miCreditColumn, _
-                                                                M_Enums.MapAmountCol.DebitAndCredit)
+                                                                meMapAmountCol)
 
             Dim lb_TranAdded As Boolean = False
             AddNew(lo_Transaction.TranDate, lo_Transaction.Description, lo_Transaction.Amount, lo_Transaction.TranType, lb_TranAdded)
@@ -720,10 +719,12 @@ Public Class F_Credit_Card_Activity
         Dim lb_Found As Boolean
         Dim lc_Activity As Decimal
         Dim li_ActivityIndex As Integer
+        Dim lab_Used() As Boolean
 
         For Each liw As ListViewItem In lvwActivity.Items
             lo_Arrays.AddDecimalToArray(ladc_Activity, M_Common.DecimalFromText(liw.SubItems(7).Text))
         Next
+        ReDim lab_Used(ladc_Activity.GetUpperBound(0))
 
         ' Downloads are walked from the bottom, and each takes the first unused activity with an
         ' equal amount. For example, activity 25.00, 25.00 and downloads 25.00, 25.00 give two
@@ -737,7 +738,7 @@ Public Class F_Credit_Card_Activity
 
             lb_Found = False
             For lit As Integer = 0 To ladc_Activity.GetUpperBound(0)
-                If ladc_Activity(lit) = lc_Activity Then
+                If ladc_Activity(lit) = lc_Activity AndAlso Not lab_Used(lit) Then
                     li_ActivityIndex = lit
                     lb_Found = True
                     Exit For
@@ -749,7 +750,7 @@ Public Class F_Credit_Card_Activity
                 lo_Listview.SetBackcolor(lvwActivity.Items(li_ActivityIndex), mrXColor)
                 ' Marks the slot as used, so a later download of the same amount pairs with the
                 ' next equal activity instead.
-                ladc_Activity(li_ActivityIndex) = -1
+                lab_Used(li_ActivityIndex) = True
             End If
 
         Next
