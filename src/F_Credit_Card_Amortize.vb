@@ -335,7 +335,7 @@ Public Class F_Credit_Card_Amortize
                 '       which to get current balances.
                 loStatement = loCC.LastStatement
                 If loStatement.NewBalance <> 0D Then
-                    If loCC.PaymentsMade(loStatement.ClosingDate) <= 0D Then
+                    If loCC.PaymentsMade(loStatement.ClosingDate) >= 0D Then
                         '   Deduct this from the unpaid balance on the statement.
                         lcMadePayments = loCC.PaymentsMade(loStatement.ClosingDate)
                         If loStatement.NewBalance - lcMadePayments <> 0D Then
@@ -459,7 +459,10 @@ Public Class F_Credit_Card_Amortize
 
                     '   Calculate the payment in a specific number of payments.
                     Dim lnPayments As Single = Convert.ToSingle(txtNumberOfPayments.Text)
-                    If lnPayments <= 0@ Then Exit Sub
+                    If lnPayments <= 0@ Then
+                        txtResultingPayment.Text = String.Empty
+                        Exit Sub
+                    End If
                     ' Pmt with the balance passed as negative returns a positive payment. For
                     ' example, 1000 at 12% over 12 months gives 88.85.
                     lnCount = Round(Pmt(lnInterestRate, lnPayments, -lnNPV, 0.0#, loType), 2)
