@@ -260,7 +260,7 @@ Public Class F_Credit_Card_Payment_Schedule
             ' A due day of 0 means the last day of the month.
             If lnPaymentDueDay = 0 Then
                 '   Need last day of month
-                maPaymentDueDate.BaseDate = lcDateMethods.GetLastDateInMonth(maPaymentDueDate.BaseDate)
+                maPaymentDueDate.BaseDate = lcDateMethods.GetLastDateInMonth(goCurrentDate.BaseDate)
             Else
                 maPaymentDueDate.BaseDate = lcDateMethods.BuildDate(goCurrentDate.BaseDate.Month.ToString, lcItem.PaymentDueDay.ToString, goCurrentDate.BaseDate.Year.ToString)
             End If
