@@ -87,6 +87,7 @@ Public Class F_Credit_Card_Payments
                 Me.ListCreditCards()
             End If
         End With
+        FCCPS.Dispose()
 
         Me.lvwCards.Focus()
 
@@ -488,7 +489,7 @@ Public Class F_Credit_Card_Payments
                     ElseIf ldTotalUnmatched < 0 Then
                         ' Credit is due (added to the credit card). 
                         ' Don't show negative payment due if there is no unpaid previous balance.
-                        If ldPreviousBalance < 0 Then
+                        If ldPreviousBalance <= 0 Then
                             ' There is no need to show the calculated unmatched amount for no activity or only promotional credits.
                             .SubItems.Add(" ")
                         Else
