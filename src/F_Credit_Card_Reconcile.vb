@@ -392,6 +392,7 @@ Public Class F_Credit_Card_Reconcile
             For Each litem As ListViewItem In lvwActivity.Items
                 loArray.AddDecimalToArray(ldExisting, M_Common.DecimalFromText(litem.SubItems(6).Text))
             Next
+            Dim lbUsed(ldExisting.GetUpperBound(0)) As Boolean
 
             Dim lbCheckMe As Boolean = False
             Dim ldDLFAmount As Decimal = 0
@@ -411,9 +412,10 @@ Public Class F_Credit_Card_Reconcile
                     '   Find whether the amount in the DLF has already been entered, starting at the bottom
                     liStart = ldExisting.GetUpperBound(0)
                     While liStart >= 0
-                        If ldExisting(liStart) = ldDLFAmount Then
+                        If Not lbUsed(liStart) AndAlso ldExisting(liStart) = ldDLFAmount Then
                             lbCheckMe = True
                             liPosition = liStart
+                            Exit While
                         End If
                         liStart -= 1
                     End While
@@ -422,14 +424,16 @@ Public Class F_Credit_Card_Reconcile
                         '   Mark the activity in the listview as already uploaded,
                         '   otherwise the same transaction can be repeatedly added
                         lclsListview.SetBackcolor(lvwTransactions.Items(lRow), mrXColor)
-                        ' ClearSelectedItem toggles the tick rather than setting it, so a row that
-                        ' was already ticked by hand becomes unticked here. It works on
+                        ' ClearSelectedItem toggles the tick rather than setting it, so it is only
+                        ' called for a row that is not already ticked. It works on
                         ' SelectedItems(0) and clears the selection afterwards, so only this one
                         ' row is selected on each pass.
-                        lvwActivity.Items(liPosition).Selected = True
-                        ClearSelectedItem()
-                        '   Set this amount to not equal because otherwise the same amount cannot be checked twice
-                        ldExisting(liPosition) = -1
+                        If lvwActivity.Items(liPosition).SubItems(5).Text <> "X" Then
+                            lvwActivity.Items(liPosition).Selected = True
+                            ClearSelectedItem()
+                        End If
+                        '   Mark this slot as used because otherwise the same amount cannot be checked twice
+                        lbUsed(liPosition) = True
                     End If
 
                 End With
@@ -455,6 +459,7 @@ Public Class F_Credit_Card_Reconcile
         ' tick is dropped and mbInfoChanged ends up False.
         lvwActivity.Items.Clear()
         ListActivity()
+        CalculateDifference()
 
         ' mbHasMap was set by ListActivity, which the line above has just run.
         btnOpen.Enabled = mbHasMap
