@@ -228,6 +228,7 @@ Public Class F_Data_Sets
 
         '
         ' Cleanup
+        frmAdd.Dispose()
         lvwDataSets.Focus()
 
     End Sub
@@ -483,6 +484,7 @@ Public Class F_Data_Sets
 
         '
         ' cleanup
+        frmEdit.Dispose()
         lvwDataSets.Focus()
 
     End Sub
