@@ -478,6 +478,7 @@ Public Class F_DebtSnowball
                         .SubItems.Add(" ")
                     End With
                     ss.lvwSchedule.Items.Add(loLvwItem)
+                    RowDate.AddMonths(1)
                 Else
                     ' Earlier debts created the rows before this debt's due month. A blank pair
                     ' keeps this debt's column aligned in those rows.
@@ -486,8 +487,6 @@ Public Class F_DebtSnowball
                         .SubItems.Add(" ")
                     End With
                 End If
-
-                RowDate.AddMonths(1)
             Next
         End If
 
@@ -813,6 +812,10 @@ ExitRoutine2:
             ' Add the credit card to the lvw schedule 
             If Not AddCreditCard(loSS, loRepayNext, loRepayDate, lcMinimum, lbFirstCard) Then
                 ' Exit the routine if an error occurred while creating the schedule(s)
+                loSS.lvwSchedule.EndUpdate()
+                loSS.lvwDebts.EndUpdate()
+                M_Common.TurnOnArrow()
+                loSS.Dispose()
                 Exit Sub
             End If
             lbFirstCard = False
