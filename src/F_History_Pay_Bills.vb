@@ -419,6 +419,28 @@ Public Class F_History_Pay_Bills
 
             Next
 
+            ' When the bill rows are the last rows, the pending summary line for the last
+            ' category is written here.
+            If bFlushLastBill = True Then
+                If chkSummarizeBills.Checked = True Then
+                    Dim lviLast As New ListViewItem
+                    lviLast.UseItemStyleForSubItems = False
+                    With lviLast
+                        .SubItems(0).Text = savCategory
+                        For i As Integer = 0 To colSubTotals.Count - 1
+                            If colSubTotals(i) > 0 Then
+                                .SubItems.Add(MoneyFormat(colSubTotals(i), True, 2, False))
+                            Else
+                                .SubItems.Add(" ")
+                            End If
+                        Next
+                        .Group = lvwHistory.Groups.Item(CInt(ProjectionGroup.BillPayments).ToString)
+                    End With
+                    lvwHistory.Items.Add(lviLast)
+                End If
+                bFlushLastBill = False
+            End If
+
             ' The last group's subtotal is never reached by the group-change check, so it is
             ' written here. The grand totals go into that same last group.
             If cmbContent.SelectedIndex = 1 Then
