@@ -217,6 +217,7 @@ Public Class F_Holidays
             mbListChanged = True
             PopulateListview()
         End If
+        lF_Holiday.Dispose()
         '
         ConfigureButtons()
         lvwHolidays.Focus()
@@ -320,6 +321,7 @@ Public Class F_Holidays
             ' holidays remain but are no longer assigned anywhere.
             System.IO.File.Delete(gtApp_Holiday_Events_Path)
         Catch ex As Exception
+            TurnOnArrow()
             DisplayError("Unable to delete the holidays file" & vbCrLf & vbCrLf & ex.Message, "Error", False)
             lvwHolidays.Focus()
             Exit Sub
@@ -388,6 +390,7 @@ Public Class F_Holidays
             mbChangesMade = True
             PopulateListview()
         End If
+        lF_Holiday.Dispose()
 
 
         ConfigureButtons()
