@@ -185,6 +185,7 @@ Public Class F_Ledgers
             End If
         End If
 
+        loMoveMoney.Dispose()
         loList = Nothing
         lvwLedgers.Focus()
     End Sub
@@ -215,6 +216,7 @@ Public Class F_Ledgers
             End If
         End If
 
+        loConsolidateMoney.Dispose()
         lvwLedgers.Focus()
     End Sub
 
