@@ -283,6 +283,8 @@ Public Class F_Loan_Amortize
             ' balance, and it is negated for the same sign reason as Pmt.
             ldItemInterest = -IPmt((CSng(ldRate) / liCompounding), CDbl(X), CDbl(ldNumPmts), CDbl(ldAmount), 0, liMethod)
          Catch ex2 As Exception
+            lvwSchedule.Items.Clear()
+            lvwSchedule.EndUpdate()
             DisplayError("Interest calculation failed with given values", "Error", False)
             lblLoanAmount.Focus()
             Exit Function
