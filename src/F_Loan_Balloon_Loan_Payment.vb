@@ -156,8 +156,8 @@ Public Class F_Loan_Balloon_Loan_Payment
         End Select
 
 
-        ' The payment is held as a Single whichever branch computes it.
-        Dim lsalPayment As Single
+        ' The payment is held as a Decimal whichever branch computes it.
+        Dim lsalPayment As Decimal
         '-----------------------------------------------------------------------------------------
         ' Calculate the payment
         '-----------------------------------------------------------------------------------------
