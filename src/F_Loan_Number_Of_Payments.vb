@@ -122,9 +122,9 @@ Public Class F_Loan_Number_Of_Payments
         If lsRate > 1 Then
             lsRate = lsRate / 100
         End If
-        ' Converts the yearly rate to a monthly one, e.g. 0.06 / 12 = 0.005. The division goes
-        ' through Single, so the monthly rate carries only single precision.
-        lsRate = CDec(CSng(lsRate) / 12)
+        ' Converts the yearly rate to a monthly one, e.g. 0.06 / 12 = 0.005. The division stays
+        ' in Decimal, so the monthly rate keeps full precision.
+        lsRate = lsRate / 12
 
         ' These index values follow the order the items are added in Load.
         Select Case Me.cmbDueAt.SelectedIndex
