@@ -147,6 +147,9 @@ Public Class F_Loan_Remaining_Balance
         If mdCalculated < 0 Then
             M_Common.DisplayError("The given values result in a negative balance", "Error", False)
             lblLoanAmount.Focus()
+        ElseIf Single.IsNaN(mdCalculated) OrElse mdCalculated >= CType(Decimal.MaxValue, Single) Then
+            M_Common.DisplayError("Calculation failed with given values", "Error", False)
+            lblLoanAmount.Focus()
         Else
             txtCalculatedValue.Text = M_Common.MoneyFormat(CType(mdCalculated, Decimal), True, 2, False)
             lblLoanAmount.Focus()
