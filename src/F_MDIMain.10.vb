@@ -392,10 +392,12 @@ Partial Public Class F_MDIMain
   End Sub
 
   Private Sub lvwContacts_Bills_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lvwContacts_Bills.Click
-    ShowBillsInfo(lvwContacts_Bills.SelectedItems(0).Tag.ToString())
+    If lvwContacts_Bills.SelectedItems.Count > 0 Then
+      ShowBillsInfo(lvwContacts_Bills.SelectedItems(0).Tag.ToString())
+    End If
     PopulatePage_Contacts("", "")
     PopulateFavContacts()
-    lvwContacts_CreditCards_New.Focus()
+    lvwContacts_Bills.Focus()
   End Sub
 
   Private Sub lvwContacts_Contacts_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lvwContacts_Contacts.Click
@@ -408,7 +410,9 @@ Partial Public Class F_MDIMain
   End Sub
 
   Private Sub lvwContacts_CreditCards_New_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lvwContacts_CreditCards_New.Click
-    ShowCreditCardInfo(lvwContacts_CreditCards_New.SelectedItems(0).Tag.ToString())
+    If lvwContacts_CreditCards_New.SelectedItems.Count > 0 Then
+      ShowCreditCardInfo(lvwContacts_CreditCards_New.SelectedItems(0).Tag.ToString())
+    End If
     PopulatePage_Contacts("", "")
     PopulateFavContacts()
     lvwContacts_CreditCards_New.Focus()
