@@ -722,10 +722,10 @@ Partial Public Class F_MDIMain
             rGroupTotal += ldrTotal
             rSideTotal += ldrTotal
         End If
-        ' Starting from Nothing forces the first liabilities row to open a group. In VB a Nothing
-        ' string compares equal to vbNullString, so no total line is written for that empty
-        ' starting group.
-        iGroupName = Nothing
+        ' Without a card payments line, starting from Nothing forces the first liabilities row to
+        ' open a group. In VB a Nothing string compares equal to vbNullString, so no total line is
+        ' written for that empty starting group.
+        If ldrTotal <= 0 Then iGroupName = Nothing
 
         'Same pattern applies to Liabilities group
         '----------------------------------------------------------------------
