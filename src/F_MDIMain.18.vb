@@ -76,10 +76,10 @@ Partial Public Class F_MDIMain
                     ltText = lo_Future_Dates.PaymentSortDate
 
                     ' A projected payment counts as already entered when an entered payment for
-                    ' this card has the same amount and an entered payment has the same sort date.
+                    ' this card has both the same amount and the same sort date.
                     ' Matching ones are removed so they are not projected twice. Because the
                     ' lead-time shift is applied first, the comparison uses the shifted date.
-                    If loPayments_ByItemKey.Exists(Function(loItem As C_Payment) loItem.PaymentAmount = liRunning_Total) Then
+                    If loPayments_ByItemKey.Exists(Function(loItem As C_Payment) loItem.PaymentAmount = liRunning_Total AndAlso loItem.PaymentSortDate = ltText) Then
                         If loPayments_ByItemKey.Exists(Function(loItem As C_Payment) loItem.PaymentSortDate = ltText) Then
                             'Get rid of the duplicate
                             loPayments.Remove(lo_Future_Dates)
