@@ -99,12 +99,18 @@ Partial Public Class F_MDIMain
         '---first, rename the existing contacts file
         For Each oFile As IO.FileInfo In oAppFolder.GetFiles("IncComp_contacts.xml")
             ' The contacts file is renamed rather than deleted so it can be offered back if the
-            ' backup holds no contacts file. A failed rename is ignored and the original stays in
-            ' place.
+            ' backup holds no contacts file. A failed rename stops the restore before anything is
+            ' deleted.
             Try
                 My.Computer.FileSystem.RenameFile(oFile.FullName, tOldName)
             Catch ex As Exception
-
+                CleanUpTempFolder(sPath)
+                TurnOnArrow()
+                DisplayError("Restore failed:" & ControlChars.NewLine &
+                                ControlChars.NewLine & ex.Message, "Error", False)
+                oClear.ClearIt(Me)
+                lvwProjection_Projection.Focus()
+                Exit Sub
             End Try
         Next
 
@@ -187,6 +193,8 @@ Partial Public Class F_MDIMain
 
             UpdateLedgerSummary()
             UpdateCreditCardBalance()
+
+            TurnOnArrow()
 
             DisplayError("Restore failed:" & ControlChars.NewLine &
                             ControlChars.NewLine & ex.Message, "Error", False)
