@@ -75,12 +75,12 @@ Imports System.Security.Cryptography
     ''' resolved on the first call, so a bad entry point shows up as an exception at that call
     ''' rather than at load.
     ''' </summary>
-    Public Declare Function OpenIcon Lib "user32" (ByVal hwnd As Long) As Long
+    Public Declare Function OpenIcon Lib "user32" (ByVal hwnd As IntPtr) As Long
     ''' <summary>
     ''' Win32 SetForegroundWindow returns zero when it fails. Windows may refuse the request if this
     ''' process is not allowed to take the foreground, and flash the taskbar button instead, so a
     ''' zero return is a normal outcome.
     ''' </summary>
-    Public Declare Function SetForegroundWindow Lib "user32" (ByVal hwnd As Long) As Long
+    Public Declare Function SetForegroundWindow Lib "user32" (ByVal hwnd As IntPtr) As Long
 
 End Class
