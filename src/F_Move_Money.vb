@@ -661,9 +661,10 @@ Exit_Function:
 
         ' miFromIndex and miToIndex are set only by mouse clicks on the listviews. They are reset
         ' when a destination checkbox changes and after Move & Do Another. The same-ledger check
-        ' runs only when both are set.
-        If miFromIndex >= 0 _
-        AndAlso miToIndex >= 0 Then
+        ' uses the current selections and runs only when no destination checkbox is on.
+        If lvwFrom.SelectedItems.Count > 0 _
+        AndAlso lvwTo.SelectedItems.Count > 0 _
+        AndAlso Not (chkToCheckRegister.Checked OrElse chkToETransfer.Checked OrElse chkToATM.Checked) Then
             ' Item tags hold the ledger key, the same value passed to C_Ledgers.IndexOf, so equal
             ' tags mean the same ledger.
             If lvwFrom.SelectedItems(0).Tag.ToString = lvwTo.SelectedItems(0).Tag.ToString Then
