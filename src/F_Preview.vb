@@ -107,13 +107,12 @@ Public Class F_Preview
         For lnLoop As Integer = coProjBills.Count - 1 To 0 Step -1
             Dim coProjBill As C_Projection_Payment = coProjBills.Items(lnLoop)
             Dim lcProjectedAmount As Decimal = coProjBill.PaymentAmount
-            ' The amount and date checks are independent, so the two matches may come from
-            ' different recorded payments.
+            ' The amount and date checks must both match the same recorded payment.
             Dim ltSortDate As String = coProjBill.PaymentSortDate
 
             ' Does Amount and SortDate equal a projected payment
-            If lcPayments.Exists(Function(x) x.ProjectedAmount = lcProjectedAmount) AndAlso _
-              lcPayments.Exists(Function(y) y.DueDateSortDate = ltSortDate) Then
+            If lcPayments.Exists(Function(x) x.ProjectedAmount = lcProjectedAmount AndAlso _
+              x.DueDateSortDate = ltSortDate) Then
                 ' Remove pending payment
                 coProjBills.Remove(coProjBill)
             End If
