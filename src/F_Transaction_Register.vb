@@ -159,6 +159,7 @@ Public Class F_Transaction_Register
 
 		End If
 
+		frm.Dispose()
 
 	End Sub
 	'*******************************************
@@ -435,6 +436,8 @@ Public Class F_Transaction_Register
 
 		'Remove focus from visible items
 		'Momentarily remove focus to prevent interference
+
+		lvwRegister.SelectedItems.Clear()
 
 		If Index < 0 Then
 			'Select last item
