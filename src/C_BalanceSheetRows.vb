@@ -5,6 +5,7 @@ Public Class C_BalanceSheetRows
 
     Private moRows As New List(Of C_BalanceSheetRow)
     Private mtCollectionPath As String = String.Empty
+    Private mbLoadFailed As Boolean = False
 
     Public Sub New(ByVal CollectionPath As String)
 
@@ -16,6 +17,7 @@ Public Class C_BalanceSheetRows
             Try
                 moRows = CType(oSerializer.Deserialize(oStreamReader), List(Of C_BalanceSheetRow))
             Catch ex As Exception
+                mbLoadFailed = True
             End Try
             oStreamReader.Close()
             oStreamReader.Dispose()
@@ -43,6 +45,7 @@ Public Class C_BalanceSheetRows
 
     Public Sub Save()
 
+        If mbLoadFailed Then Exit Sub
         IO.File.Delete(mtCollectionPath)
 
         If moRows.Count > 0 Then

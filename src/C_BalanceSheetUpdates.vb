@@ -5,6 +5,7 @@ Public Class C_BalanceSheetUpdates
 
     Private moUpdates As New List(Of C_BalanceSheetUpdate)
     Private mtCollectionPath As String = String.Empty
+    Private mbLoadFailed As Boolean = False
 
     Public Sub New(ByVal CollectionPath As String)
 
@@ -16,6 +17,7 @@ Public Class C_BalanceSheetUpdates
             Try
                 moUpdates = CType(oSerializer.Deserialize(oStreamReader), List(Of C_BalanceSheetUpdate))
             Catch ex As Exception
+                mbLoadFailed = True
             End Try
             oStreamReader.Close()
             oStreamReader.Dispose()
@@ -51,6 +53,7 @@ Public Class C_BalanceSheetUpdates
 
     Public Sub Save()
 
+        If mbLoadFailed Then Exit Sub
         IO.File.Delete(mtCollectionPath)
 
         If moUpdates.Count > 0 Then

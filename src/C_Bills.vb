@@ -7,6 +7,7 @@ Public Class C_Bills
 
     Private moBills As New List(Of C_Bill)
     Private mtCollectionPath As String = String.Empty
+    Private mbLoadFailed As Boolean = False
 
     Public Sub New(ByVal CollectionPath As String)
 
@@ -20,6 +21,7 @@ Public Class C_Bills
             Try
                 moBills = CType(oSerializer.Deserialize(oStreamReader), List(Of C_Bill))
             Catch ex As Exception
+                mbLoadFailed = True
             End Try
 
             oStreamReader.Close()
@@ -82,6 +84,7 @@ Public Class C_Bills
     ''' </summary>
     Public Sub Save()
 
+        If mbLoadFailed Then Exit Sub
         IO.File.Delete(mtCollectionPath)
 
         If moBills.Count > 0 Then

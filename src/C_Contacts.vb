@@ -6,6 +6,7 @@ Public Class C_Contacts
 
     Private moContacts As New List(Of C_Contact)
     Private mtCollectionPath As String = String.Empty
+    Private mbLoadFailed As Boolean = False
 
     Public Sub New(ByVal CollectionPath As String)
         mtCollectionPath = CollectionPath
@@ -18,6 +19,7 @@ Public Class C_Contacts
             Try
                 moContacts = CType(xmsSer.Deserialize(oRead), List(Of C_Contact))
             Catch ex As Exception
+                mbLoadFailed = True
             End Try
 
             oRead.Close()
@@ -54,6 +56,7 @@ Public Class C_Contacts
 
     Public Sub Save()
 
+        If mbLoadFailed Then Exit Sub
         IO.File.Delete(mtCollectionPath)
 
         If moContacts.Count > 0 Then

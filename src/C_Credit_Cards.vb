@@ -6,6 +6,7 @@ Public Class C_Credit_Cards
 
     Private moCreditCards As New List(Of C_Credit_Card)
     Private mtCollectionPath As String = String.Empty
+    Private mbLoadFailed As Boolean = False
 
     Public Sub New(ByVal CollectionPath As String)
 
@@ -19,6 +20,7 @@ Public Class C_Credit_Cards
             Try
                 moCreditCards = oSerializer.Deserialize(oStreamReader)
             Catch ex As Exception
+                mbLoadFailed = True
             End Try
 
             oStreamReader.Close()
@@ -103,6 +105,7 @@ Public Class C_Credit_Cards
 
     Public Sub Save()
 
+        If mbLoadFailed Then Exit Sub
         IO.File.Delete(mtCollectionPath)
 
         If moCreditCards.Count > 0 Then

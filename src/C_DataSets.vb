@@ -6,6 +6,7 @@ Public Class C_DataSets
 
     Private moDataSets As New List(Of C_DataSet)
     Private mtCollectionPath As String = String.Empty
+    Private mbLoadFailed As Boolean = False
 
     Public Sub New(ByVal CollectionPath As String)
         mtCollectionPath = CollectionPath
@@ -18,6 +19,7 @@ Public Class C_DataSets
             Try
                 moDataSets = CType(xmsSer.Deserialize(oRead), List(Of C_DataSet))
             Catch ex As Exception
+                mbLoadFailed = True
             End Try
 
             oRead.Close()
@@ -68,6 +70,7 @@ Public Class C_DataSets
 
     Public Sub Save()
 
+        If mbLoadFailed Then Exit Sub
         IO.File.Delete(mtCollectionPath)
 
         If moDataSets.Count > 0 Then

@@ -6,6 +6,7 @@ Public Class C_Debt_Credit_Cards
 
     Private moDebts As New List(Of C_Debt_Credit_Card)
     Private mtCollectionPath As String = String.Empty
+    Private mbLoadFailed As Boolean = False
 
     Public Sub New(ByVal CollectionPath As String)
         mtCollectionPath = CollectionPath
@@ -18,6 +19,7 @@ Public Class C_Debt_Credit_Cards
             Try
                 moDebts = CType(xmsSer.Deserialize(oRead), List(Of C_Debt_Credit_Card))
             Catch ex As Exception
+                mbLoadFailed = True
 
             End Try
 
@@ -36,6 +38,7 @@ Public Class C_Debt_Credit_Cards
 
     Public Sub Save()
 
+        If mbLoadFailed Then Exit Sub
         IO.File.Delete(mtCollectionPath)
 
         ' An empty collection leaves no file, so the next load starts empty.

@@ -6,6 +6,7 @@ Public Class C_Holidays
 
     Private moHolidays As New List(Of C_Holiday)
     Private mtCollectionPath As String = String.Empty
+    Private mbLoadFailed As Boolean = False
 
     Public Sub New(ByVal CollectionPath As String)
         mtCollectionPath = CollectionPath
@@ -18,6 +19,7 @@ Public Class C_Holidays
             Try
                 moHolidays = CType(xmsSer.Deserialize(oRead), List(Of C_Holiday))
             Catch ex As Exception
+                mbLoadFailed = True
             End Try
 
             oRead.Close()
@@ -59,6 +61,7 @@ Public Class C_Holidays
 
     Public Sub Save()
 
+        If mbLoadFailed Then Exit Sub
         IO.File.Delete(mtCollectionPath)
 
         If moHolidays.Count > 0 Then

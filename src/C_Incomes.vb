@@ -6,6 +6,7 @@ Public Class C_Incomes
 
     Private moIncomes As New List(Of C_Income)
     Private mtCollectionPath As String = String.Empty
+    Private mbLoadFailed As Boolean = False
 
     Public Sub New(ByVal CollectionPath As String)
 
@@ -19,6 +20,7 @@ Public Class C_Incomes
             Try
                 moIncomes = oSerializer.Deserialize(oStreamReader)
             Catch ex As Exception
+                mbLoadFailed = True
             End Try
 
             oStreamReader.Close()
@@ -86,6 +88,7 @@ Public Class C_Incomes
     Public Function Save() As Boolean
 
         Try
+            If mbLoadFailed Then Return False
             IO.File.Delete(mtCollectionPath)
 
             If moIncomes.Count > 0 Then

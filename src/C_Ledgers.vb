@@ -6,6 +6,7 @@ Public Class C_Ledgers
 
     Private moLedgers As New List(Of C_Ledger)
     Private mtCollectionPath As String = String.Empty
+    Private mbLoadFailed As Boolean = False
 
     Public Sub New(ByVal CollectionPath As String)
 
@@ -19,6 +20,7 @@ Public Class C_Ledgers
             Try
                 moLedgers = oSerializer.Deserialize(oStreamReader)
             Catch ex As Exception
+                mbLoadFailed = True
             End Try
 
             oStreamReader.Close()
@@ -40,6 +42,7 @@ Public Class C_Ledgers
             oLedger.SaveTransactions()
         Next
 
+        If mbLoadFailed Then Exit Sub
         IO.File.Delete(mtCollectionPath)
 
         If moLedgers.Count > 0 Then

@@ -6,6 +6,7 @@ Public Class C_Ledgers_Transactions
 
     Private moTransactions As New List(Of C_Ledgers_Transaction)
     Private mtCollectionPath As String = String.Empty
+    Private mbLoadFailed As Boolean = False
 
     Public Sub New(ByVal CollectionPath As String)
 
@@ -19,6 +20,7 @@ Public Class C_Ledgers_Transactions
             Try
                 moTransactions = oSerializer.Deserialize(oStreamReader)
             Catch ex As Exception
+                mbLoadFailed = True
             End Try
 
             oStreamReader.Close()
@@ -47,6 +49,7 @@ Public Class C_Ledgers_Transactions
     ''' </summary>
     Public Sub Save()
 
+        If mbLoadFailed Then Exit Sub
         IO.File.Delete(mtCollectionPath)
 
         If moTransactions.Count > 0 Then

@@ -6,6 +6,7 @@ Public Class C_Memos
 
     Private moMemos As New List(Of C_Memo)
     Private mtCollectionPath As String = String.Empty
+    Private mbLoadFailed As Boolean = False
 
     Public Sub New(ByVal CollectionPath As String)
         mtCollectionPath = CollectionPath
@@ -18,6 +19,7 @@ Public Class C_Memos
             Try
                 moMemos = CType(xmsSer.Deserialize(oRead), List(Of C_Memo))
             Catch ex As Exception
+                mbLoadFailed = True
             End Try
 
             oRead.Close()
@@ -39,6 +41,7 @@ Public Class C_Memos
 
     Public Sub Save()
 
+        If mbLoadFailed Then Exit Sub
         IO.File.Delete(mtCollectionPath)
 
         If moMemos.Count > 0 Then

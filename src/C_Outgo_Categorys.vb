@@ -6,6 +6,7 @@ Public Class C_Outgo_Categorys
 
     Private moOutgoCategories As New List(Of C_Outgo_Category)
     Private mtCollectionPath As String = String.Empty
+    Private mbLoadFailed As Boolean = False
 
     ' Credit Card interst and fees are added when loading the outgo categories
     Private mtInterestKey As String = "0"   ' cannot have both interest and fees be "0"
@@ -27,6 +28,7 @@ Public Class C_Outgo_Categorys
             Try
                 moOutgoCategories = CType(xmsSer.Deserialize(oRead), List(Of C_Outgo_Category))
             Catch ex As Exception
+                mbLoadFailed = True
 
             End Try
 
@@ -80,6 +82,7 @@ Public Class C_Outgo_Categorys
 
     Public Sub Save()
 
+        If mbLoadFailed Then Exit Sub
         ' Deletes file contents
         IO.File.Delete(mtCollectionPath)
 

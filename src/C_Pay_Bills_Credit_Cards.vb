@@ -6,6 +6,7 @@ Public Class C_Pay_Bills_Credit_Cards
 
     Private moItems As New List(Of C_Pay_Bills_Credit_Card)
     Private mtCollectionPath As String = String.Empty
+    Private mbLoadFailed As Boolean = False
 
     Public Sub New(ByVal CollectionPath As String)
 
@@ -17,6 +18,7 @@ Public Class C_Pay_Bills_Credit_Cards
             Try
                 moItems = oSerializer.Deserialize(oStreamReader)
             Catch ex As Exception
+                mbLoadFailed = True
             End Try
             oStreamReader.Close()
             oStreamReader.Dispose()
@@ -37,6 +39,7 @@ Public Class C_Pay_Bills_Credit_Cards
     ''' </summary>
     Public Sub Save()
 
+        If mbLoadFailed Then Exit Sub
         IO.File.Delete(mtCollectionPath)
 
         If moItems.Count > 0 Then

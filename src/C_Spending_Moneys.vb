@@ -6,6 +6,7 @@ Public Class C_Spending_Moneys
 
     Private moSpendingMoneys As New List(Of C_Spending_Money)
     Private mtCollectionPath As String = String.Empty
+    Private mbLoadFailed As Boolean = False
 
     Public Sub New(ByVal CollectionPath As String)
 
@@ -17,6 +18,7 @@ Public Class C_Spending_Moneys
             Try
                 moSpendingMoneys = CType(oSerializer.Deserialize(oStreamReader), List(Of C_Spending_Money))
             Catch ex As Exception
+                mbLoadFailed = True
             End Try
             oStreamReader.Close()
             oStreamReader.Dispose()
@@ -42,6 +44,7 @@ Public Class C_Spending_Moneys
 
     Public Sub Save()
 
+        If mbLoadFailed Then Exit Sub
         IO.File.Delete(mtCollectionPath)
 
         If moSpendingMoneys.Count > 0 Then

@@ -6,6 +6,7 @@ Public Class C_Transaction_Register_Entries
 
     Private moEntries As New List(Of C_Transaction_Register_Entry)
     Private mtCollectionPath As String = String.Empty
+    Private mbLoadFailed As Boolean = False
 
     Public Sub New(ByVal CollectionPath As String)
 
@@ -19,6 +20,7 @@ Public Class C_Transaction_Register_Entries
             Try
                 moEntries = oSerializer.Deserialize(oStreamReader)
             Catch ex As Exception
+                mbLoadFailed = True
             End Try
 
             oStreamReader.Close()
@@ -42,6 +44,7 @@ Public Class C_Transaction_Register_Entries
     End Function
     Public Sub Save()
 
+        If mbLoadFailed Then Exit Sub
         IO.File.Delete(mtCollectionPath)
 
         If moEntries.Count > 0 Then

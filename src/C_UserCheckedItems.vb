@@ -5,6 +5,7 @@ Public Class C_UserCheckedItems
 
     Private moItems As New List(Of C_UserCheckedItem)
     Private mtCollectionPath As String = String.Empty
+    Private mbLoadFailed As Boolean = False
 
     Public Sub New(ByVal CollectionPath As String)
 
@@ -18,6 +19,7 @@ Public Class C_UserCheckedItems
             Try
                 moItems = oSerializer.Deserialize(oStreamReader)
             Catch ex As Exception
+                mbLoadFailed = True
             End Try
 
             oStreamReader.Close()
@@ -44,6 +46,7 @@ Public Class C_UserCheckedItems
     ''' </summary>
     Public Sub Save()
 
+        If mbLoadFailed Then Exit Sub
         IO.File.Delete(mtCollectionPath)
 
         If moItems.Count > 0 Then

@@ -6,6 +6,7 @@ Public Class C_WeeklySchedules
 
     Private moSchedules As New List(Of C_Weeks_Hours)
     Private mtCollectionPath As String = String.Empty
+    Private mbLoadFailed As Boolean = False
 
     Public Sub New(ByVal CollectionPath As String)
 
@@ -19,6 +20,7 @@ Public Class C_WeeklySchedules
             Try
                 moSchedules = oSerializer.Deserialize(oStreamReader)
             Catch ex As Exception
+                mbLoadFailed = True
             End Try
 
             oStreamReader.Close()
@@ -57,6 +59,7 @@ Public Class C_WeeklySchedules
 
     Public Sub Save()
 
+        If mbLoadFailed Then Exit Sub
         IO.File.Delete(mtCollectionPath)
 
         If moSchedules.Count > 0 Then
