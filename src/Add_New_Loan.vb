@@ -100,7 +100,8 @@ Public Class C_Send_Email
             sb.Append(" (")
             sb.Append(My.Application.Info.Version.ToString())
             sb.Append(")")
-            Diagnostics.Process.Start(sb.ToString())
+            Dim oProc As Process = Diagnostics.Process.Start(sb.ToString())
+            If oProc IsNot Nothing Then oProc.Dispose()
         End If
     End Sub
 End Class

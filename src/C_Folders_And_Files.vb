@@ -267,7 +267,9 @@ Public Class C_Folders_And_Files
         Dim oPic As PictureBox = New PictureBox
         oPic.ImageLocation = GraphicPath
         oPic.Load()
-        Clipboard.SetDataObject(New Bitmap(oPic.Image))
+        Using bmp As New Bitmap(oPic.Image)
+          Clipboard.SetDataObject(bmp, True)
+        End Using
         oPic.Dispose()
         Return True
       Catch ex As Exception

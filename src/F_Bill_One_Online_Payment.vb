@@ -187,6 +187,7 @@ Public Class F_Bill_One_Online_Payment
             txtMemo.Text = loF_List.lvwList.SelectedItems(0).SubItems(0).Text
 
         End If
+        loF_List.Dispose()
 
         ' Set the focus on the Memo text box.
         txtMemo.Focus()

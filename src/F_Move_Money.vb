@@ -254,6 +254,7 @@ Public Class F_Move_Money
         If lfrmShow.ShowDialog() = DialogResult.OK Then
             txtMemo.Text = lfrmShow.lvwList.SelectedItems(0).SubItems(0).Text
         End If
+        lfrmShow.Dispose()
         txtMemo.Focus()
     End Sub
 #End Region

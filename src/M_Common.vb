@@ -704,7 +704,8 @@ Public Module M_Common
                 Try
                     ' The URL is passed as the command-line argument to the browser program found
                     ' in the registry.
-                    System.Diagnostics.Process.Start(tDefBrowser, URL)
+                    Dim oProc As Process = System.Diagnostics.Process.Start(tDefBrowser, URL)
+                    If oProc IsNot Nothing Then oProc.Dispose()
                 Catch ex As Exception
                     DisplayError("Unable to access URL:" & vbCrLf & vbCrLf & URL)
                 End Try
