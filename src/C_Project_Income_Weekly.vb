@@ -113,7 +113,6 @@ Public Class C_Project_Income_Weekly
         Dim lnIncomeForPayDate As Decimal = 0.0
         Dim lxProjectionIncome As New C_Projection_Income
         Dim lxScheduleWeek As New C_Weeks_Hours
-        lnCtr = 1
         Dim lxPayDate As New C_Date
         Do
             lnIncomeForPayDate = 0.0
@@ -170,8 +169,8 @@ Public Class C_Project_Income_Weekly
             Else
                 lnCtr += 1
             End If
-            ' The counter was reset to 1 above, so this caps receipts added in this loop at
-            ' OccursTimes.
+            ' The counter carries on from the dates before the projection, so those count toward
+            ' OccursTimes too.
             If (moIncome.LifeSpan.LifespanEnd = LifespanEnding.OccursNTimes) AndAlso (lnCtr > moIncome.LifeSpan.OccursTimes) Then Exit Do
             lxDateNext.AddWeeks(lnEveryNthWeek)
         Loop
@@ -211,8 +210,8 @@ Public Class C_Project_Income_Weekly
             lxDateNext.BaseDate = lxDateEveryNth.BaseDate
         End If
 
-        ' The counter restarts here, so OccursTimes counts only receipts added by this loop.
-        lnCtr = 1
+        ' The counter carries on from the dates before the projection, so those count toward
+        ' OccursTimes too.
         Dim lxDatePaycheck As New C_Date
         Do
 
