@@ -380,7 +380,7 @@ Partial Public Class F_MDIMain
                             liRunning_Total = loProjection_Payment.PaymentAmount
                             ltText = loProjection_Payment.PaymentSortDate
 
-                            If loPayments_ByItemKey.Exists(Function(loItem As C_Payment) loItem.PaymentAmount = liRunning_Total) Then
+                            If loPayments_ByItemKey.Exists(Function(loItem As C_Payment) loItem.PaymentAmount = liRunning_Total AndAlso loItem.PaymentSortDate = ltText) Then
                                 If loPayments_ByItemKey.Exists(Function(loItem As C_Payment) loItem.PaymentSortDate = ltText) Then
                                     'Get rid of the duplicate
                                     loPayments.Remove(loProjection_Payment)
