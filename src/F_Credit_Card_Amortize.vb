@@ -423,7 +423,11 @@ Public Class F_Credit_Card_Amortize
                     '   Calculate the number of payments.
                     '       This is in the Finance Namespace.
                     Dim lnPayment As Single = Convert.ToSingle(txtPayment.Text)
-                    If lnPayment <= 0@ Then Exit Sub
+                    If lnPayment <= 0@ Then
+                        txtResultingNumberOfPayments.Text = String.Empty
+                        txtResultingRemainingBalance.Text = String.Empty
+                        Exit Sub
+                    End If
                     ' The payment is passed as negative against a positive balance, as NPer
                     ' expects. A payment too small to ever clear the balance either throws or
                     ' gives a count that is not positive, so the count box ends up blank through
