@@ -82,8 +82,8 @@ Public Class F_AnnuityGrowing
             txtFirstPayment.Text = "0"
         End If
         ' Get and clean the First Payment and make sure it contains a value
-        lnPayment = Convert.ToSingle(loCleanNumericString.CleanString(txtFirstPayment.Text))
-        lnPayment = RoundSingle(lnPayment, loCleanNumericString.OriginalDecimalPlaces)
+        lnPayment = Convert.ToDouble(loCleanNumericString.CleanString(txtFirstPayment.Text))
+        lnPayment = Math.Round(lnPayment, Math.Min(loCleanNumericString.OriginalDecimalPlaces, 15))
 
         ' First payment must be more than zero
         If lnPayment <= 0 Then

@@ -67,8 +67,8 @@ Public Class F_AnnuityPayment
         End If
 
         Dim c As New C_CleanNumericString
-        Dim tnValue As Single = Convert.ToSingle(c.CleanString(txtValue.Text, False))
-        tnValue = RoundSingle(tnValue, c.OriginalDecimalPlaces)
+        Dim tnValue As Double = Convert.ToDouble(c.CleanString(txtValue.Text, False))
+        tnValue = Math.Round(tnValue, Math.Min(c.OriginalDecimalPlaces, 15))
 
         If tnValue < 0 Then
             DisplayError("The " & mtCalcText & " Value cannot be less than zero", "Error", False)
@@ -114,7 +114,7 @@ Public Class F_AnnuityPayment
             tnPeriod = tnPeriod * 12
         End If
 
-        Dim tnCalcValue As Single = 0
+        Dim tnCalcValue As Double = 0
 
         Try
             If tnRate > 0 Then

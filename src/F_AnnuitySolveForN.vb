@@ -101,10 +101,10 @@ Public Class F_AnnuitySolveForN
         Dim cCln As New C_CleanNumericString
         ' The same cleaner is reused for value, rate and payment, so OriginalDecimalPlaces holds
         ' only the last CleanString call; each RoundSingle must come before the next CleanString.
-        Dim vlValue As Single = Convert.ToSingle(cCln.CleanString(txtValue.Text))
+        Dim vlValue As Double = Convert.ToDouble(cCln.CleanString(txtValue.Text))
 
         'Round the value to the number of decimal points entered by the user
-        vlValue = RoundSingle(vlValue, cCln.OriginalDecimalPlaces)
+        vlValue = Math.Round(vlValue, Math.Min(cCln.OriginalDecimalPlaces, 15))
 
         'Error message if the value does not have a value
         If vlValue <= 0 Then
@@ -158,10 +158,10 @@ Public Class F_AnnuitySolveForN
         End If
 
         'Get the orginal payment amount as a clean string and then convert it to a float
-        Dim vlPayment As Single = Convert.ToSingle(cCln.CleanString(txtPayment.Text))
+        Dim vlPayment As Double = Convert.ToDouble(cCln.CleanString(txtPayment.Text))
 
         'Round the payment to the number of decimal points entered by the user
-        vlPayment = RoundSingle(vlPayment, cCln.OriginalDecimalPlaces)
+        vlPayment = Math.Round(vlPayment, Math.Min(cCln.OriginalDecimalPlaces, 15))
 
         'Error message if the payment does not have a value
         If vlPayment <= 0 Then

@@ -83,9 +83,9 @@ Public Class F_CompoundInterest
         Dim lo As New C_CleanNumericString
 
         '-- Value
-        Dim lnValue As Single = Convert.ToSingle(lo.CleanString(txtValue.Text, False))
+        Dim lnValue As Double = Convert.ToDouble(lo.CleanString(txtValue.Text, False))
         '-- Set number of decimal places to metch number of decimal places in original string
-        lnValue = RoundSingle(lnValue, lo.OriginalDecimalPlaces)
+        lnValue = Math.Round(lnValue, Math.Min(lo.OriginalDecimalPlaces, 15))
         If lnValue <= 0 Then
             DisplayError("The " & mtValueText & " Value must be more than zero", "Error", False)
             txtValue.Focus()
@@ -125,29 +125,30 @@ Public Class F_CompoundInterest
         ' The formulas work in years, so 18 months becomes 1.5.
         If rdoMonths.Checked Then lnPeriods = lnPeriods / 12 '-- Convert periods to years
 
-        Dim lnCalculatedValue As Single
+        Dim lnCalculatedValue As Double
         Try
             ' An interval tag of 0 means continuous compounding. With a rate of 0.05 over 2 years
             ' the factor is e^0.1, about 1.105.
             If lnInterval = 0 Then '-- Continuous interest
-                lnCalculatedValue = CSng(lnValue * Math.E ^ (lnRate * lnPeriods))
+                lnCalculatedValue = CDbl(lnValue * Math.E ^ (lnRate * lnPeriods))
             Else '-- Blocked interest
                 ' This is the growth factor per unit of value. With a rate of 0.06, 12 intervals
                 ' and 2 years it is 1.005^24, about 1.127.
-                lnCalculatedValue = CType((1 + lnRate / lnInterval) ^ (lnInterval * lnPeriods), Single)
+                lnCalculatedValue = CType((1 + lnRate / lnInterval) ^ (lnInterval * lnPeriods), Double)
                 If rdoPresentValue.Checked Then
                     lnCalculatedValue = lnValue / lnCalculatedValue
                 Else
                     lnCalculatedValue = lnValue * lnCalculatedValue
                 End If
             End If
+
+            txtCalculatedValue.Text = MoneyFormat(Convert.ToDecimal(lnCalculatedValue), False, 2, False)
         Catch ex As Exception
             DisplayError("Calculation failed with the given values", "Error", False)
             lblCalculating.Focus()
             Exit Sub
         End Try
 
-        txtCalculatedValue.Text = MoneyFormat(Convert.ToDecimal(lnCalculatedValue), False, 2, False)
 
         ' Calculate stays disabled until an input changes and ClearCalculatedValue runs.
         picCalculate.Enabled = False

@@ -340,7 +340,7 @@ Public Class F_DebtPayoffPlan
         ' Empty or unparsable text throws here, which leaves every result blank.
         Try
             'Get balance
-            Dim lsBalance As Single = Convert.ToSingle(M_Common.DecimalFromText(txtBalance.Text))
+            Dim lsBalance As Double = Convert.ToDouble(M_Common.DecimalFromText(txtBalance.Text))
 
             'Get the rate
             Dim lsRate As Single = Convert.ToSingle(M_Common.DecimalFromText(txtRate.Text))
@@ -354,7 +354,7 @@ Public Class F_DebtPayoffPlan
             Dim ldAnswer As Double = 0
             If tabMethod.SelectedIndex = 0 Then
                 'a quick change
-                Dim lsPayment As Single = Convert.ToSingle(txtPayment.Text)
+                Dim lsPayment As Double = Convert.ToDouble(txtPayment.Text)
                 ' The payment is negative against a positive balance, as NPer expects for money
                 ' paid out.
                 ldAnswer = Financial.NPer(lsRate, -lsPayment, lsBalance, 0, liDueDate)

@@ -259,7 +259,7 @@ Public Class F_Loan_Amortize
       Try
          ' Pmt returns a negative figure when the loan amount is positive, so it is negated here
          ' to show a positive payment.
-         ldItemPayment = -Pmt(CSng(ldRate) / liCompounding, CDbl(ldNumPmts), CDbl(ldAmount), 0, liMethod)
+         ldItemPayment = -Pmt(CDbl(ldRate) / liCompounding, CDbl(ldNumPmts), CDbl(ldAmount), 0, liMethod)
       Catch ex2 As Exception
          DisplayError("Payment calculation failed with given values", "Error", False)
          lblLoanAmount.Focus()
@@ -281,7 +281,7 @@ Public Class F_Loan_Amortize
          Try
             ' IPmt works from the original amount and the period number, not from the running
             ' balance, and it is negated for the same sign reason as Pmt.
-            ldItemInterest = -IPmt((CSng(ldRate) / liCompounding), CDbl(X), CDbl(ldNumPmts), CDbl(ldAmount), 0, liMethod)
+            ldItemInterest = -IPmt((CDbl(ldRate) / liCompounding), CDbl(X), CDbl(ldNumPmts), CDbl(ldAmount), 0, liMethod)
          Catch ex2 As Exception
             lvwSchedule.Items.Clear()
             lvwSchedule.EndUpdate()

@@ -135,9 +135,9 @@ Public Class F_Loan_Balloon_Loan_Payment
                 ldcRate = ldcRate / 100 ' Convert percentage to a decimal
         End Select
 
-        ' The yearly rate passes through Single before the divide, so it keeps only about seven
-        ' significant digits. Example: 6 becomes 0.06 and then a monthly 0.005.
-        ldcRate = CSng(ldcRate) / 12 ' Convert to a monthly rate
+        ' The yearly rate stays in Decimal for the divide. Example: 6 becomes 0.06 and then a
+        ' monthly 0.005.
+        ldcRate = ldcRate / 12 ' Convert to a monthly rate
         Dim ldcNumberOfPayments As Decimal = DecimalFromText(txtNumberOfPayments.Text)
 
         Select Case ldcNumberOfPayments <= 0

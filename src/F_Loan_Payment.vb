@@ -117,7 +117,7 @@ Public Class F_Loan_Payment
         End If
 
         ' get the monthly rate from the annual one
-        sngRate = CDec((CSng(sngRate) / 12))
+        sngRate = sngRate / 12
 
         Dim mintNumberOfPayments As Decimal = DecimalFromText(txtNumberOfPayments.Text)
 

@@ -113,9 +113,9 @@ Public Class F_Loan_Remaining_Balance
         ' Rates above 1 are read as percentages, so 6 becomes 0.06; values up to 1 are taken as
         ' already being fractions.
         If mdRate > 1 Then mdRate /= 100
-        ' Turns the yearly rate into a monthly one, e.g. 0.06 / 12 = 0.005. It passes through
-        ' Single, so some precision is lost.
-        mdRate = CType(CType(mdRate, Single) / 12, Decimal)
+        ' Turns the yearly rate into a monthly one, e.g. 0.06 / 12 = 0.005. The division stays
+        ' in Decimal, so the monthly rate keeps full precision.
+        mdRate = mdRate / 12
 
         Dim mdNumberOfPayments As Decimal = M_Common.DecimalFromText(txtNumberOfPayments.Text)
         If mdNumberOfPayments <= 0 Then

@@ -68,17 +68,17 @@ Public Class F_SimpleInterest
 
     Private Sub CalculateIt()
         Dim loCNS As New C_CleanNumericString
-        Dim liValue As Single
+        Dim liValue As Double
         Dim liRate As Single
         Dim liPeriods As Single
-        Dim liResult As Single
+        Dim liResult As Double
 
         ' An empty value becomes "0", so it fails the zero check below with a message.
         If txtValue.TextLength <= 0 Then
             txtValue.Text = "0"
         End If
         liValue = loCNS.CleanString(txtValue.Text, False)
-        liValue = RoundSingle(liValue, loCNS.OriginalDecimalPlaces)
+        liValue = Math.Round(liValue, Math.Min(loCNS.OriginalDecimalPlaces, 15))
         If liValue <= 0 Then
             DisplayError("The " & mtValueText & " Value must be more than zero", "Error", False)
             txtValue.Focus()
