@@ -100,6 +100,15 @@ Public Class CoreTests
         Assert.True(oDM.SortDate(New Date(2025, 12, 31)) < oDM.SortDate(New Date(2026, 1, 1)))
         Assert.Equal(oDM.MonthYear(New Date(2026, 3, 1)), oDM.MonthYear(New Date(2026, 3, 31)))
         Assert.NotEqual(oDM.MonthYear(New Date(2026, 3, 1)), oDM.MonthYear(New Date(2027, 3, 1)))
+        ' A day-first culture builds the same dates.
+        Dim oCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Try
+            Assert.Equal(dDate, oDM.BuildDate("20260307"))
+            Assert.Equal(New Date(2026, 3, 15), oDM.BuildDate("3", "15", "2026"))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = oCulture
+        End Try
     End Sub
 
     <Fact>

@@ -212,6 +212,10 @@ Public Class IncomeTests
         End Using
         Dim oAmounts = Receipts(Stored(tKey)).Items.Select(Function(x) x.ReceiptAmount).Take(4).ToArray
         Assert.Equal({1000D, 1000D, 1200D, 1200D}, oAmounts)
+        ' Projecting the same income again gives the same receipts.
+        Dim oIncome As C_Income = Stored(tKey)
+        Receipts(oIncome)
+        Assert.Equal(oAmounts, Receipts(oIncome).Items.Select(Function(x) x.ReceiptAmount).Take(4).ToArray)
     End Sub
 
     <Fact>
@@ -427,9 +431,28 @@ Public Class IncomeTests
         Dim oCounted As C_Income = NewIncome(Monthly(M_Enums.TypeOfMonthlyPattern.NthDay, 15), M_Enums.PatternType.Monthly)
         oCounted.LifeSpan = New C_Lifespan(M_Enums.LifespanEnding.OccursNTimes, New Date(2027, 1, 1), 3)
         Assert.Equal(3, Receipts(oCounted).Count)
+        Dim oWeekdays As C_Income = NewIncome(New C_DailyPattern With {.TypeOfPattern = M_Enums.TypeOfDailyPattern.OnDaysOfWeek, .DaysOfWeek = {False, True, False, True, False, False, False}}, M_Enums.PatternType.Daily)
+        oWeekdays.LifeSpan = New C_Lifespan(M_Enums.LifespanEnding.OccursNTimes, New Date(2027, 1, 4), 3)
+        Assert.Equal(3, Receipts(oWeekdays).Count)
         Dim oStopped As C_Income = NewIncome(Monthly(M_Enums.TypeOfMonthlyPattern.NthDay, 15), M_Enums.PatternType.Monthly)
         oStopped.LifeSpan = New C_Lifespan(M_Enums.LifespanEnding.StopDate, New Date(2027, 1, 1), 0, New Date(2027, 3, 15))
         Assert.Equal({"20270115", "20270215"}, FirstDates(oStopped, 5))
+    End Sub
+
+    <Fact>
+    Public Sub LifespanOccursNTimesCountsTheReceiptsBeforeTheProjection()
+        ' Every 7 days from 1 Dec 2026, 5 times: 1, 8 and 15 Dec are before the projection.
+        Dim oDaily As C_Income = NewIncome(New C_DailyPattern With {.EveryNDays = 7}, M_Enums.PatternType.Daily)
+        oDaily.LifeSpan = New C_Lifespan(M_Enums.LifespanEnding.OccursNTimes, New Date(2026, 12, 1), 5)
+        Assert.Equal({"20261222", "20261229"}, FirstDates(oDaily, 9))
+        ' Fridays from 20 Nov 2026, 6 times: 20 and 27 Nov, 4 and 11 Dec are before the projection.
+        Dim oWeekly As C_Income = NewIncome(New C_WeeklyPattern With {.WeekdayNumber = 6}, M_Enums.PatternType.Weekly)
+        oWeekly.LifeSpan = New C_Lifespan(M_Enums.LifespanEnding.OccursNTimes, New Date(2026, 11, 20), 6)
+        Assert.Equal({"20261218", "20261225"}, FirstDates(oWeekly, 9))
+        ' Mondays and Wednesdays from 2 Nov 2026, 10 times: all before the projection.
+        Dim oWeekdays As C_Income = NewIncome(New C_DailyPattern With {.TypeOfPattern = M_Enums.TypeOfDailyPattern.OnDaysOfWeek, .DaysOfWeek = {False, True, False, True, False, False, False}}, M_Enums.PatternType.Daily)
+        oWeekdays.LifeSpan = New C_Lifespan(M_Enums.LifespanEnding.OccursNTimes, New Date(2026, 11, 2), 10)
+        Assert.Empty(FirstDates(oWeekdays, 9))
     End Sub
 
     <Fact>
