@@ -124,6 +124,9 @@ Public Class CalculatorTests
         Assert.Equal("1,233.56", Calculate(loForm, "picCalculate", "txtCalculatedValue",
             "rdoFutureValue", "", "txtPayment", "100", "txtRate", "6", "txtPeriods", "12", "rdoMonths", "", "cmbDueAt", "1"))
         Assert.Equal("1,239.72", Calculate(loForm, "picCalculate", "txtCalculatedValue", "cmbDueAt", "0"))
+        ' A payment in the millions keeps its cents: 1234567.89 * 12 months at no interest = 14814814.68
+        Assert.Equal("14,814,814.68", Calculate(loForm, "picCalculate", "txtCalculatedValue", "txtPayment", "1234567.89", "txtRate", "0"))
+        Assert.Equal("1,234,567.89", StartUi.Ctl(loForm, "txtPayment").Text)
     End Sub
 
     <Fact>
@@ -205,13 +208,14 @@ Public Class CalculatorTests
     End Sub
 
     ''' <summary>
-    ''' Saves the debts (name, balance, minimum, yearly rate in percent), all selected and due next month.
+    ''' Saves the debts (name, balance, minimum, yearly rate in percent, optionally months until due),
+    ''' all selected and due next month unless given.
     ''' </summary>
     Private Shared Sub SaveDebts(ByVal ParamArray Debts()() As String)
         Dim loDebts As New C_Debt_Credit_Cards(M_Common.gtApp_CC_Path)
         For Each loDebt As String() In Debts
             loDebts.Add(New C_Debt_Credit_Card With {.Name = loDebt(0), .Balance = CDec(loDebt(1)), .MinimumPayment = CDec(loDebt(2)), .InterestRate = CDec(loDebt(3)),
-                                                     .NextDueDate = Date.Today.AddMonths(1), .Payments = CInt(CDec(loDebt(1)) / CDec(loDebt(2))), .Checked = True})
+                                                     .NextDueDate = Date.Today.AddMonths(If(loDebt.Length > 4, CInt(loDebt(4)), 1)), .Payments = CInt(CDec(loDebt(1)) / CDec(loDebt(2))), .Checked = True})
         Next
         loDebts.Save()
     End Sub
@@ -237,10 +241,30 @@ Public Class CalculatorTests
     End Sub
 
     <Fact>
+    Public Sub DebtSnowballRowsRunMonthByMonthWhenALaterDebtIsDueAMonthLater()
+        ' As above, but the Visa is first due in the second month: it gets 100 then, the rest of the
+        ' pool, and from the third month 250 a month; no month is skipped.
+        SaveDebts({"Store card", "300", "50", "0"}, {"Visa", "1000", "100", "0", "2"})
+        Dim ltMonths As String() = Enumerable.Range(1, 6).Select(Function(i) New C_Date(Date.Today.AddMonths(i)).MonthYear).ToArray
+        Assert.Equal({ltMonths(0) & "|150.00|", ltMonths(1) & "|150.00|100.00", ltMonths(2) & "||250.00", ltMonths(3) & "||250.00", ltMonths(4) & "||250.00", ltMonths(5) & "||150.00"},
+                     Snowball("250", 2, 3, 5))
+    End Sub
+
+    <Fact>
     Public Sub DebtSnowballsLastPaymentOfADebtWithInterestIncludesThatMonthsInterest()
         ' After the car loan's (6%) last full payment 82.52 is left, paid the month after with 0.5% interest: 82.93.
         SaveDebts({"Store card", "400", "40", "0"}, {"Visa", "1200", "60", "0"}, {"Car loan", "2400", "150", "6"})
         Assert.Equal("82.93", Snowball("400", 7).Where(Function(x) x.Length > 0).Last)
+    End Sub
+
+    <Theory>
+    <InlineData("F_Loan_Remaining_Balance", "picCalculate", "txtLoanAmount=1000|txtPayment=1|txtRate=12|txtNumberOfPayments=10000", "Calculation failed with given values")>
+    <InlineData("F_AnnuityGrowing", "picCalculate", "rdoFutureValue=|txtFirstPayment=100|txtRate=12|txtGrowthRate=6|txtPeriods=10000|rdoMonths=", "Calculation failed with the given values")>
+    <InlineData("F_AnnuityOrdinaryDue", "picCalculate", "rdoFutureValue=|txtPayment=100|txtRate=12|txtPeriods=10000|rdoMonths=", "Calculation failed with the given values")>
+    <InlineData("F_AnnuitySolveForN", "picCalculate", "rdoPresentValue=|txtValue=1000|txtRate=12|txtPayment=0.01", "Calculation failed with the given values")>
+    Public Sub AResultOutOfRangeIsReportedNotACrash(ByVal Calculator As String, ByVal CalculateButton As String, ByVal Fields As String, ByVal Message As String)
+        ' A payment under the interest, or 10000 months of 1% growth, gives no number a Decimal holds.
+        AnEmptyOrNonNumericFieldIsRefused(Calculator, CalculateButton, Fields, Message)
     End Sub
 
     <Theory>
