@@ -240,6 +240,19 @@ Public Class BillsTests
         Assert.Equal(Payments(oSaved(0)), Payments(oSaved(1)))
     End Sub
 
+    ''' <summary>A half-written bills file is left as it is when a later bill is saved.</summary>
+    <Fact>
+    Public Sub UnreadableBillsFile_IsKeptWhenAnotherBillIsSaved()
+        SaveBill(NewBill("Rent", Monthly(1), PatternType.Monthly))
+        Dim tBills As String = File.ReadAllText(gtApp_Bills_Path)
+        tBills = tBills.Substring(0, tBills.Length \ 2)
+        File.WriteAllText(gtApp_Bills_Path, tBills)
+
+        SaveBill(NewBill("Water", Monthly(15), PatternType.Monthly))
+
+        Assert.Equal(tBills, File.ReadAllText(gtApp_Bills_Path))
+    End Sub
+
     <Fact>
     Public Sub DeleteBill_RemovesTheBillAndItsLedger()
         Dim tKey As String = SaveBill(NewBill("Rent", Monthly(1), PatternType.Monthly))
@@ -356,6 +369,19 @@ Public Class BillsTests
         Dim oList As New F_Bill_List_All
         oList.Show()
         Assert.Equal("Rent", Ctl(Of ListView)(oList, "lvwBills").Items(0).SubItems(1).Text)
+    End Sub
+
+    <Fact>
+    Public Sub Preview_DropsOnlyThePaymentRecordedWithTheSameAmountAndDate()
+        Dim tKey As String = SaveBill(NewBill("Rent", Monthly(1), PatternType.Monthly, 900D))
+        Dim oPayments As New C_Payments(PaymentsPath(mdToday.ToShortDateString))
+        oPayments.Add(New C_Payment With {.ObjectKey = tKey, .ProjectedAmount = 900D, .DueDateSortDate = "20270101", .ProjGroup = ProjectionGroup.BillPayments})
+        oPayments.Add(New C_Payment With {.ObjectKey = tKey, .ProjectedAmount = 50D, .DueDateSortDate = "20270201", .ProjGroup = ProjectionGroup.BillPayments})
+        oPayments.Save()
+        Dim oPreview As New F_Preview With {.Key = tKey, .TypeOfPreview = F_Preview.PreviewType.Bill}
+        oPreview.Show()
+
+        Assert.Equal("20270201", Ctl(Of ListView)(oPreview, "lvwPreview").Items(0).SubItems(0).Text)
     End Sub
 
     <Fact>

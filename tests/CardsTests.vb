@@ -382,6 +382,46 @@ Public Class CardsTests
         Assert.Equal("Later", oSaved.NewActivity.Single.Description)
     End Sub
 
+    ''' <summary>
+    ''' A downloaded row ticks one activity row of its amount, from the bottom; a row already ticked
+    ''' by hand stays ticked, and a used row is not matched again (not even by an amount of -1.00).
+    ''' </summary>
+    <Fact>
+    Public Sub Reconcile_ADownloadedFileTicksEachMatchingRowOnce()
+        Dim tCsv As String = mtFolder & "download.csv"
+        File.WriteAllText(tCsv, "Date,Payee,Amount" & vbCrLf & "03/01/2026,Credit,1.00" & vbCrLf & "03/02/2026,Shop,-12.50" & vbCrLf & "03/03/2026,Fuel,-20.00" & vbCrLf)
+        NewCard("Visa")
+        Dim oCards As New C_Credit_Cards(gtApp_Credit_Card_Path)
+        With oCards.Item(0)
+            .HasMap = True
+            .FirstRowOfData = 2
+            .DateColumn = 1
+            .DescriptionColumn = 2
+            .DebitColumn = 3
+        End With
+        oCards.Save()
+        Dim oCard As C_Credit_Card = oCards.Item(0)
+        oCard.AddTransaction(Tran(LedgerTransType.Charge, 12.5D, Today.AddDays(-3), "Shop"))
+        oCard.AddTransaction(Tran(LedgerTransType.Charge, 20D, Today.AddDays(-2), "Fuel"))
+        Dim oForm As New F_Credit_Card_Reconcile
+        oForm.CreditCardKey = oCard.Key
+        oForm.Show()
+        Dim oActivity As ListView = Ctl(Of ListView)(oForm, "lvwActivity")
+        oActivity.Items(1).Selected = True
+        CallPrivate(oForm, "ClearSelectedItem")
+
+        Dim oAnswers As New Answers
+        oAnswers.Then(Function(f) f.Text.StartsWith("Browse For Transaction File"),
+                      Sub(f)
+                          Dim oName As ComboBox = Answers.AllControls(f).OfType(Of ComboBox).First(Function(c) c.GetType Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
+                          oName.Text = tCsv
+                          Answers.AllControls(f).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
+                      End Sub)
+        Ctl(Of Button)(oForm, "btnOpen").PerformClick()
+
+        Assert.Equal({"X", "X"}, oActivity.Items.Cast(Of ListViewItem).Select(Function(x) x.SubItems(5).Text).ToArray)
+    End Sub
+
     <Fact>
     Public Sub StatementDates_ListsStatementsLatestFirst()
         Dim oCards As New C_Credit_Cards(gtApp_Credit_Card_Path)
@@ -449,6 +489,26 @@ Public Class CardsTests
         Assert.Equal(12, oSaved.PaymentCount)
         Assert.Equal(88.85D * 12, oSaved.ScheduledPaymentsAmount)
         Assert.Equal(Today.AddMonths(11), oSaved.PaymentItem(11).DueDate)
+    End Sub
+
+    <Fact>
+    Public Sub Amortize_UncoveredIsTheStatementBalanceLessPaymentsMadePlusNewCharges()
+        NewCard("Visa")
+        Dim oCards As New C_Credit_Cards(gtApp_Credit_Card_Path)
+        oCards.Item(0).AddStatement(New C_Credit_Cards_Statement With {.ClosingDate = Today.AddDays(-10), .PaymentDueDate = Today.AddDays(15), .NewBalance = 500D})
+        Dim oPaid As New C_Unscheduled_Payment With {.DueDate = Today.AddDays(-5), .Amount = 200D, .Description = "p"}
+        oPaid.DatePaid = Today.AddDays(-5)
+        oCards.Item(0).AddPayment(oPaid)
+        oCards.Save()
+        Dim oCard As C_Credit_Card = oCards.Item(0)
+        oCard.AddTransaction(Tran(LedgerTransType.Charge, 100D, Today))
+        Dim oForm As New F_Credit_Card_Amortize
+        oForm.CreditCardKey = oCard.Key
+        oForm.BillStartDate = Today
+        oForm.CallingForm = MainWindow()
+        oForm.Show()
+
+        Assert.Equal(400D, Decimal.Parse(Ctl(Of TextBox)(oForm, "txtUncovered").Text))
     End Sub
 
     <Fact>
@@ -615,6 +675,22 @@ Public Class CardsTests
 
         Assert.Equal(20D, oCard.PaymentsMade(New Date(2026, 2, 1)))
         Assert.Equal(40D, oCard.ScheduledPaymentsAmount)
+    End Sub
+
+    ''' <summary>
+    ''' An activity file that can no longer be read (cut short) is left as it is by the next save.
+    ''' </summary>
+    <Fact>
+    Public Sub Transactions_AnUnreadableActivityFileIsNotReplacedOnSave()
+        Dim oCard As C_Credit_Card = NewCard("Visa")
+        oCard.AddTransaction(Tran(LedgerTransType.Charge, 10D, Today, "Kept"))
+        Dim tCut As String = File.ReadAllText(oCard.TransactionsFilePath)
+        tCut = tCut.Substring(0, tCut.Length \ 2)
+        File.WriteAllText(oCard.TransactionsFilePath, tCut)
+
+        oCard.AddTransaction(Tran(LedgerTransType.Charge, 5D, Today))
+
+        Assert.Equal(tCut, File.ReadAllText(oCard.TransactionsFilePath))
     End Sub
 
     <Fact>

@@ -366,6 +366,24 @@ Public Class SavingsTests
         Assert.Null(New C_Ledgers(gtApp_Ledgers_Path).ItemByParentKey(tKey))
     End Sub
 
+    ''' <summary>A half-written goals file is left as it is when a later goal is saved.</summary>
+    <Fact>
+    Public Sub UnreadableGoalsFiles_AreKeptWhenAnotherGoalIsSaved()
+        AddFund("Roof")
+        Dim tFunds As String = File.ReadAllText(gtApp_Special_Focus_Path)
+        tFunds = tFunds.Substring(0, tFunds.Length \ 2)
+        File.WriteAllText(gtApp_Special_Focus_Path, tFunds)
+        AddFund("Car")
+        Assert.Equal(tFunds, File.ReadAllText(gtApp_Special_Focus_Path))
+
+        EnterSaving(New F_Savings With {.Mode = EventMode.NewEvent, .PaymentsStartDate = moStart}, "Car", "rdoFixed", "50")
+        Dim tSavings As String = File.ReadAllText(gtApp_Savings_Path)
+        tSavings = tSavings.Substring(0, tSavings.Length \ 2)
+        File.WriteAllText(gtApp_Savings_Path, tSavings)
+        EnterSaving(New F_Savings With {.Mode = EventMode.NewEvent, .PaymentsStartDate = moStart}, "Trip", "rdoFixed", "10")
+        Assert.Equal(tSavings, File.ReadAllText(gtApp_Savings_Path))
+    End Sub
+
     <Fact>
     Public Sub ReorderAndListAllSinkingFunds()
         AddFund("A")
