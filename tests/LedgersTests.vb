@@ -205,6 +205,11 @@ Public Class LedgersTests
         lvw.Items.Cast(Of ListViewItem).Single(Function(x) x.SubItems(2).Text = "102").Selected = True
         CallPrivate(oForm, "ClearSelectedItem")
         Assert.Equal("Balanced", Ctl(Of Label)(oForm, "lblResults").Text)
+        ' A row merely clicked is not marked, so typing a figure leaves the totals alone.
+        lvw.Items.Cast(Of ListViewItem).Single(Function(x) x.SubItems(2).Text = "103").Selected = True
+        Ctl(Of TextBox)(oForm, "txtCR_Deposits").Text = "0"
+        Assert.Equal({"Balanced", "20.00"}, {Ctl(Of Label)(oForm, "lblResults").Text, Ctl(Of TextBox)(oForm, "txtNCR_Checks").Text})
+        lvw.SelectedItems.Clear()
 
         Dim oAnswers As New Answers
         oAnswers.Box("Yes")
@@ -241,6 +246,51 @@ Public Class LedgersTests
         Assert.Equal(0, oAnswers.Left)
         Assert.Equal({"X", " "}, {lvw.Items(0).SubItems(5).Text, lvw.Items(1).SubItems(5).Text})
         Assert.Equal("20.00", Ctl(Of TextBox)(oForm, "txtNCR_Checks").Text)
+    End Sub
+
+    <Fact>
+    Public Sub BalanceChecking_ADownloadMarksTheMatchedEntryNotTheSelectedOne()
+        Dim oDataSets As New C_DataSets(gtApp_Data_Set_Path)
+        With oDataSets.ItemByKey(GlobalINIValues.CurrentDataSetKey)
+            .HasMap = True : .FirstRowOfData = 2 : .DateColumn = 1 : .DescriptionColumn = 2 : .DebitColumn = 3
+        End With
+        oDataSets.Save()
+        Dim tFile As String = Path.Combine(mtRoot, "bank.csv")
+        File.WriteAllText(tFile, "Date,Payee,Amount" & vbLf & Today.AddDays(-1).ToString("MM/dd/yyyy", Globalization.CultureInfo.InvariantCulture) & ",FLORIST,-20.00" & vbLf)
+        AddEntry(LedgerTransType.Withdraw, 150D, "Plumber", "102", OnDate:=Today.AddDays(-3))
+        AddEntry(LedgerTransType.Withdraw, 20D, "Florist", "103", OnDate:=Today.AddDays(-3))
+        MainWindow()
+        Dim oForm As New F_Balance_Checking
+        oForm.Show()
+        Dim lvw As ListView = Ctl(Of ListView)(oForm, "lvwRegister")
+        lvw.Items(0).Selected = True
+        Dim oAnswers As New Answers
+        oAnswers.Box("Yes")
+        oAnswers.OpenFile(tFile)
+        Ctl(Of Button)(oForm, "btnOpen").PerformClick()
+
+        Assert.Equal(0, oAnswers.Left)
+        Assert.Equal({" ", "X"}, {lvw.Items(0).SubItems(5).Text, lvw.Items(1).SubItems(5).Text})
+        Assert.Equal("150.00", Ctl(Of TextBox)(oForm, "txtNCR_Checks").Text)
+    End Sub
+
+    <Fact>
+    Public Sub TransactionRegister_EditActsOnTheRowASearchFinds()
+        AddEntry(LedgerTransType.Withdraw, 10D, "Baker", "100")
+        AddEntry(LedgerTransType.Withdraw, 42.5D, "Grocer", "101")
+        Dim oForm As New F_Transaction_Register
+        oForm.Show()
+        Ctl(Of ListView)(oForm, "lvwRegister").Items(0).Selected = True
+        Ctl(Of TextBox)(oForm, "txtSearchString").Text = "Grocer"
+        CallPrivate(oForm, "StartSearch")
+        Dim oAnswers As New Answers
+        oAnswers.Form(Of F_Transaction_Edit)(Sub(f)
+                                                 f.Description = "Green grocer"
+                                                 Ctl(Of Button)(f, "btnOK").PerformClick()
+                                             End Sub)
+        CallPrivate(oForm, "cmnuRegister_Edit_Click", Nothing, EventArgs.Empty)
+
+        Assert.Equal({"Baker", "Green grocer"}, Register.Items.OrderBy(Function(x) x.CheckNumber).Select(Function(x) x.Description).ToArray)
     End Sub
 
     <Fact>

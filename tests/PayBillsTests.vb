@@ -209,6 +209,10 @@ Public Class PayBillsTests
 
         Dim oRow As ListViewItem = Ctl(Of ListView)(oForm, "lvwHistory").Items.Cast(Of ListViewItem).Single(Function(x) x.Text.EndsWith("Rent"))
         Assert.Equal("500.00", oRow.SubItems(1).Text)
+        ' Summarized, the bills show as one line per category, the last category included.
+        Ctl(Of CheckBox)(oForm, "chkSummarizeBills").Checked = True
+        Ctl(Of Button)(oForm, "btnApply").PerformClick()
+        Assert.Equal({"500.00"}, Ctl(Of ListView)(oForm, "lvwHistory").Items.Cast(Of ListViewItem).Select(Function(x) x.SubItems(1).Text.Trim).ToArray)
     End Sub
 
     <Fact>
