@@ -31,15 +31,13 @@ Public Class C_CleanNumericString
 
     Public ReadOnly Property CleanedString() As String
         Get
-            Dim TmpStr As String = mtCleanedString
-            Return TmpStr
+            Return mtCleanedString
         End Get
     End Property
 
     Public ReadOnly Property DecimalPlaces() As Integer
         Get
-            Dim TmpInt As Integer = miDecimalPlaces
-            Return TmpInt
+            Return miDecimalPlaces
         End Get
     End Property
 

@@ -72,8 +72,7 @@ Public Class C_ColorList
             If miIndex > moColors.Count - 1 Then
                 miIndex = 0
             End If
-            Dim TheColor As Color = moColors.Item(miIndex)
-            Return TheColor
+            Return moColors.Item(miIndex)
         End Get
     End Property
 
