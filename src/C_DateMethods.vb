@@ -7,8 +7,6 @@ Public Class C_DateMethods
     Private Const strONE As String = "1"
     Private Const strTWO As String = "2"
     Private Const strTHREE As String = "3"
-    Private Const strHASHTAG As String = "#"
-    Private Const strSLANT As String = "/"
 #End Region
 
     '------------------------------------------------------------------------------
@@ -544,21 +542,8 @@ Public Class C_DateMethods
     ' Results:      Returns date or system.datetime.minvalue if error
     '------------------------------------------------------------------------------
     Private Function BuildADate(ByVal DateMonth As String, ByVal DateDay As String, ByVal DateYear As String) As Date
-        Dim strDate As New System.Text.StringBuilder
-
-        ' declare variable + get month and pad with zero, if necessary
         Try
-            With strDate
-                .Append(strHASHTAG)
-                .Append(DateMonth.PadLeft(2, strZERO))
-                .Append(strSLANT)
-                .Append(DateDay.PadLeft(2, strZERO))
-                .Append(strSLANT)
-                .Append(DateYear)
-                .Append(strHASHTAG)
-
-                Return New Date(CInt(DateYear), CInt(DateMonth), CInt(DateDay))
-            End With
+            Return New Date(CInt(DateYear), CInt(DateMonth), CInt(DateDay))
         Catch ex As Exception
             Return System.DateTime.MinValue
         End Try
