@@ -83,7 +83,7 @@ Public Class F_AnnuityGrowing
         End If
         ' Get and clean the First Payment and make sure it contains a value
         lnPayment = Convert.ToDouble(loCleanNumericString.CleanString(txtFirstPayment.Text))
-        lnPayment = Math.Round(lnPayment, Math.Min(loCleanNumericString.OriginalDecimalPlaces, 15))
+        lnPayment = RoundDouble(lnPayment, loCleanNumericString.OriginalDecimalPlaces)
 
         ' First payment must be more than zero
         If lnPayment <= 0 Then

@@ -125,7 +125,7 @@ Public Class F_AnnuityOrdinaryDue
         Dim ocDecimalString As New C_CleanNumericString
 
         Dim tnPayment As Double = Convert.ToDouble(ocDecimalString.CleanString(txtPayment.Text, False))
-        tnPayment = Math.Round(tnPayment, Math.Min(ocDecimalString.OriginalDecimalPlaces, 15))
+        tnPayment = RoundDouble(tnPayment, ocDecimalString.OriginalDecimalPlaces)
         If tnPayment <= 0 Then
             DisplayError("The Payment must be more than zero", "Error", False)
             txtPayment.Focus()

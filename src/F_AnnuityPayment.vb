@@ -68,7 +68,7 @@ Public Class F_AnnuityPayment
 
         Dim c As New C_CleanNumericString
         Dim tnValue As Double = Convert.ToDouble(c.CleanString(txtValue.Text, False))
-        tnValue = Math.Round(tnValue, Math.Min(c.OriginalDecimalPlaces, 15))
+        tnValue = RoundDouble(tnValue, c.OriginalDecimalPlaces)
 
         If tnValue < 0 Then
             DisplayError("The " & mtCalcText & " Value cannot be less than zero", "Error", False)

@@ -100,11 +100,11 @@ Public Class F_AnnuitySolveForN
         'Get the original value as a clean string and then convert it to a float
         Dim cCln As New C_CleanNumericString
         ' The same cleaner is reused for value, rate and payment, so OriginalDecimalPlaces holds
-        ' only the last CleanString call; each RoundSingle must come before the next CleanString.
+        ' only the last CleanString call; each rounding must come before the next CleanString.
         Dim vlValue As Double = Convert.ToDouble(cCln.CleanString(txtValue.Text))
 
         'Round the value to the number of decimal points entered by the user
-        vlValue = Math.Round(vlValue, Math.Min(cCln.OriginalDecimalPlaces, 15))
+        vlValue = RoundDouble(vlValue, cCln.OriginalDecimalPlaces)
 
         'Error message if the value does not have a value
         If vlValue <= 0 Then
@@ -161,7 +161,7 @@ Public Class F_AnnuitySolveForN
         Dim vlPayment As Double = Convert.ToDouble(cCln.CleanString(txtPayment.Text))
 
         'Round the payment to the number of decimal points entered by the user
-        vlPayment = Math.Round(vlPayment, Math.Min(cCln.OriginalDecimalPlaces, 15))
+        vlPayment = RoundDouble(vlPayment, cCln.OriginalDecimalPlaces)
 
         'Error message if the payment does not have a value
         If vlPayment <= 0 Then

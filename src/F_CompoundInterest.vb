@@ -85,7 +85,7 @@ Public Class F_CompoundInterest
         '-- Value
         Dim lnValue As Double = Convert.ToDouble(lo.CleanString(txtValue.Text, False))
         '-- Set number of decimal places to metch number of decimal places in original string
-        lnValue = Math.Round(lnValue, Math.Min(lo.OriginalDecimalPlaces, 15))
+        lnValue = RoundDouble(lnValue, lo.OriginalDecimalPlaces)
         If lnValue <= 0 Then
             DisplayError("The " & mtValueText & " Value must be more than zero", "Error", False)
             txtValue.Focus()

@@ -78,7 +78,7 @@ Public Class F_SimpleInterest
             txtValue.Text = "0"
         End If
         liValue = loCNS.CleanString(txtValue.Text, False)
-        liValue = Math.Round(liValue, Math.Min(loCNS.OriginalDecimalPlaces, 15))
+        liValue = RoundDouble(liValue, loCNS.OriginalDecimalPlaces)
         If liValue <= 0 Then
             DisplayError("The " & mtValueText & " Value must be more than zero", "Error", False)
             txtValue.Focus()

@@ -994,6 +994,11 @@ Public Module M_Common
         Return Convert.ToSingle(Math.Round(New Decimal(Value), DecimalPlaces, MidpointRounding.AwayFromZero))
     End Function
 
+    Friend Function RoundDouble(ByVal Value As Double, ByVal DecimalPlaces As Integer) As Double
+        ' Rounds as RoundSingle does, through Decimal, for amounts too large for a Single's digits.
+        Return Convert.ToDouble(Math.Round(New Decimal(Value), DecimalPlaces, MidpointRounding.AwayFromZero))
+    End Function
+
     Friend Sub SelectComboBoxItem(ByRef CBox As ComboBox, ByVal ItemText As String)
         Dim bItemFound As Boolean = False
         Dim TheItem As C_ComboboxItemWithTag
