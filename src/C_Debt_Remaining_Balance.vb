@@ -66,9 +66,9 @@ Public Class C_Debt_Remaining_Balance
         Dim blnRemBalCalcSuccess As Boolean = True
         Try
             If sngIntRate > 0 Then 'Does loan have interest
-                sngRemBalance = CDbl((sngStartBalance * (1 + sngIntRate) ^ sngNbrOfPmnt) _
+                sngRemBalance = (sngStartBalance * (1 + sngIntRate) ^ sngNbrOfPmnt) _
                                     - (sngPayAmt * ((((1 + sngIntRate) ^ sngNbrOfPmnt) _
-                                    - 1) / sngIntRate)))
+                                    - 1) / sngIntRate))
             Else 'Loan has no interest
                 sngRemBalance = sngStartBalance - (sngPayAmt * sngNbrOfPmnt)
             End If

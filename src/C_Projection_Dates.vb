@@ -123,11 +123,7 @@ Public Class C_Projection_Dates
    Public ReadOnly Property SortDateString(ByVal Index As Int32) As String
       Get
          Dim tProperties As New C_DateProperties
-         Try
-            Return tProperties.SortDateString(Me.maDates(Index))
-         Catch loEx As Exception
-            Throw
-         End Try
+         Return tProperties.SortDateString(Me.maDates(Index))
 
       End Get
    End Property
