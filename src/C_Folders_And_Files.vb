@@ -353,6 +353,25 @@ Public Class C_Folders_And_Files
 
   End Function
 
+  ' The deserializers read only an ArrayList of strings, numbers and dates. Any other type named
+  ' in the file is refused, as building whatever type a file names can be made to run code.
+  Private Class C_ArrayList_Binder
+    Inherits System.Runtime.Serialization.SerializationBinder
+
+    ' Object() is the ArrayList's own item array.
+    Private Shared ReadOnly AllowedTypes() As Type = {GetType(ArrayList), GetType(Object()), GetType(String), _
+      GetType(Boolean), GetType(Char), GetType(Byte), GetType(SByte), GetType(Short), GetType(UShort), _
+      GetType(Integer), GetType(UInteger), GetType(Long), GetType(ULong), GetType(Single), GetType(Double), _
+      GetType(Decimal), GetType(Date)}
+
+    Public Overrides Function BindToType(ByVal assemblyName As String, ByVal typeName As String) As Type
+      For Each Allowed As Type In AllowedTypes
+        If Allowed.FullName = typeName Then Return Allowed
+      Next
+      Throw New System.Runtime.Serialization.SerializationException("Type " & typeName & " is not allowed in this file")
+    End Function
+  End Class
+
   Public Sub BinarySerializeArraylist(ByVal Path As String, _
                                     ByVal ArrayList As Object, _
                                     Optional ByRef ErrorMsg As String = "")
@@ -383,7 +402,7 @@ Public Class C_Folders_And_Files
     If IO.File.Exists(AppPathPlusFilename) Then
       Try
         Using fs As New IO.FileStream(AppPathPlusFilename, IO.FileMode.Open)
-          Dim formatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter(Nothing, New System.Runtime.Serialization.StreamingContext(Runtime.Serialization.StreamingContextStates.File))
+          Dim formatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter(Nothing, New System.Runtime.Serialization.StreamingContext(Runtime.Serialization.StreamingContextStates.File)) With {.Binder = New C_ArrayList_Binder}
           AList = CType(formatter.Deserialize(fs), ArrayList)
           fs.Dispose()
         End Using
