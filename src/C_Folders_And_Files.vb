@@ -447,7 +447,7 @@ Public Class C_Folders_And_Files
     If IO.File.Exists(Path) Then
       Try
         Using fs As New System.IO.FileStream(Path, IO.FileMode.Open)
-          Dim formatter As New System.Runtime.Serialization.Formatters.Soap.SoapFormatter
+          Dim formatter As New System.Runtime.Serialization.Formatters.Soap.SoapFormatter With {.Binder = New C_ArrayList_Binder}
           AList = CType(formatter.Deserialize(fs), ArrayList)
           fs.Dispose()
         End Using
