@@ -379,7 +379,7 @@ Public Class C_Folders_And_Files
     ErrorMsg = ""
 
     Try
-      Using fs As New System.IO.FileStream(Path, IO.FileMode.CreateNew)
+      Using fs As New System.IO.FileStream(Path, IO.FileMode.Create)
         Dim formatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter(Nothing, New System.Runtime.Serialization.StreamingContext(Runtime.Serialization.StreamingContextStates.File))
         formatter.Serialize(fs, ArrayList)
         fs.Dispose()
@@ -425,7 +425,7 @@ Public Class C_Folders_And_Files
     ErrMsg = ""
 
     Try
-      Using fs As New System.IO.FileStream(Path, IO.FileMode.CreateNew)
+      Using fs As New System.IO.FileStream(Path, IO.FileMode.Create)
         Dim formatter As New System.Runtime.Serialization.Formatters.Soap.SoapFormatter
         formatter.Serialize(fs, ArrayList)
         fs.Dispose()
