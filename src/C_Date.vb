@@ -88,9 +88,13 @@ Public Class C_Date
                     Case OnWeekendAction.ThatDay
                         Exit While
                     Case OnWeekendAction.WorkdayAfter
+                        ' counting back, a weekend or holiday passed on the way counts; only the last day moves to the workday after
+                        If yearMod < 0 AndAlso imndx < Math.Abs(NbrDays) Then Exit While
                         AddDays(1)
                         ' loop will check this date to see if it should be a workdar or not
                     Case OnWeekendAction.WorkdayBefore
+                        ' counting forward, a weekend or holiday passed on the way counts; only the last day moves to the workday before
+                        If yearMod > 0 AndAlso imndx < Math.Abs(NbrDays) Then Exit While
                         AddDays(-1)
                         ' loop will check this date to see if it should be a workdar or not
                     Case Else
