@@ -169,12 +169,12 @@ Public Class C_Strings
                 strSubString = StringToReplace
         End Select
         StringLen = strSubString.Length()
-        ' A single character goes through String.Split, which keeps empty pieces. Longer targets
-        ' go through SplitMultiple with TrimEnds True, which drops an empty first or last piece.
+        ' A single character goes through String.Split and longer targets through SplitMultiple
+        ' with TrimEnds False; both keep the empty piece before a leading or after a trailing match.
         If StringLen = 1 Then
             StrArray = InString.Split(strSubString)
         Else
-            StrArray = SplitMultiple(InString, strSubString)
+            StrArray = SplitMultiple(InString, strSubString, False)
         End If
         ' One piece means no match, so the input comes back unchanged.
         If StrArray.GetUpperBound(0) = 0 Then
@@ -195,11 +195,6 @@ Public Class C_Strings
         strTemp = ""
         Dim obTemp As C_StringBuilder
         obTemp = New C_StringBuilder
-        ' Puts back the replacement for a match at the very start, whose empty piece SplitMultiple
-        ' dropped.
-        If InString.StartsWith(strSubString) = True Then
-            strTemp = strReplace
-        End If
         For iLoop As Integer = 0 To StrArray.GetUpperBound(0)
             With obTemp
                 .Clear()
@@ -212,15 +207,6 @@ Public Class C_Strings
                 strTemp = .FullText
             End With
         Next
-        ' Puts back the replacement for a match at the very end, whose empty piece was dropped.
-        If InString.EndsWith(strSubString) = True Then
-            With obTemp
-                .Clear()
-                .AppendString(strTemp)
-                .AppendString(strReplace)
-                strTemp = .FullText
-            End With
-        End If
         obTemp = Nothing
         Return strTemp
     End Function
