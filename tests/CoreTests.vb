@@ -112,6 +112,31 @@ Public Class CoreTests
     End Sub
 
     <Fact>
+    Public Sub Dates_AddDaysAgainstTheWorkdayOptionStillCountsTheDays()
+        Dim oNoHolidays As New List(Of String)
+        Dim oDate As New C_Date(New Date(2026, 3, 6))       ' a Friday
+        oDate.AddDays(3, oNoHolidays, M_Enums.OnWeekendAction.WorkdayBefore)
+        Assert.Equal(New Date(2026, 3, 9), oDate.BaseDate)
+        oDate.AddDays(-3, oNoHolidays, M_Enums.OnWeekendAction.WorkdayAfter)
+        Assert.Equal(New Date(2026, 3, 6), oDate.BaseDate)
+        ' Landing on the weekend still moves to the workday before.
+        oDate.AddDays(2, oNoHolidays, M_Enums.OnWeekendAction.WorkdayBefore)
+        Assert.Equal(New Date(2026, 3, 6), oDate.BaseDate)
+    End Sub
+
+    <Fact>
+    Public Sub Strings_ReplaceStringReplacesEachMatchOnce()
+        Dim oStrings As New C_Strings
+        Assert.Equal("+a+", oStrings.ReplaceString("-a-", "-", "+"))
+        Assert.Equal("+", oStrings.ReplaceString("-", "-", "+"))
+        Assert.Equal("&x", oStrings.ReplaceString("&amp;x", "&amp;", "&"))
+        Assert.Equal("x&", oStrings.ReplaceString("x&amp;", "&amp;", "&"))
+        Assert.Equal("&", oStrings.ReplaceString("&amp;", "&amp;", "&"))
+        Assert.Equal("+a+b+", oStrings.ReplaceString("--a--b--", "--", "+"))
+        Assert.Equal("<b> & 'x'", oStrings.ConvertMarkupChar("&lt;b&gt; &amp; &quot;x&apos;"))
+    End Sub
+
+    <Fact>
     Public Sub Enums_TransactionTypesOfferedPerLedger()
         Dim oBox As New ComboBox
         PopulateTransType(oBox, M_Enums.LedgerType.Cushion)
@@ -191,6 +216,34 @@ Public Class CoreTests
         Dim oCSV As New C_Read_CSV(tFile)
         Assert.Equal(2, oCSV.Count)
         Assert.Equal(New String() {"01/05/2026", "Shop, Inc.", "-12.50"}, oCSV.Rows(1))
+    End Sub
+
+    <Fact>
+    Public Sub SavedLists_SaveOverAnEarlierOneAndReadBackOnlyPlainValues()
+        Dim oFF As New C_Folders_And_Files
+        Dim tBin As String = Path.Combine(mtRoot, "list.bin")
+        Dim tSoap As String = Path.Combine(mtRoot, "list.soap")
+        Dim aValues As Object() = {"rent", 12.5D, 3, 2.5R, True}
+        Dim tError As String = ""
+        ' A second save to the same path replaces the first.
+        oFF.BinarySerializeArraylist(tBin, New Collections.ArrayList From {"old"})
+        oFF.BinarySerializeArraylist(tBin, New Collections.ArrayList(aValues), tError)
+        Assert.Equal("", tError)
+        Assert.Equal(aValues, oFF.BinaryDeserializeArraylist(tBin, tError).ToArray)
+        Assert.Equal("", tError)
+        oFF.SoapSerializeArraylist(tSoap, New Collections.ArrayList From {"old"})
+        oFF.SoapSerializeArraylist(tSoap, New Collections.ArrayList(aValues), tError)
+        Assert.Equal("", tError)
+        Assert.Equal(aValues, oFF.SoapDeserializeArraylist(tSoap, tError).ToArray)
+        Assert.Equal("", tError)
+        ' A file naming any other type is refused before that type is built. (Mono's SOAP reader
+        ' asks the binder only about types outside mscorlib.)
+        oFF.BinarySerializeArraylist(tBin, New Collections.ArrayList From {New Collections.Hashtable})
+        Assert.Empty(oFF.BinaryDeserializeArraylist(tBin, tError))
+        Assert.NotEqual("", tError)
+        oFF.SoapSerializeArraylist(tSoap, New Collections.ArrayList From {New Collections.Specialized.StringCollection})
+        Assert.Null(oFF.SoapDeserializeArraylist(tSoap, tError))
+        Assert.NotEqual("", tError)
     End Sub
 
 End Class
