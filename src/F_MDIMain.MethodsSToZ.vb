@@ -787,59 +787,62 @@ Partial Public Class F_MDIMain
                 Exit Sub
             End If
 
-            lZip = New ZipFile
-            Dim lFolder As New DirectoryInfo(lsTempFolder)
-            ' Only .gz files in the temp folder go into the zip, all at the archive root
-            ' because the entry path is "".
-            For Each lFile As FileInfo In lFolder.GetFiles("*.gz")
-                lZip.AddFile(lFile.FullName, "")
-            Next
-
-            lsZipName = gtCurrentDataSetName & " Budget Space"
-            If Me.lblStaticStatus.Text.Length > 0 Then
-                lsZipName = lsZipName & " - " & Me.lblStaticStatus.Text
-            End If
-            lsZipName &= " Backup"
-            ' Only spaces are replaced. Example: budget space "Home" with status "March" gives
-            ' "Home_Budget_Space_-_March_Backup.zip".
-            lsZipName = lsZipName.Replace(" ", "_")
-            lsZipName &= ".zip"
-
-            ' The arrow cursor is restored before the save dialog opens.
-            TurnOnArrow()
-
-            Dim lDialog As New SaveFileDialog
-            lDialog.AddExtension = True
-            lDialog.CheckFileExists = False
-            lDialog.CheckPathExists = True
-            lDialog.Filter = "Compressed file (*.zip)|*.zip"
-            lDialog.FilterIndex = 0
-            lDialog.FileName = lsZipName
-            lDialog.OverwritePrompt = True
-            lDialog.RestoreDirectory = True
-            lDialog.ShowHelp = False
-            lDialog.SupportMultiDottedExtensions = True
-            lDialog.Title = "Save Zipped Budget Space"
-            lDialog.ValidateNames = True
-            ' Cancelling the dialog saves nothing, but the cleanup and restore below still
-            ' run.
-            If lDialog.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-                lZip.Save(lDialog.FileName)
-            End If
-            lDialog = Nothing
-            lZip = Nothing
-
             Try
-                File.Delete(lsZipName)
-            Catch ex As Exception
-                'do nothing
-            End Try
+                lZip = New ZipFile
+                Dim lFolder As New DirectoryInfo(lsTempFolder)
+                ' Only .gz files in the temp folder go into the zip, all at the archive root
+                ' because the entry path is "".
+                For Each lFile As FileInfo In lFolder.GetFiles("*.gz")
+                    lZip.AddFile(lFile.FullName, "")
+                Next
 
-            ' The temp folder is removed with its .gz files whether or not the zip was saved.
-            Directory.Delete(lsTempFolder, True)
-            If lbClearContactInfo Then
-                ZipRestore(lsBillsCopy, lsCreditCardsCopy)
-            End If
+                lsZipName = gtCurrentDataSetName & " Budget Space"
+                If Me.lblStaticStatus.Text.Length > 0 Then
+                    lsZipName = lsZipName & " - " & Me.lblStaticStatus.Text
+                End If
+                lsZipName &= " Backup"
+                ' Only spaces are replaced. Example: budget space "Home" with status "March" gives
+                ' "Home_Budget_Space_-_March_Backup.zip".
+                lsZipName = lsZipName.Replace(" ", "_")
+                lsZipName &= ".zip"
+
+                ' The arrow cursor is restored before the save dialog opens.
+                TurnOnArrow()
+
+                Dim lDialog As New SaveFileDialog
+                lDialog.AddExtension = True
+                lDialog.CheckFileExists = False
+                lDialog.CheckPathExists = True
+                lDialog.Filter = "Compressed file (*.zip)|*.zip"
+                lDialog.FilterIndex = 0
+                lDialog.FileName = lsZipName
+                lDialog.OverwritePrompt = True
+                lDialog.RestoreDirectory = True
+                lDialog.ShowHelp = False
+                lDialog.SupportMultiDottedExtensions = True
+                lDialog.Title = "Save Zipped Budget Space"
+                lDialog.ValidateNames = True
+                ' Cancelling the dialog saves nothing, but the cleanup and restore below still
+                ' run.
+                If lDialog.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                    lZip.Save(lDialog.FileName)
+                End If
+                lDialog = Nothing
+                lZip = Nothing
+
+                Try
+                    File.Delete(lsZipName)
+                Catch ex As Exception
+                    'do nothing
+                End Try
+            Finally
+                ' The temp folder is removed with its .gz files whether or not the zip was saved,
+                ' and a save that throws, e.g. on a full disk, still gets the originals put back.
+                Directory.Delete(lsTempFolder, True)
+                If lbClearContactInfo Then
+                    ZipRestore(lsBillsCopy, lsCreditCardsCopy)
+                End If
+            End Try
         End If
     End Sub
 

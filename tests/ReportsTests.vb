@@ -144,6 +144,29 @@ Public Class ReportsTests
             End Get
         End Property
     End Class
+
+    ''' <summary>
+    ''' Zips the budget space without contact info, saving in the dialog to Folder under the
+    ''' suggested name; AfterSave runs as the dialog closes, before the zip is written.
+    ''' </summary>
+    Private Sub ZipTo(ByVal Folder As String, Optional ByVal AfterSave As Action = Nothing)
+        Dim oBills As New C_Bills(gtApp_Bills_Path)
+        oBills.Add(New C_Bill With {.Name = "Rent", .Contact = "Ann", .Pattern = New C_BlankPattern, .LifeSpan = New C_Lifespan(LifespanEnding.NoEndDate, Now)}, True)
+        oBills.Save()
+        Dim oCards As New C_Credit_Cards(gtApp_Credit_Card_Path)
+        oCards.Add(New C_Credit_Card With {.CompanyName = "Visa"})
+        oCards.Save()
+        Dim oMain As F_MDIMain = NewMain()
+        Dim oAnswers As New Answers
+        oAnswers.Box("Yes")
+        oAnswers.Other(Sub(f)
+                           Dim oName As ComboBox = f.Controls.OfType(Of ComboBox).Single(Function(c) c.Text.EndsWith(".zip"))
+                           oName.Text = Path.Combine(Folder, oName.Text)
+                           f.AcceptButton.PerformClick()
+                           If AfterSave IsNot Nothing Then AfterSave.Invoke()
+                       End Sub)
+        CallPrivate(oMain, "ZipDataSet")
+    End Sub
 #End Region
 
 #Region "Jobs"
@@ -301,6 +324,16 @@ Public Class ReportsTests
             Dim tCell As String = oRow.SubItems(i + 1).Text.Trim
             Assert.Equal(lvw.Columns(i + 1).Text & "=" & CDbl(If(tCell = "", 0D, Decimal.Parse(tCell))).ToString, oBars(i).Split("|"c)(0))
         Next
+    End Sub
+
+    <Fact>
+    Public Sub Zip_WhenTheSaveFails_PutsTheContactInfoBack()
+        Dim tOut As String = Path.Combine(mtRoot, "out")
+        Directory.CreateDirectory(tOut)
+
+        Assert.ThrowsAny(Of Exception)(Sub() ZipTo(tOut, Sub() Directory.Delete(tOut)))
+
+        Assert.Contains("Ann", File.ReadAllText(gtApp_Bills_Path))
     End Sub
 #End Region
 
