@@ -830,8 +830,10 @@ Partial Public Class F_MDIMain
                 lDialog = Nothing
                 lZip = Nothing
 
+                ' The bare name would resolve against the current folder, where the user may
+                ' just have saved the zip, so the temp folder is named.
                 Try
-                    File.Delete(lsZipName)
+                    File.Delete(Path.Combine(lsTempFolder, lsZipName))
                 Catch ex As Exception
                     'do nothing
                 End Try

@@ -335,6 +335,19 @@ Public Class ReportsTests
 
         Assert.Contains("Ann", File.ReadAllText(gtApp_Bills_Path))
     End Sub
+
+    <Fact>
+    Public Sub Zip_SavedUnderItsSuggestedNameInTheCurrentFolder_IsKept()
+        Dim tCurrent As String = Environment.CurrentDirectory
+        Environment.CurrentDirectory = mtRoot
+        Try
+            ZipTo(mtRoot)
+        Finally
+            Environment.CurrentDirectory = tCurrent
+        End Try
+
+        Assert.Single(Directory.GetFiles(mtRoot, "*.zip"))
+    End Sub
 #End Region
 
 #Region "Figures"
