@@ -179,8 +179,8 @@ Partial Public Class F_MDIMain
           .MeHeight = Me.Height
           .WriteINI()
 
-        ElseIf Me.Top < 0 OrElse _
-          Me.Left < 0 Then
+        ElseIf .MeTop < 0 OrElse _
+          .MeLeft < 0 Then
           WindowState = FormWindowState.Maximized
 
         Else

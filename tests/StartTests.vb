@@ -110,6 +110,24 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub ALaterStartWithTheWindowSavedOffTheScreenDoesNotPutItThere()
+        Using loUi As New StartUi
+            Dim loMain As New F_MDIMain
+            loMain.Show()
+            loMain.Dispose()
+            LocalINIValues.MeTop = -200
+            LocalINIValues.WriteINI()
+
+            ' The start maximizes it instead (a window manager shows that; bare Xvfb keeps Normal).
+            loMain = New F_MDIMain
+            loMain.Show()
+
+            Assert.True(loMain.Top >= 0, loMain.Top.ToString)
+            loMain.Dispose()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AnActivationCodeIsRefusedAndTheEvaluationGoesOn()
         M_Common.geAppMode = M_Enums.AppMode.Evaluation
         Using loUi As New StartUi With {.InputText = "ARB-1234-5678-9012"}
