@@ -128,7 +128,7 @@ Public Class F_Bill_Next_Payment
                Case M_Enums.EventMode.NewEvent
                   oBill.AddAmountChange(oAmountChange)
                Case M_Enums.EventMode.EditEvent
-                  oBill.AmountChangeItem(0) = oAmountChange
+                  oBill.AmountChangeItem(oBill.AmountChangeIndexOf(oAmountChange.Key)) = oAmountChange
             End Select
             oBills.Item(iIndex) = oBill
             oBills.Save()

@@ -307,6 +307,21 @@ Public Class BillsTests
     End Sub
 
     <Fact>
+    Public Sub EditNextPayment_ChangesTheEditedAmountChangeNotTheFirst()
+        Dim oBill As C_Bill = NewBill("Power", Monthly(10), PatternType.Monthly)
+        oBill.AddAmountChange(New C_Amount_Change With {.Amount = 120D, .LifeSpan = New C_Lifespan(LifespanEnding.OccursNTimes, New Date(2027, 2, 10), 1)})
+        oBill.AddAmountChange(New C_Amount_Change With {.Amount = 150D, .LifeSpan = New C_Lifespan(LifespanEnding.OccursNTimes, New Date(2027, 3, 10), 1)})
+        Dim tKey As String = SaveBill(oBill)
+        Dim oForm As New F_Bill_Next_Payment With {.Key = tKey, .Mode = EventMode.EditEvent, .PaymentDate = "20270310"}
+        oForm.Show()
+        oForm.txtDate.Text = New Date(2027, 3, 10).ToShortDateString
+        oForm.txtAmount.Text = "175"
+        CallPrivate(oForm, "btnOK_Click", oForm, EventArgs.Empty)
+
+        Assert.Equal({"20270210=120", "20270310=175"}, Payments(Bill(tKey)).Skip(1).Take(2).ToArray)
+    End Sub
+
+    <Fact>
     Public Sub MiscPayment_IsAddedToTheBillAndProjected()
         Dim tKey As String = SaveBill(NewBill("Power", Monthly(10), PatternType.Monthly))
         Dim oForm As New F_Unscheduled_Payment With {.Key = tKey, .Mode = EventMode.NewEvent, .ItemType = ProjectionItemType.Bill}
