@@ -383,8 +383,11 @@ Public Class F_DebtPayoffPlan
                     Case Is < 0
                         lblRemainingBalance.Visible = True
                         ' Overpaid, so one payment fewer, which leaves a positive residual
-                        ' payment.
+                        ' payment. The box then shows the balance before that last payment:
+                        ' the overpaid balance plus the payment, less that month's interest.
                         liTotalPayments -= 1
+                        ldResidue = Convert.ToDecimal(Math.Round((ldAnswer + lsPayment) / (1 + lsRate), 2, MidpointRounding.ToEven))
+                        txtResultingRemainingBalance.Text = M_Common.MoneyFormat(ldResidue, True, 2, False)
                     Case Else
                         lblRemainingBalance.Visible = False
                 End Select

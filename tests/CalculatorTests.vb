@@ -207,6 +207,15 @@ Public Class CalculatorTests
         Assert.Equal({"4092.58", "4000.00", "92.58"}, {3, 4, 5}.Select(Function(i) loRows(10).SubItems(i).Text))
     End Sub
 
+    <Fact>
+    Public Sub OneDebtPayoffPlanWhoseCountRoundsUpShowsTheBalanceLeftAfterOneFewer()
+        ' 1000 at 12% paying 350: NPer 2.91 rounds to 3, which overpays by 30.23, so the count is 2
+        ' and 1000 * 1.01^2 - 350 * 2.01 = 316.60 is left.
+        Dim loForm As New F_DebtPayoffPlan
+        Calculate(loForm, "", "txtName", "txtName", "Boat", "txtBalance", "1000", "txtRate", "12", "tabMethod", "0", "txtPayment", "350")
+        Assert.Equal({"2", "316.60"}, {"txtResultingNumberOfPayments", "txtResultingRemainingBalance"}.Select(Function(n) StartUi.Ctl(loForm, n).Text))
+    End Sub
+
     ''' <summary>
     ''' Saves the debts (name, balance, minimum, yearly rate in percent, optionally months until due),
     ''' all selected and due next month unless given.
