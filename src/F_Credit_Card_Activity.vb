@@ -230,12 +230,6 @@ Public Class F_Credit_Card_Activity
         ' relisting.
         UpdateListview()
 
-        If lvwActivity.Items.Count > 2 Then
-            For lx As Integer = 0 To 1
-                lvwActivity.Items.RemoveAt(lvwActivity.Items.Count - 1)
-            Next
-        End If
-
         UpdateTotalActivity()
 
         moCF.UpdateLedgerSummary()

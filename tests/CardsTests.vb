@@ -295,6 +295,29 @@ Public Class CardsTests
         Assert.Equal(30D, oNew(0).Amount)
     End Sub
 
+    <Fact>
+    Public Sub CardActivity_MovingATransactionLeavesTheOtherRowsListed()
+        Dim oCard As C_Credit_Card = NewCard("Visa")
+        NewCard("Gold")
+        For Each cAmount As Decimal In {1D, 2D, 3D, 4D}
+            oCard.AddTransaction(Tran(LedgerTransType.Charge, cAmount, Today))
+        Next
+        Dim oForm As New F_Credit_Card_Activity
+        oForm.CallingForm = MainWindow()
+        oForm.CreditCardKey = oCard.Key
+        oForm.Show()
+        Dim oList As ListView = Ctl(Of ListView)(oForm, "lvwActivity")
+        oList.Items(0).Selected = True
+
+        Dim oAnswers As New Answers
+        oAnswers.Box("OK")
+        oAnswers.Box("No")
+        Ctl(Of Button)(oForm, "btnMove").PerformClick()
+
+        Assert.Equal(3, oList.Items.Count)
+        Assert.Equal(9D, Decimal.Parse(Ctl(Of TextBox)(oForm, "txtTotal").Text))
+    End Sub
+
     ''' <summary>
     ''' A downloaded file is read through the card's column map; a row is matched to activity of the
     ''' same amount, and an unmatched row is added as a new transaction of its type (a credit is a
