@@ -335,8 +335,8 @@ Public Class F_Credit_Card_Payment_Schedule
         lf.Key = mtKey
         lf.ItemType = ProjectionItemType.CreditCard
         lf.Index = Convert.ToInt32(lvwPayments.SelectedItems(0).Tag)
-        ' Paid payments open with their amount locked.
-        If lvwPayments.SelectedItems(0).Group.Name = grpKeyPaid Then lf.txtAmount.Enabled = False
+        ' Paid payments (the Paid and Refunds only groups) open with their amount locked.
+        If lvwPayments.SelectedItems(0).Group.Name <> grpKeyScheduled Then lf.txtAmount.Enabled = False
         If lf.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim lcNewAmount As Decimal = DecimalFromText(lf.txtAmount.Text)
             If lcNewAmount <> lcOldAmount Then

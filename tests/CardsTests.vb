@@ -556,6 +556,30 @@ Public Class CardsTests
     End Sub
 
     <Fact>
+    Public Sub PaymentSchedule_APaidRefundOpensWithItsAmountLocked()
+        NewCard("Visa")
+        Dim oCards As New C_Credit_Cards(gtApp_Credit_Card_Path)
+        Dim oPaid As New C_Unscheduled_Payment With {.DueDate = Today.AddDays(10), .Amount = 50D, .Description = "r"}
+        oPaid.DatePaid = Today
+        oCards.Item(0).AddPayment(oPaid)
+        oCards.Save()
+        Dim oForm As New F_Credit_Card_Payment_Schedule
+        oForm.Key = oCards.Item(0).Key
+        oForm.Show()
+        Assert.Equal("Refunds only", Ctl(Of ListView)(oForm, "lvwPayments").Items(0).Group.Name)
+
+        Dim bAmountEnabled As Boolean = True
+        Dim oAnswers As New Answers
+        oAnswers.Form(Of F_Unscheduled_Payment)(Sub(f)
+                                                    bAmountEnabled = Ctl(Of TextBox)(f, "txtAmount").Enabled
+                                                    f.DialogResult = DialogResult.Cancel
+                                                End Sub)
+        Click(Ctl(Of PictureBox)(oForm, "picEdit"))
+
+        Assert.False(bAmountEnabled)
+    End Sub
+
+    <Fact>
     Public Sub CompanyAndCardInfo_AreSavedAndListed()
         Dim tKey As String = NewCard("Visa").Key
         Dim oForm As New F_Credit_Card_Company_Info
