@@ -36,8 +36,8 @@ Public Class F_Get_Allowance
                     Case Keys.V
                         mbKeyHandled = True
                         Select Case Me.ActiveControl.Name
-                            Case "txtCheckRegisterAmount", "txtElectronicTransferAmount", "txtATMAmount", "txtCheckAmount"
-                                moNT.ValidateCtrlV(txtCheckRegisterAmount)
+                            Case "txtCheckRegisterAmount", "txtOnlineAmount", "txtATMAmount", "txtCheckAmount"
+                                moNT.ValidateCtrlV(CType(Me.ActiveControl, TextBox))
                         End Select
                 End Select
             Case Else

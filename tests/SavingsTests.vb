@@ -328,6 +328,18 @@ Public Class SavingsTests
         Assert.NotEmpty(Ctl(Of ListView)(oForm, "lvwLedgers").Items)
     End Sub
 
+    <Fact>
+    Public Sub GetSpendingMoney_CtrlVInTheOnlineBoxCleansThePastedText()
+        NewMain().InitializeDataSet()
+        Dim oForm As New F_Get_Allowance With {.Balance = 100D}
+        oForm.Show()
+        oForm.ActiveControl = Ctl(Of TextBox)(oForm, "txtOnlineAmount")
+        Clipboard.SetText("$12")
+        CallPrivate(oForm, "F_Weekly_Spending_Money_KeyDown", oForm, New KeyEventArgs(Keys.Control Or Keys.V))
+
+        Assert.Equal("12", Clipboard.GetText)
+    End Sub
+
     Private Function AddFund(ByVal Name As String) As String
         Dim oFunds As New C_Special_Focuses(gtApp_Special_Focus_Path)
         Dim oFund As New C_Special_Focus With {.Name = Name, .GoalAmount = 600D, .StartDate = New Date(2027, 1, 1), .ReachByDate = New Date(2027, 6, 30)}
