@@ -331,14 +331,16 @@ Public Class F_Get_Allowance
             bWroteACheck = True
             Dim oECN As New F_Enter_Check_Number
             oECN.CheckNbrRequired = False
-            ' If the check-number dialog is cancelled, tEmptySerial stays False. No confirmation
-            ' is asked, and the check posts with a blank number and memo.
+            ' Cancelling the check-number dialog aborts the save, as declining a blank number does.
             If oECN.ShowDialog = Windows.Forms.DialogResult.OK Then
                 tCheckNumber = oECN.txtCheckNumber.Text
                 tMemo = oECN.txtMemo.Text
                 If tCheckNumber.Trim.Length <= 0 Then
                     tEmptySerial = True
                 End If
+            Else
+                txtCheckAmount.Focus()
+                Exit Function
             End If
             oECN = Nothing
         End If

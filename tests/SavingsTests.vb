@@ -329,6 +329,25 @@ Public Class SavingsTests
     End Sub
 
     <Fact>
+    Public Sub GetSpendingMoney_CancellingTheCheckNumberSavesNothing()
+        NewMain().InitializeDataSet()
+        Dim oLedgers As New C_Ledgers(gtApp_Ledgers_Path)
+        oLedgers.ItemByParentKey(strSPENDING_MONEY_KEY).AddTransaction(New C_Ledgers_Transaction With {.Amount = 100D, .TransType = LedgerTransType.Add, .TransactionDate = New Date(2027, 1, 1), .Description = "Set aside"})
+        oLedgers.Save()
+
+        Dim oForm As New F_Get_Allowance With {.Balance = 100D}
+        oForm.Show()
+        Ctl(Of TextBox)(oForm, "txtCheckAmount").Text = "40.00"
+        Ctl(Of TextBox)(oForm, "txtTotal").Text = "40.00"
+        Dim oAnswers As New Answers
+        oAnswers.Form(Of F_Enter_Check_Number)(Sub(f) f.DialogResult = DialogResult.Cancel)
+        Ctl(Of Button)(oForm, "btnOK").PerformClick()
+
+        Assert.False(oForm.LedgersChanged)
+        Assert.Equal(100D, New C_Ledgers(gtApp_Ledgers_Path).ItemByParentKey(strSPENDING_MONEY_KEY).CurrentBalance)
+    End Sub
+
+    <Fact>
     Public Sub GetSpendingMoney_CtrlVInTheOnlineBoxCleansThePastedText()
         NewMain().InitializeDataSet()
         Dim oForm As New F_Get_Allowance With {.Balance = 100D}
