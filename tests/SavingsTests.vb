@@ -328,6 +328,37 @@ Public Class SavingsTests
         Assert.NotEmpty(Ctl(Of ListView)(oForm, "lvwLedgers").Items)
     End Sub
 
+    <Fact>
+    Public Sub GetSpendingMoney_CancellingTheCheckNumberSavesNothing()
+        NewMain().InitializeDataSet()
+        Dim oLedgers As New C_Ledgers(gtApp_Ledgers_Path)
+        oLedgers.ItemByParentKey(strSPENDING_MONEY_KEY).AddTransaction(New C_Ledgers_Transaction With {.Amount = 100D, .TransType = LedgerTransType.Add, .TransactionDate = New Date(2027, 1, 1), .Description = "Set aside"})
+        oLedgers.Save()
+
+        Dim oForm As New F_Get_Allowance With {.Balance = 100D}
+        oForm.Show()
+        Ctl(Of TextBox)(oForm, "txtCheckAmount").Text = "40.00"
+        Ctl(Of TextBox)(oForm, "txtTotal").Text = "40.00"
+        Dim oAnswers As New Answers
+        oAnswers.Form(Of F_Enter_Check_Number)(Sub(f) f.DialogResult = DialogResult.Cancel)
+        Ctl(Of Button)(oForm, "btnOK").PerformClick()
+
+        Assert.False(oForm.LedgersChanged)
+        Assert.Equal(100D, New C_Ledgers(gtApp_Ledgers_Path).ItemByParentKey(strSPENDING_MONEY_KEY).CurrentBalance)
+    End Sub
+
+    <Fact>
+    Public Sub GetSpendingMoney_CtrlVInTheOnlineBoxCleansThePastedText()
+        NewMain().InitializeDataSet()
+        Dim oForm As New F_Get_Allowance With {.Balance = 100D}
+        oForm.Show()
+        oForm.ActiveControl = Ctl(Of TextBox)(oForm, "txtOnlineAmount")
+        Clipboard.SetText("$12")
+        CallPrivate(oForm, "F_Weekly_Spending_Money_KeyDown", oForm, New KeyEventArgs(Keys.Control Or Keys.V))
+
+        Assert.Equal("12", Clipboard.GetText)
+    End Sub
+
     Private Function AddFund(ByVal Name As String) As String
         Dim oFunds As New C_Special_Focuses(gtApp_Special_Focus_Path)
         Dim oFund As New C_Special_Focus With {.Name = Name, .GoalAmount = 600D, .StartDate = New Date(2027, 1, 1), .ReachByDate = New Date(2027, 6, 30)}
