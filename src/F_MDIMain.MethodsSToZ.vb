@@ -694,7 +694,7 @@ Partial Public Class F_MDIMain
                 ' File.Copy without an overwrite flag fails when the target exists, so a
                 ' leftover .copy from an earlier run is deleted first. File.Delete does not
                 ' throw when the file is absent.
-                File.Copy(gtApp_Bills_Path, lsBillsCopy)
+                If File.Exists(gtApp_Bills_Path) Then File.Copy(gtApp_Bills_Path, lsBillsCopy)
 
                 Dim lBills As New C_Bills(gtApp_Bills_Path)
                 Dim lBillList As New List(Of C_Bill)
@@ -726,7 +726,7 @@ Partial Public Class F_MDIMain
 
                 'keep a copy of the credit cards and clear their contact info
                 File.Delete(lsCreditCardsCopy)
-                File.Copy(gtApp_Credit_Card_Path, lsCreditCardsCopy)
+                If File.Exists(gtApp_Credit_Card_Path) Then File.Copy(gtApp_Credit_Card_Path, lsCreditCardsCopy)
 
                 Dim lCreditCards As New C_Credit_Cards(gtApp_Credit_Card_Path)
                 Dim lCreditCardList As New List(Of C_Credit_Card)
@@ -857,10 +857,10 @@ Partial Public Class F_MDIMain
         ' Each original is deleted before it is copied back, because File.Copy will not
         ' overwrite. The .copy file is deleted last, after its content is back in place.
         File.Delete(gtApp_Bills_Path)
-        File.Copy(billsFileCopy, gtApp_Bills_Path)
+        If File.Exists(billsFileCopy) Then File.Copy(billsFileCopy, gtApp_Bills_Path)
         File.Delete(billsFileCopy)
         File.Delete(gtApp_Credit_Card_Path)
-        File.Copy(creditcardsFileCopy, gtApp_Credit_Card_Path)
+        If File.Exists(creditcardsFileCopy) Then File.Copy(creditcardsFileCopy, gtApp_Credit_Card_Path)
         File.Delete(creditcardsFileCopy)
     End Sub
 #End Region

@@ -149,13 +149,15 @@ Public Class ReportsTests
     ''' Zips the budget space without contact info, saving in the dialog to Folder under the
     ''' suggested name; AfterSave runs as the dialog closes, before the zip is written.
     ''' </summary>
-    Private Sub ZipTo(ByVal Folder As String, Optional ByVal AfterSave As Action = Nothing)
+    Private Sub ZipTo(ByVal Folder As String, Optional ByVal AfterSave As Action = Nothing, Optional ByVal WithCard As Boolean = True)
         Dim oBills As New C_Bills(gtApp_Bills_Path)
         oBills.Add(New C_Bill With {.Name = "Rent", .Contact = "Ann", .Pattern = New C_BlankPattern, .LifeSpan = New C_Lifespan(LifespanEnding.NoEndDate, Now)}, True)
         oBills.Save()
-        Dim oCards As New C_Credit_Cards(gtApp_Credit_Card_Path)
-        oCards.Add(New C_Credit_Card With {.CompanyName = "Visa"})
-        oCards.Save()
+        If WithCard Then
+            Dim oCards As New C_Credit_Cards(gtApp_Credit_Card_Path)
+            oCards.Add(New C_Credit_Card With {.CompanyName = "Visa"})
+            oCards.Save()
+        End If
         Dim oMain As F_MDIMain = NewMain()
         Dim oAnswers As New Answers
         oAnswers.Box("Yes")
@@ -347,6 +349,14 @@ Public Class ReportsTests
         End Try
 
         Assert.Single(Directory.GetFiles(mtRoot, "*.zip"))
+    End Sub
+
+    <Fact>
+    Public Sub Zip_OfASpaceWithNoCards_IsSavedAndKeepsTheBillsContactInfo()
+        ZipTo(mtRoot, WithCard:=False)
+
+        Assert.Single(Directory.GetFiles(mtRoot, "*.zip"))
+        Assert.Contains("Ann", File.ReadAllText(gtApp_Bills_Path))
     End Sub
 #End Region
 
