@@ -213,7 +213,7 @@ Public Class C_Date
                 Case OnWeekendAction.WorkdayBefore
                     maBaseDate = maBaseDate.AddDays(-1)
                 Case Else
-                    Continue While
+                    Exit While
             End Select
 
         End While
@@ -259,7 +259,7 @@ Public Class C_Date
                 Case OnWeekendAction.WorkdayBefore
                     maBaseDate = maBaseDate.AddDays(-1)
                 Case Else
-                    Continue While
+                    Exit While
             End Select
 
         End While
@@ -304,7 +304,7 @@ Public Class C_Date
                 Case OnWeekendAction.WorkdayBefore
                     maBaseDate = maBaseDate.AddDays(-1)
                 Case Else
-                    Continue While
+                    Exit While
             End Select
 
         End While

@@ -125,6 +125,17 @@ Public Class CoreTests
     End Sub
 
     <Fact>
+    Public Sub Dates_AddWeeksMonthsYearsWithNotReceivedKeepTheWeekendDate()
+        Dim oDate As New C_Date(New Date(2026, 3, 7))       ' a Saturday
+        oDate.AddWeeks(1, New List(Of String), M_Enums.OnWeekendAction.NotReceived)
+        Assert.Equal(New Date(2026, 3, 14), oDate.BaseDate)
+        oDate.AddMonths(1, New List(Of String) From {"20260414"}, M_Enums.OnWeekendAction.NotReceived)
+        Assert.Equal(New Date(2026, 4, 14), oDate.BaseDate)
+        oDate.AddYears(4, New List(Of String) From {"20300414"}, M_Enums.OnWeekendAction.NotReceived)
+        Assert.Equal(New Date(2030, 4, 14), oDate.BaseDate)
+    End Sub
+
+    <Fact>
     Public Sub Strings_ReplaceStringReplacesEachMatchOnce()
         Dim oStrings As New C_Strings
         Assert.Equal("+a+", oStrings.ReplaceString("-a-", "-", "+"))
