@@ -290,6 +290,7 @@ Partial Public Class F_MDIMain
         lbFilePathOK = False
       Else
         If Not Directory.Exists(loWorkingDataSet.Path) Then
+          lbFilePathOK = False
         End If
       End If
 
