@@ -699,8 +699,8 @@ Partial Public Class F_MDIMain
         'Store current subtotal settings and set income only.
         SaveSubtotalSettings()
         Dim loSubtotals As S_Local_INI = M_Common.LocalINIValues
-        ' All subtotals are cleared and then income alone is set. SetSubtotal saves the settings
-        ' again, so the earlier choices come back from the copy after the chart closes.
+        ' Every group is subtotaled and then income alone is shown in full. SetSubtotal saves the
+        ' settings again, so the earlier choices come back from the copy after the chart closes.
         SetSubtotal(Subtotal.CheckAll, False)
         SetSubtotal(Subtotal.Income, True)
 

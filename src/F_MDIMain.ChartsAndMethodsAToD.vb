@@ -22,8 +22,8 @@ Private Sub ManagedNetIncomeVs(ByVal ChartType As IncomeChart)
 		SaveSubtotalSettings()
 		' SetSubtotal saves the settings again, so a copy keeps the user's own.
 		Dim loSubtotals As S_Local_INI = LocalINIValues
-		' Only Income is subtotaled, which gives the chart one subtotal row per outgo group. The
-		' menu checks are reset from the copy afterwards.
+		' Every group is subtotaled, then Income is shown in full again, which gives the chart one
+		' subtotal row per outgo group. The menu checks are reset from the copy afterwards.
 		SetSubtotal(Subtotal.CheckAll, False)
 		SetSubtotal(Subtotal.Income, True)
 		oFormGrey = New C_GreyOutForm(Me)
