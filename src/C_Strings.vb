@@ -339,7 +339,7 @@ Public Class C_Strings
             End If
         Next iLoop
         'now obtain last string piece (if any)
-        If InString.EndsWith(SplitChars) Then 'no last piece if case occurs
+        If IdxArray(IdxArray.GetUpperBound(0)) + SplitChars.Length = InString.Length Then 'no last piece if the last match ends the string
             If TrimEnds = False Then
                 Call AddStringToArray(strOutArray, "")
             End If

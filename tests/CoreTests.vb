@@ -144,6 +144,7 @@ Public Class CoreTests
         Assert.Equal("x&", oStrings.ReplaceString("x&amp;", "&amp;", "&"))
         Assert.Equal("&", oStrings.ReplaceString("&amp;", "&amp;", "&"))
         Assert.Equal("+a+b+", oStrings.ReplaceString("--a--b--", "--", "+"))
+        Assert.Equal("a+-", oStrings.ReplaceString("a---", "--", "+"))
         Assert.Equal("<b> & 'x'", oStrings.ConvertMarkupChar("&lt;b&gt; &amp; &quot;x&apos;"))
     End Sub
 
