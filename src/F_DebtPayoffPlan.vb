@@ -375,7 +375,6 @@ Public Class F_DebtPayoffPlan
                     ldAnswer = lsBalance - lsPayment * liTotalPayments
                 End If
                 Dim ldResidue As Decimal = Convert.ToDecimal(Math.Round(ldAnswer, 2, MidpointRounding.ToEven))
-                txtResultingRemainingBalance.Text = M_Common.MoneyFormat(ldResidue, True, 2, False)
                 'handle answer
                 Select Case ldResidue
                     Case Is > 0
@@ -387,10 +386,10 @@ Public Class F_DebtPayoffPlan
                         ' the overpaid balance plus the payment, less that month's interest.
                         liTotalPayments -= 1
                         ldResidue = Convert.ToDecimal(Math.Round((ldAnswer + lsPayment) / (1 + lsRate), 2, MidpointRounding.ToEven))
-                        txtResultingRemainingBalance.Text = M_Common.MoneyFormat(ldResidue, True, 2, False)
                     Case Else
                         lblRemainingBalance.Visible = False
                 End Select
+                txtResultingRemainingBalance.Text = M_Common.MoneyFormat(ldResidue, True, 2, False)
                 'Update areas
                 If liTotalPayments <= 0 Then
                     txtResultingNumberOfPayments.Text = String.Empty
